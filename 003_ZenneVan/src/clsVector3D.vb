@@ -18,6 +18,13 @@ Public Class clsVector3D
     End Sub
 
     ''' <summary>
+    ''' Keeps the components as given (not normalized).
+    ''' </summary>
+    Public Sub New(ByVal di As Double, ByVal dj As Double, ByVal dk As Double)
+        Me.New(di, dj, dk, False)
+    End Sub
+
+    ''' <summary>
     ''' Direction from p1 to p2: (1,1,1) to (4,5,1) gives (3,4,0), length 5.
     ''' </summary>
     Public Sub New(ByVal p1 As clsPoint3D, ByVal p2 As clsPoint3D, ByVal bNormalize As Boolean)
