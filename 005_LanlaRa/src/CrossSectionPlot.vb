@@ -244,7 +244,7 @@ Public Sub Draw()
                 Dim wtR As New Integer
                 Dim twRTp As Double
                 Dim twLTp As Double
-                If Section.SectionType = clsSection.SectionTypes.enZITsect OrElse _
+                If Section.SectionType = clsSection.SectionTypes.RectangleConcrete OrElse Section.SectionType = clsSection.SectionTypes.enZITsect OrElse _
                     Section.SectionType = clsSection.SectionTypes.enZInvIsect OrElse _
                     Section.SectionType = clsSection.SectionTypes.enZInvLsect OrElse _
                     Section.SectionType = clsSection.SectionTypes.enZIsect OrElse _
@@ -253,8 +253,8 @@ Public Sub Draw()
                     wtR = CInt((Section.tw * 0.5 - ConcreteCover * 0.001 - Rebars.ShearRebarDiameter * 0.5) * AvgScale + yLoc)
                     'check third-points
                     Dim cov As Double = (Section.tw - 2 * ConcreteCover * 0.001 - Rebars.ShearRebarDiameter)
-                    twRTp = Section.tw - 1 / 3 * cov
-                    twLTp = -Section.tw + 1 / 3 * cov
+                    twRTp = Section.tw * 0.5 - 1 / 3 * cov
+                    twLTp = -Section.tw * 0.5 + 1 / 3 * cov
                 End If
                 'check rebars in corners and at third points
                 Dim xLw As Double = 100000000

@@ -452,6 +452,7 @@ Public Class ReportDiagram
                     Dim myLtype As New clsLineType
                     myLtype.LineTypeScale = 0.5 * Scale
                     myLtype.LineType = clsLineType.LineTypes.Hidden
+                    .LineType = myLtype
                     .ScaleWidth = False
                     If LineTypes IsNot Nothing Then
                         Dim newLineType As New clsLineType

@@ -9,6 +9,9 @@ Public Class clsLineType
         Solid
         Center
         Hidden
+        Continuous = Solid
+        Straight = Solid
+        Dashed = Hidden
     End Enum
     Public Property LineType() As LineTypes
         Get

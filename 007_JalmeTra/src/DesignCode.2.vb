@@ -6,12 +6,56 @@ Partial Public Class DesignCode
 #Region " Enumerations "
     Enum Codes
         Eurocode
-
+        PermanentAndVariable
     End Enum
     Enum NationalAnnexes
-        General
-        Finland
-        Sweden
+        ' Aliases share the value of the annex they name. The members stand in value order, and
+        ' within each value the first-named annex is placed where the enum name lookup finds it,
+        ' so that ToString (used in the reports) gives it.
+        Standard = General
+        Recomended = General
+        Recommended = General
+        NA = General
+        General = 0
+        NotDefined = General
+        NoAnnex = General
+        EN = General
+        BaseEC2 = General
+        FinlandNA = Finland
+        Finland = 1
+        SwedenNA = Sweden
+        SS = Sweden
+        Swedish = Sweden
+        SwedishNA = Sweden
+        Sweden = 2
+        DanishNA = Denmark
+        Danish = Denmark
+        Denmark = 3
+        DK = Denmark
+        NorwegianNA = Norway
+        Norway = 4
+        Deutsch = Germany
+        Germany = 5
+        DEUNA = Germany
+        German = Germany
+        Austria = 6
+        AUTNA = Austria
+        Belgium = 7
+        Netherlands = 8
+        France = 9
+        Italy = 10
+        UnitedKingdom = 11
+        UK = UnitedKingdom
+        Spain = 12
+        Romania = 13
+        Ellinika = 14
+        BulgariaNA = 15
+        NA_A_2_NEN_EN_19912_2011 = 16
+        NA_3_NEN_EN_19912_2011 = 17
+        NA_4_NEN_EN_19912_2011 = 18
+        BBK04_AK0 = 19
+        BBK04_AK1 = 20
+        NA_BE_GB = 21
     End Enum
     Enum ReliabilityClasses
         RC1
@@ -27,6 +71,10 @@ Partial Public Class DesignCode
         Mediumterm
         Shortterm
         Instantaneous
+        [Long] = Longterm
+        Medium = Mediumterm
+        [Short] = Shortterm
+        Instant = Instantaneous
     End Enum
     ' Enum TimberServiceClasses defines the timber's service classes.
     Enum TimberServiceClasses

@@ -1,25 +1,7 @@
 Partial Public Class DesignCode
 
-    Public Enum Codes
-        Eurocode = 2
-
-    End Enum
-
-    Public Enum NationalAnnexes
-        General = 2
-        Finland = 4
-        Sweden = 17
-    End Enum
-
     Public Shared LoadDurationClassNames As Integer() = {398, 399, 400, 401, 402}
     Public Shared TimberServiceClassNames As Integer() = {404, 405, 406}
-
-    Public Enum ReliabilityClasses
-        RC1 = 409
-        RC2 = 410
-        RC3 = 411
-
-    End Enum
 
     Public Code As Codes = Codes.Eurocode
 
@@ -77,14 +59,11 @@ Partial Public Class DesignCode
             Case DesignCode.NationalAnnexes.Finland
 
                 Select Case ReliabilityClass
-                    ' The literals 409, 410 and 411 equal the ReliabilityClasses values RC1, RC2
-                    ' and RC3. If the enum is renumbered, these cases stop matching and the factor
-                    ' is left unchanged.
-                    Case 409
+                    Case ReliabilityClasses.RC1
                         KFI = 0.9
-                    Case 410
+                    Case ReliabilityClasses.RC2
                         KFI = 1
-                    Case 411
+                    Case ReliabilityClasses.RC3
                         KFI = 1.1
                 End Select
             Case DesignCode.NationalAnnexes.General
@@ -94,11 +73,11 @@ Partial Public Class DesignCode
             Case DesignCode.NationalAnnexes.Sweden
 
                 Select Case ReliabilityClass
-                    Case 409
+                    Case ReliabilityClasses.RC1
                         gammayd = 0.83
-                    Case 410
+                    Case ReliabilityClasses.RC2
                         gammayd = 0.91
-                    Case 411
+                    Case ReliabilityClasses.RC3
                         gammayd = 1
                 End Select
         End Select
@@ -375,4 +354,165 @@ Partial Public Class DesignCode
 
     End Sub
 
+    ''' <summary>
+    ''' Rebuilds LoadsInUse (one flag per LoadCases entry: True when a load in LoadList uses that
+    ''' case) and LoadCombinations after EN 1990 for the cases in use. Dead load is permanent,
+    ''' every other case variable with its psi factors; the wind directions exclude each other.
+    ''' ULS: Finland 6.10a 1.35·KFI·G and 6.10b 1.15·KFI·G + 1.5·KFI·Q1 + 1.5·KFI·psi0·Qi;
+    ''' Sweden 6.10a gammayd·(1.35·G + 1.5·psi0·Qi) and 6.10b gammayd·(1.2·G + 1.5·Q1 + 1.5·psi0·Qi);
+    ''' General 6.10 KFI·(1.35·G + 1.5·Q1 + 1.5·psi0·Qi). Each 6.10b/6.10 combination with a
+    ''' leading case is repeated with the permanent load favourable (Finland 0.9, else 1.0).
+    ''' SLS: characteristic G + Q1 + psi0·Qi, frequent G + psi1·Q1 + psi2·Qi, quasi-permanent
+    ''' G + psi2·Qi. Each combination holds one factor per LoadCases entry, in that order; Nr
+    ''' runs 1, 2, 3... in list order.
+    ''' </summary>
+    Public Sub RefreshLoadCombinations()
+        ReDim LoadsInUse(LoadCases.Count - 1)
+        LoadCombinations.Clear()
+        If LoadList IsNot Nothing Then
+            For Each oUILoad As clsUILoad In LoadList
+                If oUILoad.LoadCase Is Nothing Then Continue For
+                For i As Integer = 0 To LoadCases.Count - 1
+                    If LoadCases(i).Nr = oUILoad.LoadCase.Nr Then LoadsInUse(i) = True
+                Next
+            Next
+        End If
+
+        Dim bPermanent As Boolean = False
+        Dim oVariable As New List(Of clsLoadCase)
+        Dim oWind As New List(Of clsLoadCase)
+        For i As Integer = 0 To LoadCases.Count - 1
+            If Not LoadsInUse(i) Then Continue For
+            If LoadCases(i).Type = clsLoadCase.Casetype.Dead Then
+                bPermanent = True
+            ElseIf IsWindCase(LoadCases(i)) Then
+                oWind.Add(LoadCases(i))
+            Else
+                oVariable.Add(LoadCases(i))
+            End If
+        Next
+        If Not bPermanent And oVariable.Count = 0 And oWind.Count = 0 Then Exit Sub
+
+        ' The wind directions in use are alternatives: at most one of them acts in a combination.
+        Dim oWindAlternatives As New List(Of clsLoadCase)
+        If oWind.Count = 0 Then oWindAlternatives.Add(Nothing) Else oWindAlternatives.AddRange(oWind)
+        Dim oLeadingCases As New List(Of clsLoadCase)
+        oLeadingCases.AddRange(oVariable)
+        oLeadingCases.AddRange(oWind)
+
+        Dim d As Double = KFI
+        If NationalAnnex = NationalAnnexes.Sweden Then d = gammayd
+        Dim dGammaGInf As Double = 1.0
+        If NationalAnnex = NationalAnnexes.Finland Then dGammaGInf = 0.9
+
+        ' ULS 6.10a (Finland, Sweden)
+        If NationalAnnex = NationalAnnexes.Finland Then
+            AddLoadCombination(clsLoadCombination.CombinationTypes.ULS, "ULS 6.10a", Nothing, Nothing, 1.35 * d, 0, 0)
+        ElseIf NationalAnnex = NationalAnnexes.Sweden Then
+            For Each oWindCase In oWindAlternatives
+                AddLoadCombination(clsLoadCombination.CombinationTypes.ULS, "ULS 6.10a", Nothing, oWindCase, 1.35 * d, 0, 1.5 * d)
+            Next
+        End If
+        ' ULS 6.10b (Finland, Sweden) or 6.10 (General), with each variable case leading
+        Dim dGammaGSup As Double = 1.35 * d
+        Dim sULS As String = "ULS 6.10"
+        If NationalAnnex = NationalAnnexes.Finland Then dGammaGSup = 1.15 * d : sULS = "ULS 6.10b"
+        If NationalAnnex = NationalAnnexes.Sweden Then dGammaGSup = 1.2 * d : sULS = "ULS 6.10b"
+        If oLeadingCases.Count = 0 And NationalAnnex <> NationalAnnexes.Finland And NationalAnnex <> NationalAnnexes.Sweden Then
+            AddLoadCombination(clsLoadCombination.CombinationTypes.ULS, sULS, Nothing, Nothing, dGammaGSup, 0, 0)
+        End If
+        For Each dGammaG As Double In New Double() {dGammaGSup, dGammaGInf}
+            If dGammaG = dGammaGInf And Not bPermanent Then Exit For
+            For Each oLeading In oLeadingCases
+                For Each oWindCase In AccompanyingWind(oLeading, oWindAlternatives)
+                    AddLoadCombination(clsLoadCombination.CombinationTypes.ULS, sULS, oLeading, oWindCase, dGammaG, 1.5 * d, 1.5 * d)
+                Next
+            Next
+        Next
+        ' SLS characteristic and frequent, with each variable case leading
+        If oLeadingCases.Count = 0 Then
+            AddLoadCombination(clsLoadCombination.CombinationTypes.SLSCharacteristic, "SLS", Nothing, Nothing, 1, 0, 0)
+        End If
+        For Each eType In New clsLoadCombination.CombinationTypes() {clsLoadCombination.CombinationTypes.SLSCharacteristic, clsLoadCombination.CombinationTypes.SLSFrequent}
+            For Each oLeading In oLeadingCases
+                For Each oWindCase In AccompanyingWind(oLeading, oWindAlternatives)
+                    AddLoadCombination(eType, "SLS", oLeading, oWindCase, 1, 1, 1)
+                Next
+            Next
+        Next
+        ' SLS quasi-permanent
+        For Each oWindCase In oWindAlternatives
+            AddLoadCombination(clsLoadCombination.CombinationTypes.SLSQuasiPermanent, "SLS", Nothing, oWindCase, 1, 0, 1)
+        Next
+    End Sub
+
+    Private Function IsWindCase(ByVal oLoadCase As clsLoadCase) As Boolean
+        Return oLoadCase.Type = clsLoadCase.Casetype.WindXPos Or oLoadCase.Type = clsLoadCase.Casetype.WindXNeg Or
+            oLoadCase.Type = clsLoadCase.Casetype.WindYPos Or oLoadCase.Type = clsLoadCase.Casetype.WindYNeg
+    End Function
+
+    ''' <summary>
+    ''' A wind case leading excludes the other wind directions; otherwise each wind direction in use
+    ''' accompanies in turn.
+    ''' </summary>
+    Private Function AccompanyingWind(ByVal oLeading As clsLoadCase, ByVal oWindAlternatives As List(Of clsLoadCase)) As List(Of clsLoadCase)
+        If IsWindCase(oLeading) Then Return New List(Of clsLoadCase) From {oLeading}
+        Return oWindAlternatives
+    End Function
+
+    ''' <summary>
+    ''' Adds one combination. The leading case gets dLeadingFactor (times psi1 in a frequent
+    ''' combination), the other variable cases in use and the one wind case dAccompanyingFactor
+    ''' times psi0 (ULS, characteristic) or psi2 (frequent, quasi-permanent); the dead load gets
+    ''' dPermanentFactor; cases not in use get 0.
+    ''' </summary>
+    Private Sub AddLoadCombination(ByVal eType As clsLoadCombination.CombinationTypes, ByVal sName As String, ByVal oLeading As clsLoadCase, ByVal oWindCase As clsLoadCase,
+                                   ByVal dPermanentFactor As Double, ByVal dLeadingFactor As Double, ByVal dAccompanyingFactor As Double)
+        Dim oCombination As New clsLoadCombination
+        oCombination.Nr = LoadCombinations.Count + 1
+        oCombination.CombinationType = eType
+        Select Case eType
+            Case clsLoadCombination.CombinationTypes.SLSCharacteristic
+                sName = sName & " characteristic"
+            Case clsLoadCombination.CombinationTypes.SLSFrequent
+                sName = sName & " frequent"
+            Case clsLoadCombination.CombinationTypes.SLSQuasiPermanent
+                sName = sName & " quasi-permanent"
+        End Select
+        If oLeading IsNot Nothing Then
+            oCombination.LeadingCaseNr = oLeading.Nr
+            sName = sName & ", " & oLeading.Name
+        End If
+        If oWindCase IsNot Nothing AndAlso oWindCase IsNot oLeading Then sName = sName & " + " & oWindCase.Name
+        If eType = clsLoadCombination.CombinationTypes.ULS And oLeading IsNot Nothing And dPermanentFactor < 1.1 Then
+            sName = sName & ", G x " & dPermanentFactor.ToString(Globalization.CultureInfo.InvariantCulture)
+        End If
+        oCombination.Name = sName
+        For i As Integer = 0 To LoadCases.Count - 1
+            Dim oLoadCase As clsLoadCase = LoadCases(i)
+            Dim oFactor As New clsLoadCaseFactor
+            oFactor.Name = oLoadCase.Name
+            oFactor.LoadCaseNr = oLoadCase.Nr
+            oFactor.Factor = 0
+            If LoadsInUse(i) Then
+                If oLoadCase.Type = clsLoadCase.Casetype.Dead Then
+                    oFactor.Factor = dPermanentFactor
+                ElseIf oLoadCase Is oLeading Then
+                    oFactor.Factor = dLeadingFactor
+                    If eType = clsLoadCombination.CombinationTypes.SLSFrequent Then oFactor.Factor *= oLoadCase.Psi1
+                ElseIf Not IsWindCase(oLoadCase) Or oLoadCase Is oWindCase Then
+                    Select Case eType
+                        Case clsLoadCombination.CombinationTypes.SLSFrequent, clsLoadCombination.CombinationTypes.SLSQuasiPermanent
+                            oFactor.Factor = dAccompanyingFactor * oLoadCase.Psi2
+                        Case Else
+                            oFactor.Factor = dAccompanyingFactor * oLoadCase.Psi0
+                    End Select
+                End If
+            End If
+            oCombination.LoadCaseFactors.Add(oFactor)
+        Next
+        LoadCombinations.Add(oCombination)
+    End Sub
+
 End Class
+

@@ -431,14 +431,14 @@ Public Class FemApplication
             Dim oBeamResults = oBeam.Results(nCombinationIndex)
 
             Dim PositionCorrection As Double = 0
-            ' Sized to nCombinationIndex + 1 entries, all zero, so the first nonzero child
-            ' value sets the maximum.
-            ReDim oBeam.MaxFx(nCombinationIndex)
-            ReDim oBeam.MaxFy(nCombinationIndex)
-            ReDim oBeam.MaxFz(nCombinationIndex)
-            ReDim oBeam.MaxMx(nCombinationIndex)
-            ReDim oBeam.MaxMy(nCombinationIndex)
-            ReDim oBeam.MaxMz(nCombinationIndex)
+            ' Grown to nCombinationIndex + 1 entries, keeping the earlier combinations; the new
+            ' slot starts at zero, so the first nonzero child value sets the maximum.
+            ReDim Preserve oBeam.MaxFx(nCombinationIndex)
+            ReDim Preserve oBeam.MaxFy(nCombinationIndex)
+            ReDim Preserve oBeam.MaxFz(nCombinationIndex)
+            ReDim Preserve oBeam.MaxMx(nCombinationIndex)
+            ReDim Preserve oBeam.MaxMy(nCombinationIndex)
+            ReDim Preserve oBeam.MaxMz(nCombinationIndex)
 
             For MemberCounter As Integer = 0 To oBeam.ChildMembers.Count - 1
                 Dim oMember As clsBeam = oBeam.ChildMembers(MemberCounter)
@@ -630,11 +630,12 @@ Public Class FemApplication
     Private Sub CalculateInitialEquivalentNodeForces(colLoads As ArrayList, colElements As ArrayList, oDesignCode As DesignCode, nCombinationIndex As Integer)
         Dim LoadFactor As Double
         For Each oLoad As clsLoad In colLoads
+            LoadFactor = 0
             Select Case oDesignCode.Code
-                Case JalmeTra.DesignCode.Codes.PermanentAndVariable
+                Case JalmeTra.DesignCode.Codes.Eurocode, JalmeTra.DesignCode.Codes.PermanentAndVariable
                     Dim oLoadCombination As clsLoadCombination = oDesignCode.LoadCombinations(nCombinationIndex)
                     For Each usedFactor As clsLoadCaseFactor In oLoadCombination.LoadCaseFactors
-                        ' Only the PermanentAndVariable code sets a factor here. When several
+                        ' A load whose case is not in the combination keeps factor 0. When several
                         ' entries match, the last one wins.
                         If usedFactor.LoadCaseNr = oLoad.LoadCaseNr Then LoadFactor = usedFactor.Factor
                     Next
@@ -797,8 +798,9 @@ Public Class FemApplication
         'Apply loads
         Dim LoadFactor As Double
         For Each oLoad As clsLoad In colLoads
+            LoadFactor = 0
             Select Case oDesignCode.Code
-                Case JalmeTra.DesignCode.Codes.PermanentAndVariable
+                Case JalmeTra.DesignCode.Codes.Eurocode, JalmeTra.DesignCode.Codes.PermanentAndVariable
                     Dim oLoadCombination As clsLoadCombination = oDesignCode.LoadCombinations(nCombinationIndex)
                     For Each usedFactor As clsLoadCaseFactor In oLoadCombination.LoadCaseFactors
                         If usedFactor.LoadCaseNr = oLoad.LoadCaseNr Then LoadFactor = usedFactor.Factor
@@ -922,13 +924,16 @@ Public Class FemApplication
 
     ''' <summary>
     ''' Numbering spreads outward from the first member through shared nodes, so nodes joined by
-    ''' a member get nearby numbers and the band stays narrow. Only nodes reachable from that
-    ''' member are numbered, so the model is expected to be one connected structure. Elements
-    ''' must not be empty; RunLinearAnalysis checks this first.
+    ''' a member get nearby numbers and the band stays narrow. A separate structure is numbered
+    ''' the same way from its first member. Elements must not be empty; RunLinearAnalysis checks
+    ''' this first.
     ''' </summary>
     Private Sub NumberDOFs(ByRef Elements As ArrayList, ByRef Nodes As ArrayList)
         Dim GlobalDofNumber As Integer = 0
-        Dim ElementP As clsMember = DirectCast(Elements(0), clsMember)
+        ' Each part of the structure not connected to the members numbered so far starts anew
+        ' from its first member.
+        For Each ElementP As clsMember In Elements
+            If ElementP.StartNode.IsNumbered Then Continue For
         SetNodeNumbers(ElementP.StartNode, GlobalDofNumber)
         SetNodeNumbers(ElementP.EndNode, GlobalDofNumber)
         Dim Nodes2Do As New Collection
@@ -937,6 +942,7 @@ Public Class FemApplication
 
         ProcessNodes(Nodes2Do, Elements, GlobalDofNumber)
         Nodes2Do = Nothing
+        Next
 
         GlobalDOFCount = GlobalDofNumber
     End Sub

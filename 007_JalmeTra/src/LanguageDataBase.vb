@@ -24,6 +24,10 @@ Public Class LanguageDataBase
         Timber
         Footing
         StaticsUI
+        Report = StaticsUI
+        Report_english = StaticsUI
+        Report3dONG = Steel
+        TimberreportFI = Timber
     End Enum
 
     Public ReportLanguages() As String = {CStr(984), CStr(985), CStr(986), CStr(988)}

@@ -578,6 +578,7 @@ Public Class clsBeamConcrete
         S
         N
         R
+        CementClassN = N
     End Enum
 End Class
 

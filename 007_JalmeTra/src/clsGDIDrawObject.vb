@@ -359,6 +359,7 @@ Public Class clsGridPoint
     Public Enum PointShapes
         Circle
         Crosshair
+        Cross = Crosshair
     End Enum
 
     ''' <summary>

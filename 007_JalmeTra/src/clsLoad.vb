@@ -9,6 +9,11 @@ Public Class clsLoad
     Public Enum LoadCoordinateSystems
         World
         Member
+        [Global] = World
+        WorldCoordinateSystem = World
+        Local = Member
+        LocalCoordinateSystem = Member
+        MemberCoordinateSystem = Member
     End Enum
 
     ''' <summary>

@@ -26,6 +26,26 @@ Public Class clsLoadCombination
         SLSQuasiPermanent
         ULSEQU
         SLSStability
+        ' Aliases share the value of the type they name; their order is such that ToString (the
+        ' type column of frmCombinations) gives the names above.
+        Acc = 7
+        Fr_CRstressStress = 12
+        SLS_Quasi_Penetent = SLSQuasiPermanent
+        ULSshort = 11
+        SLS_frequent = SLSFrequent
+        Service = ULS
+        FundamentalSeismic = 8
+        SLS_quasipermanent = SLSQuasiPermanent
+        ULS1 = ULS
+        Fr_CRshortTerm = SLSFrequent
+        LimitState = ULS
+        FundementalPermanent = 10
+        SLS_characteristic = SLSCharacteristic
+        Permanent = 9
+        FundementalGeneral = ULS
+        FundamentalAccidental = Acc
+        QPshortTerm = SLSQuasiPermanent
+        Ch_CRshortTerm = SLSCharacteristic
     End Enum
 
 

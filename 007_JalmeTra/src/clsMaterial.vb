@@ -55,6 +55,13 @@ Public Class clsMaterial
         Timber
         Concrete
         ReinforcementSteel
+        Rebar = ReinforcementSteel
+        Reinforcing = ReinforcementSteel
+        clsMaterialRebar = ReinforcementSteel
+        clsMaterialConcrete = Concrete
+        hsc_steel = Steel
+        hsc_timber = Timber
+        Undefined = -1
     End Enum
     Public Enum MaterialSubTypes
         Steel
@@ -74,6 +81,11 @@ Public Class clsMaterial
         MDF
         OSB
         LVL
+        ' Aliases; in this order ToString (timber report) gives the names above.
+        FibreboardMedium = MediumFibreboard
+        FibreboardHard = HardFibreboard
+        SolidTimber = Solid
+        GlulamTimber = GlueLaminated
     End Enum
 
     '****************************************************************************************************

@@ -151,6 +151,8 @@ Public Class clsMember
     Public Enum MemberEnds
         MemberStart = 0
         MemberEnd = 1
+        Start = MemberStart
+        Finish = MemberEnd
     End Enum
 
     Private _oMaterial As clsMaterial = Nothing

@@ -15,6 +15,12 @@ Public Class clsObjectSelection
         View
         ColumnFooting
         Joint
+        Nodes = Node
+        Members = Member
+        Loads = Load
+        Supports = Support
+        TrussJoints = Joint
+        clsNodalLoad = Load
     End Enum
 
     ''' <summary>

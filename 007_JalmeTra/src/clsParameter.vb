@@ -8,6 +8,7 @@ Public Class clsParameter
     '****************************************************************************************************
     Public Name As String
     Public Value As Double
+    Public Description As String
 
     '****************************************************************************************************
     'Constructors

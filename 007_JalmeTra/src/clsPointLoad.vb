@@ -9,6 +9,15 @@ Public Class clsPointLoad
     ''' </summary>
     Private _aComponent(5) As Double
 
+    Public Enum enmNodalLoadComponents
+        Fx = 0
+        Fy = 1
+        Fz = 2
+        Mx = 3
+        My = 4
+        Mz = 5
+    End Enum
+
     Default Public Property Components(ByVal nIndex As Integer) As Double
         Get
             Return Me._aComponent(nIndex)

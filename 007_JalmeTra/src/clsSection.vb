@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports System.Collections.ObjectModel
 Imports ZenneVan
 Imports JigiParser
-Imports JigiFileIO
+Imports BrimevioFileIO
 ''' <summary>
 ''' Holds one cross-section loaded from a section text file. It keeps the named property fields, the
 ''' same values keyed by lowercase name in Parameters, and the outline Shape built from them.
@@ -65,6 +65,9 @@ Public Class clsSection
         Clockwise = 2
         '< if a vertex is being viewed from the reverse side then cull it
         Counterclockwise = 3 '< if a vertex is being viewed from the reverse side then cull it; but consider points to be in clockwise order
+        AlwaysSee = None
+        ShowExterior = Clockwise
+        ShowInterior = Counterclockwise
     End Enum
 
     Private _eFaceNormalDirection As clsSectionExtrusion.FaceNormalDirections = clsSectionExtrusion.FaceNormalDirections.Outside
@@ -114,6 +117,164 @@ Public Class clsSection
         LConcrete
         ITConcrete
         ITSConcrete
+        PIPE = 28
+        Truncated_Pyramid = 29
+        SteelReinforcedConcreteColumn = 30
+        UnsymmetricalI = 31
+        RotatedUnsymmetricalI = 32
+        ConcreteDoubleT = 33
+        CROSS_SECTION_SLAB_X_DIR = 34
+        clsDoubleChannelSectionType = 35
+        clsPerforatedStiffenedTubeSectionType = 36
+        clsDoubleAngleSectionType = 37
+        clsLatticeSectionType = 38
+        clsFilledTubeSectionType = 39
+        clsGirtSectionType = 40
+        I_SECTION_ALVE = 41
+        I_SECTION_ALVE2 = 42
+        T_SECTION_ALVE = 43
+        T_SECTION_ALVE_ENGEL = 44
+        L_PROFIEL_ALVE = 45
+        Tube_rond_ALVE = 46
+        BOX_AVULVES = 47
+        L_section_bent = 48
+        NPR_2932 = 49
+        Bulb = 50
+        CastIron = 51
+        Cross_section = 52
+        User_Defined_Section = 53
+        clsSectionCustomSYmmetrical = 54
+        IPFmultiLB_I = 55
+        Polinomial_I = 56
+        ChannelSection_Reinforced = 57
+        ISection_Reinforced = 58
+        ReversedChannelSection_Reinforced = 59
+        ReversedISection_Reinforced = 60
+        RectangularHSS_Reinforced = 61
+        SquareHSS_Reinforced = 62
+        RSGR = 63
+        Circle = CircularConcrete
+        CIRCULAR = CircularConcrete
+        enZIntRoundTubular = CircularConcrete
+        enZITsect = ITConcrete
+        enZIsect = ITConcrete
+        enZInvIsect = ITSConcrete
+        enZInvLsect = LConcrete
+        enzInvTsect = TConcrete
+        clsIBeamSymSectionType = IHotrolledparallel
+        clsIBeamAsymSectionType = IWelded
+        clsChannelSectionType = UParallelHotRolled
+        clsTSectionType = HotRolledTee
+        clsPipeSectionType = HotRolledTube
+        clsTubeSectionType = RHSHotRolled
+        clsAngleSectionType = HotRolledAngle
+        Box_Welded = BoxWelded
+        Circular_Tube = HotRolledTube
+        Rectangular_Hollow_Section_CF = RHSColdFormed
+        Rectangular_Hollow_Section_HR = RHSHotRolled
+        Square_Hollow_Section_CF = SHSColdFormed
+        Square_Hollow_Section_HR = SHSHotRolled
+        RectangleMember = LumberRaw
+        RectangleSection = LumberDimensioned
+        Timber_Framing = Kerto
+        BETBlock = GluLam
+        h_hot_rolled_section = IHotrolledparallel
+        i_symm_parallelflanges = IHotrolledparallel
+        I_section = IHotrolledparallel
+        H_section = IHotrolledparallel
+        I_section_roll = IHotrolledparallel
+        ISection = IHotrolledparallel
+        I_Section_rolled = IHotrolledparallel
+        IPE_I = IHotrolledparallel
+        HEA_I = IHotrolledparallel
+        HEB_I = IHotrolledparallel
+        HEM_I = IHotrolledparallel
+        HD_I = IHotrolledparallel
+        HP_I = IHotrolledparallel
+        clsSectionIPE = IHotrolledparallel
+        IPE = IHotrolledparallel
+        HE = IHotrolledparallel
+        I_Plastique = IHotrolledparallel
+        H_Plastique = IHotrolledparallel
+        IPN_I = IHotrolledDin
+        INP_I = IHotrolledDin
+        I = IHotrolledDin
+        h_i_welded_section = IWelded
+        I_Welded = IWelded
+        I_Section_welded = IWelded
+        Saldato_I = IWelded
+        HWelded = IWelded
+        tee = HotRolledTee
+        T_section = HotRolledTee
+        TSection = HotRolledTee
+        T_section_roll = HotRolledTee
+        T_SECTION_INVERTED = HotRolledTee
+        l_shape = HotRolledAngle
+        L_section = HotRolledAngle
+        Angle = HotRolledAngle
+        Angle_Section = HotRolledAngle
+        L_PROFIEL = HotRolledAngle
+        L_section_inv = HotRolledAngle
+        LOpen = HotRolledAngle
+        c_profile = UParallelHotRolled
+        u_profile = UParallelHotRolled
+        C_section = UParallelHotRolled
+        CHANNEL = UParallelHotRolled
+        ChannelSection = UParallelHotRolled
+        U_Section = UParallelHotRolled
+        ReversedChannelSection = UParallelHotRolled
+        clsSectionUPE = UParallelHotRolled
+        clsSectionPFC = UParallelHotRolled
+        clsSectionUAP = UParallelHotRolled
+        UPE = UParallelHotRolled
+        UPN_I = UHotRolledDin
+        clsSectionUPN = UHotRolledDin
+        Unp = UHotRolledDin
+        c_profile_welded = CWelded
+        c_profile_cold_formed = UChannelColdFormed
+        rectangular_hss = RHSHotRolled
+        RectangularHSS = RHSHotRolled
+        Rectangular_hollow_section = RHSHotRolled
+        RettangolaTubolare = RHSHotRolled
+        TubularRect = RHSHotRolled
+        RHS = RHSHotRolled
+        RHSCold = RHSColdFormed
+        square_hss = SHSHotRolled
+        SquareHSS = SHSHotRolled
+        Square_hollow_section = SHSHotRolled
+        SHS = SHSHotRolled
+        SHSCold = SHSColdFormed
+        tube_carre_mince = SHSColdFormed
+        box_girder = BoxWelded
+        Box = BoxWelded
+        Fabricated_welded_square_jointed_section = BoxWelded
+        Scatolato = BoxWelded
+        ScatolatoSagomato = BoxWelded
+        circular_hss = HotRolledTube
+        CircularHSS = HotRolledTube
+        circular_hollow_section = HotRolledTube
+        CHS = HotRolledTube
+        tube = HotRolledTube
+        O_section = HotRolledTube
+        Tube_rond = HotRolledTube
+        TubolareCircolare = HotRolledTube
+        TubularRound = HotRolledTube
+        Tubular_section = HotRolledTube
+        Tube_curve = HotRolledTube
+        solid_bar = HotRolledRoundBar
+        round_bar = HotRolledRoundBar
+        Round = HotRolledRoundBar
+        BarraTonda = HotRolledRoundBar
+        solid_rectangle = HotRolledRectangleBar
+        Rectangular_Bar = HotRolledRectangleBar
+        RettangolaBarraPiena = HotRolledRectangleBar
+        Flat = HotRolledRectangleBar
+        Flat_Bar = HotRolledRectangleBar
+        FLAT_SECTION = HotRolledRectangleBar
+        FL_section = HotRolledRectangleBar
+        solid_square = HotRolledRectangleBar
+        Square_Bar = HotRolledRectangleBar
+        Bar = HotRolledRectangleBar
         ' Lumber, Kerto GlueLam '''List of names for material and section shape types and section names
         '''To edit or add more go to frmSectionDatabase.txt
     End Enum
@@ -136,7 +297,7 @@ Public Class clsSection
     ''' <remarks>This is a callable procedure used to read sections from JalmeTra files.
     ''' Used in modjigi.frmDrawingArea.AddObject
     ''' frmSectionDatabase.NewButton_Click </remarks>
-    Public Sub New(ByVal eSType As frmSectionDatabase.MaterialTypes, ByVal szGroup As String, ByVal szSection As String, ByRef szReplacedBy As String)
+    Public Sub New(ByVal eSType As frmSectionDatabase.MaterialTypes, ByVal szGroup As String, ByVal szSection As String, Optional ByRef szReplacedBy As String = "")
         MyBase.New()
         ' Loading happens here in the constructor. szReplacedBy is written only when the requested
         ' section is missing and the default section is used, so a caller can test it to raise a

@@ -158,7 +158,7 @@ Public Class clsShape
         Dim szResourcesPath As String = clsPaths.GetResourcesPath()
 
         ' get an ini file reference to the shape file
-        Dim oShapefile As New BrimevioFileIO.IniFile(szResourcesPath & "Shapes\" & szFileName)
+        Dim oShapefile As New BrimevioFileIO.IniFile(IO.Path.Combine(szResourcesPath, "Shapes", szFileName))
 
 
         ' These offsets are added to every point read below, including arc centres. Offset Y moves

@@ -43,6 +43,9 @@ Partial Public Class clsUIConcreteMember
         S = 0
         N = 1
         R = 2
+        CEMIIBV = S
+        CEMIIIA = N
+        CEMIIICB = R
     End Enum
 
 
@@ -61,6 +64,7 @@ Partial Public Class clsUIConcreteMember
     Public Enum SecondOrderMethods
         NominalStiffness
         NominalCurvature
+        ConstantCurvature = NominalCurvature
     End Enum
 
     Public Enum RebarType
@@ -69,6 +73,14 @@ Partial Public Class clsUIConcreteMember
         SideBar = 2
         CornerBar = 3
         Other = 4
+        ShearRebar = 5
+        TransverseRebar = 6
+        enTop = TopBar
+        enSide = SideBar
+        TopAndBack = TopBar
+        TopAndBackas = BottomBar
+        Back = SideBar
+        SideFlex = CornerBar
     End Enum
 
     'Columns data

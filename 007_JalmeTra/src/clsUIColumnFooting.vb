@@ -20,6 +20,10 @@ Partial Public Class clsUIColumnFooting
         Sand_Fine
         Silt
         Clay
+        GravelCoarse = Gravel_Coarse
+        GravelFine = Gravel_Fine
+        SandCoarse = Sand_Coarse
+        SandFine = Sand_Fine
     End Enum
 
 

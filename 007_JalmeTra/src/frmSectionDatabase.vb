@@ -12,6 +12,7 @@ Public Class frmSectionDatabase
         Steel
         Timber
         Concrete
+        clsSectionConcrete = Concrete
     End Enum
     ''' <summary>
     ''' Language line IDs for the three material names; their order must match MaterialTypes,

@@ -8,11 +8,11 @@ Public Class SteelMember
     Public ReportPath As String
     ''' <summary>
     ''' _sReportFolder is public and bypasses the setter. A value assigned to it directly gets no
-    ''' trailing backslash.
+    ''' trailing separator.
     ''' </summary>
     Public _sReportFolder As String = ""
     ''' <summary>
-    ''' The setter appends a backslash so file names can be concatenated directly. The value must
+    ''' The setter appends a directory separator so file names can be concatenated directly. The value must
     ''' not be Nothing, or EndsWith throws.
     ''' </summary>
     Public Property ReportFolder() As String
@@ -21,7 +21,7 @@ Public Class SteelMember
         End Get
         Set(ByVal value As String)
             _sReportFolder = value
-            If Not _sReportFolder.EndsWith("\") Then _sReportFolder &= "\"
+            If Not _sReportFolder.EndsWith(IO.Path.DirectorySeparatorChar) Then _sReportFolder &= IO.Path.DirectorySeparatorChar
         End Set
     End Property
     Public ReportName As String = ""
@@ -906,8 +906,7 @@ Public Class SteelMember
                 SolveDeformationForInteraction(CrossSection, CombinationNumber)
                 ' SolveDeformationForInteraction must come before CalculateInteraction, which
                 ' reads the DeltaY and DeltaZ it sets. Denmark uses interaction method 2; France
-                ' and the United Kingdom use method 1. Any other annex skips the call, so
-                ' CrossSection.URInteraction keeps its previous value and is still compared below.
+                ' and the United Kingdom use method 1. Any other annex uses method 2.
                 ' The same switch is repeated in the report replay, and the two must match.
                 Select Case Me.DesignCode.NationalAnnex
                     Case JalmeTra.DesignCode.NationalAnnexes.Denmark
@@ -916,6 +915,8 @@ Public Class SteelMember
                         CrossSection.CalculateInteraction(1)
                     Case JalmeTra.DesignCode.NationalAnnexes.UnitedKingdom
                         CrossSection.CalculateInteraction(1)
+                    Case Else
+                        CrossSection.CalculateInteraction(2)
                 End Select
                 If CrossSection.URInteraction >= URInteraction Then
                     URInteraction = CrossSection.URInteraction
@@ -1179,7 +1180,7 @@ Public Class SteelMember
             oCSPlot.Section = Beam.Section
             oCSPlot.Draw()
             ' 2D
-            CrossSection.Report &= "<tr><td height='" & LineHeight & "'>I<sub>y</sub> = " & _Beam.Section.Iy & " m<sup>4</sup><br/> I<sub>z</sub> = " & _Beam.Section.Iz & " m<sup>4</sup><br/>A<sub>x</sub> = " & _Beam.Section.Area & " m<sup>2</sup>  </td><td align='left'><img src='" & CrossSection.PictureID & "CSPlot.png' height='320' alt='csplot'></td></tr>"
+            CrossSection.Report &= "<tr><td height='" & LineHeight & "'>I<sub>y</sub> = " & _Beam.Section.Iy & " m<sup>4</sup><br/> I<sub>z</sub> = " & _Beam.Section.Iz & " m<sup>4</sup><br/>A<sub>x</sub> = " & _Beam.Section.Area & " m<sup>2</sup>  </td><td align='left'><img src='" & CrossSection.PictureID & "csplot.png' height='320' alt='csplot'></td></tr>"
             CrossSection.Report &= "<tr><td height='" & LineHeight & "'></td><td></td></tr>"
             CrossSection.Report &= "</table>"
             '-----------------------------------------------------------------------------------------------------------
@@ -1670,6 +1671,8 @@ Public Class SteelMember
                         CrossSection.CalculateInteraction(1)
                     Case JalmeTra.DesignCode.NationalAnnexes.UnitedKingdom
                         CrossSection.CalculateInteraction(1)
+                    Case Else
+                        CrossSection.CalculateInteraction(2)
                 End Select
             End If
 

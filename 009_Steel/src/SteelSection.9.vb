@@ -33,6 +33,7 @@ Partial Public Class SteelSection
         Dim ChiT As Double
         Dim NbTRK As Double
         Dim NcrMin As Double
+        Dim Phi As Double
 
         ' Compression is negative, so only a compressed member is checked; zero or tension leaves
         ' the ratio at 0 and skips all the buckling steps.

@@ -51,9 +51,7 @@ Partial Public Class SteelSection
 
             Dim LTBkc As Double
 
-            ' kc is set only for these three annexes. For any other annex it keeps its default of
-            ' 0, so LTBalphaBarLTo and URlt come out as 0.
-            If Me.DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Spain Or Me.DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Belgium Or Me.DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Netherlands Then
+            ' kc (EN 1993-1-1 Table 6.6) is set for every annex.
 
 
                 ' MyDist selects the moment-distribution case. The same codes select the C1, C2,
@@ -83,7 +81,6 @@ Partial Public Class SteelSection
                         MsgBox("Moment distribution not supported in steel design.", vbCritical, "Lateral buckling verification")
                 End Select
 
-            End If
 
             ' fy is in MPa. Example: 235 gives 93.9 and 355 gives about 76.4.
             Dim LTBlambda1 As Double = 93.9 * Math.Sqrt(235.0# / Me.Material.Re)
@@ -173,9 +170,9 @@ Partial Public Class SteelSection
             Dim LTBTrLT As Double
 
 
-            ' LTBalphaBarLTzero and LTBTrLT are set only for these three annexes. Any other annex
-            ' leaves both at 0, and both feed LTBPhiLT as well as the report.
-            If Me.DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Belgium Or Me.DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Netherlands Then
+            ' Every annex but Spain takes the recommended values 0.4 and 0.75; both feed LTBPhiLT
+            ' as well as the report.
+            If Not Me.DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Spain Then
                 LTBalphaBarLTzero = 0.4
                 LTBTrLT = 0.75
             End If
@@ -195,9 +192,9 @@ Partial Public Class SteelSection
 
             Dim LTBalphaBar As Double
 
-            ' Belgium and Spain take λLT,0 + 0.1, which gives 0.5, or 0.3 for the Spanish 0.2
-            ' group.
-            If Me.DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Belgium Then
+            ' Every annex but the Netherlands takes λLT,0 + 0.1, which gives 0.5, or 0.3 for the
+            ' Spanish 0.2 group.
+            If Not Me.DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Netherlands Then
                 LTBalphaBar = LTBalphaBarLTzero + 0.1
             End If
             If Me.DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Spain Then
@@ -769,8 +766,7 @@ Partial Public Class SteelSection
             End If
 
             ' Example: λLT = 0.766, α = 0.34, λLT,0 = 0.4 and β = 0.75 give Φ ≈ 0.782 and χ ≈
-            ' 0.836. For annexes other than the three handled above, λLT,0 and β are 0, so Φ =
-            ' 0.5(1 + α·λLT) and χ = 1/(2Φ).
+            ' 0.836.
             Dim LTBPhiLT As Double = 0.5 * (1.0# + LTBalphaLT * (LTBlambdaLT - LTBalphaBarLTzero) _
                                             + LTBTrLT * (LTBlambdaLT ^ 2.0#))
 

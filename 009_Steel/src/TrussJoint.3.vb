@@ -20,7 +20,7 @@ Partial Public Class TrussJoint
 
         Dim Nx, M, MOp, bi, hi, ti, fyi, th_i, th_2, Rmi As Double, RectangularTube As Boolean
         Dim beff, Le, Itripplechord, Ichord, Aweld As Double
-        Dim gammaMW As Double = oDesignCode.SteelGammaMtWO()
+        Dim gammaMW As Double = oDesignCode.SteelGammaMtWO
 
         Dim tausp, tauparallel, sigperpendicular, sigVmedfEd, thei As Double
         Dim UR1, UR2, URElement As Double

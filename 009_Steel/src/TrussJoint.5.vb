@@ -32,7 +32,7 @@ Partial Public Class TrussJoint
             If oDesignCode.LoadCombinations(ii).CombinationType = JalmeTra.clsLoadCombination.CombinationTypes.Service Then
 
                 'Find Joint Forces
-                CalculateJointForces()
+                CalculateJointForces(ii)
 
                 'Check Conditions for Application of Table 7.8
                 CheckTable78()
@@ -447,14 +447,14 @@ Partial Public Class TrussJoint
                 WriteToReport("<br/>")
                 WriteToReport("<h2>" & LDB.GiveLine(363) & " 2 </h2><br/>")
                 CalculateJointForces(URWeld2Combination)
-                CalculateWeld(2, URWeld1Combination)
+                CalculateWeld(2, URWeld2Combination)
             End If
             If Not VerticalUpper Is Nothing Then
                 WriteToReport("<br/>")
                 WriteToReport("<br/>")
                 WriteToReport("<h2>" & LDB.GiveLine(363) & " 3 </h2><br/>")
                 CalculateJointForces(URWeld3Combination)
-                CalculateWeld(3, URWeld1Combination)
+                CalculateWeld(3, URWeld3Combination)
             End If
 
             If Not VerticalLower Is Nothing Then
@@ -462,7 +462,7 @@ Partial Public Class TrussJoint
                 WriteToReport("<br/>")
                 WriteToReport("<h2>" & LDB.GiveLine(363) & " 4 </h2><br/>")
                 CalculateJointForces(URWeld4Combination)
-                CalculateWeld(4, URWeld1Combination)
+                CalculateWeld(4, URWeld4Combination)
             End If
 
             ' The full report, summary plus derivations, overwrites ReportPath. That name is fixed

@@ -4,7 +4,7 @@ Partial Public Class TrussJoint
 
     ''' <summary>
     ''' Members take implicit values X=0 through KT=5, so reordering or inserting one changes any
-    ''' layout stored as an integer.
+    ''' layout stored as an integer. The names after KT are other names the callers use.
     ''' </summary>
     Public enum jointTypes as integer
         X
@@ -13,6 +13,10 @@ Partial Public Class TrussJoint
         K
         N
         KT
+        K_T = KT
+        KJoint = K
+        NJoint = N
+        yJoint = Y
     End Enum
 
     ''' <summary>

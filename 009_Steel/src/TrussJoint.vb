@@ -466,10 +466,10 @@ Partial Public Class TrussJoint
         End Get
         Set(ByVal value As String)
             _sReportFolder = value
-            ' The setter ensures one trailing backslash so file names can be appended
-            ' directly. An empty value becomes "\", and Nothing throws NullReferenceException
+            ' The setter ensures one trailing directory separator so file names can be appended
+            ' directly. An empty value becomes the bare separator, and Nothing throws NullReferenceException
             ' on EndsWith.
-            If _sReportFolder.EndsWith("\") = False Then _sReportFolder &= "\"
+            If _sReportFolder.EndsWith(IO.Path.DirectorySeparatorChar) = False Then _sReportFolder &= IO.Path.DirectorySeparatorChar
         End Set
     End Property
 

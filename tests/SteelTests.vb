@@ -1,0 +1,94 @@
+Imports Xunit
+Imports ZenneVan
+Imports JalmeTra
+
+Public Class SteelTests
+
+    ' Design code with the shipped default annex (General) and one ULS combination.
+    Private Shared Function NewCode() As DesignCode
+        Dim oCode As New DesignCode
+        oCode.LoadCombinations.Add(New clsLoadCombination With {.Name = "ULS 1", .CombinationType = clsLoadCombination.CombinationTypes.ULS})
+        Return oCode
+    End Function
+
+    ' A steel member from the section and material libraries, with local axes as StaticsUI sets them.
+    Private Shared Function NewBeam(sGroup As String, sSection As String, x0 As Double, z0 As Double, x1 As Double, z1 As Double) As clsBeamSteel
+        Dim oModel As New clsModel(New clsVector3D(0.0, 0.0, -1.0, False), New clsVector3D(1.0, 0.0, 0.0, False), New clsVector3D(1.0, 2.0, -1.0, True))
+        Dim oBeam As New clsBeamSteel With {.StartNode = New clsNode(x0, 0, z0), .EndNode = New clsNode(x1, 0, z1), .Name = sSection}
+        oBeam.Section = New clsSection(frmSectionDatabase.MaterialTypes.Steel, sGroup, sSection)
+        oBeam.Material = New clsMaterial(clsMaterial.MaterialTypes.Steel, "S355")
+        Dim oX As New clsVector3D(oBeam.StartPoint, oBeam.EndPoint, True)
+        Dim aBase() As clsVector3D = clsMatrixTools.GetSpaceBase(oX, oModel.GravityVector, oModel.VerticalBarFlangeDirection, 0)
+        oBeam.SpaceBase = {oX, aBase(0), aBase(1)}
+        oBeam.MyDistributionTypes = {1} : oBeam.MzDistributionTypes = {1}
+        Return oBeam
+    End Function
+
+    ' One combination's result: constant axial force N and moment My at 11 points along length L.
+    Private Shared Function NewResult(L As Double, N As Double, My As Double) As clsBeamResults
+        Dim oResult As New clsBeamResults
+        For i As Integer = 0 To 10
+            oResult.ForcePoints.Add(New clsResultVector(L * i / 10, New clsVector3D(N, 0, 0)))
+            oResult.MomentPoints.Add(New clsResultVector(L * i / 10, New clsVector3D(0, My, 0)))
+            oResult.TiltedDeformations.Add(New clsResultVector(L * i / 10, New clsVector3D()))
+            oResult.GlobalDeformations.Add(New clsResultVector(L * i / 10, New clsVector3D()))
+        Next
+        Return oResult
+    End Function
+
+    Private Shared Function Design(N As Double, My As Double) As Steel.SteelMember
+        Dim oBeam As clsBeamSteel = NewBeam("IPE", "IPE 300", 0, 0, 6, 0)
+        oBeam.BucklingLenghtY = 1 : oBeam.BucklingLenghtz = 1
+        oBeam.LTBucklingTypeUpper = 1 : oBeam.LTBucklingTypeLower = 1
+        oBeam.Results.Add(NewResult(6, N, My))
+        Dim oMember As New Steel.SteelMember(oBeam, NewCode(), IO.Path.GetTempPath) With {.LDB = New LanguageDataBase(LanguageDataBase.Report.Steel)}
+        oMember.Design(False)
+        Return oMember
+    End Function
+
+    <Fact>
+    Public Sub IpeBeamBendingRatioIsPlasticMomentAndSlenderSpanGetsLtbRatioWithRecommendedImperfection()
+        ' IPE 300, S355, 6 m, uniform My = 100 kNm, gamma_M0 = gamma_M1 = 1.0.
+        Dim oMember As Steel.SteelMember = Design(0, 100000.0)
+        Assert.Equal(100000.0 / (0.000628367 * 355000000.0 / 1.0), oMember.MaxURYValue, 3)
+        ' Hand calculation (EN 1993-1-1 6.3.2.2/6.3.2.3, curve b, lambda_LT,0 = 0.4, beta = 0.75):
+        ' M_cr = 89.9 kNm, lambda_LT = 1.576, chi_LT = 0.396, so M_Ed / M_b,Rd = 1.131.
+        Assert.Equal(1.131, oMember.URLateralTorsionalBuckling, 2)
+    End Sub
+
+    <Fact>
+    Public Sub CompressedBentMemberGetsInteractionRatioAboveItsBucklingRatios()
+        Dim oMember As Steel.SteelMember = Design(-300000.0, 50000.0)
+        Assert.True(oMember.URInteraction > Math.Max(oMember.URBucklingY, oMember.URBucklingZ), oMember.URInteraction.ToString)
+        Assert.True(oMember.URInteraction < 10, oMember.URInteraction.ToString)
+    End Sub
+
+    <Fact>
+    Public Sub RhsKJointGetsFailureModeRatiosAndReport()
+        ' Chord along x with the joint at x = 2; one brace in compression, one in tension, both at 45 degrees.
+        Dim oChord As clsBeamSteel = NewBeam("Ruukki Rectangular Hollow Sections", "RHS 150x100x5", 0, 0, 4, 0)
+        Dim oDiagonal1 As clsBeamSteel = NewBeam("Ruukki Rectangular Hollow Sections", "RHS 100x50x4", 2, 0, 1.5, 0.5)
+        Dim oDiagonal2 As clsBeamSteel = NewBeam("Ruukki Rectangular Hollow Sections", "RHS 100x50x4", 2, 0, 2.5, 0.5)
+        oChord.Results.Add(NewResult(4, -200000.0, 0))
+        oDiagonal1.Results.Add(NewResult(0.7071, -100000.0, 0))
+        oDiagonal2.Results.Add(NewResult(0.7071, 100000.0, 0))
+        Dim sFolder As String = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString)
+        Dim oJoint As New Steel.TrussJoint With {.oDesignCode = NewCode(), .Chord = oChord, .Diagonal1 = oDiagonal1, .Diagonal2 = oDiagonal2,
+            .JointNode = oDiagonal1.StartNode, .g = 20, .a = 5, .Name = "J1", .ReportFolder = sFolder}
+        oJoint.LDB = New LanguageDataBase(LanguageDataBase.Report.Steel)
+        oJoint.Calculate(True)
+
+        Assert.Equal(Steel.TrussJoint.jointTypes.K, oJoint.JointType)
+        ' Chord face failure, EN 1993-1-8 Table 7.12: gamma = b0 / 2t0 = 10, beta = 0.3 / 0.4, k_n = 1,
+        ' N_1,Rd = 8.9 * sqrt(10) * 355 MPa * (5 mm)^2 / sin 45 * 0.75 = 264.9 kN against 100 kN.
+        Assert.Equal(100000.0 / 264934.0, oJoint.URFacefailure, 3)
+        For Each nRatio As Double In {oJoint.URFacefailure, oJoint.URBraceFailure, oJoint.URChordShear, oJoint.URWeld}
+            Assert.InRange(nRatio, 0.01, oJoint.UR)
+        Next
+        Assert.Equal(oJoint.UR, Math.Max(oJoint.URElement1, Math.Max(oJoint.URElement2, oJoint.URWeld)), 9)
+        Assert.Equal(sFolder, IO.Path.GetDirectoryName(oJoint.ReportPath))
+        Assert.Contains("<h1>", IO.File.ReadAllText(oJoint.ReportPath))
+        Assert.True(IO.File.Exists(oJoint.SimpleReportPath))
+    End Sub
+
+End Class
