@@ -131,7 +131,7 @@ Public Class JalmeTraTests
         Assert.Equal({True, True}, oCode.LoadsInUse.Take(2).ToArray())
         Assert.DoesNotContain(True, oCode.LoadsInUse.Skip(2))
         ' type names as frmCombinations shows them (ToString of an enum with aliases)
-        Dim aExpected As Object(,) = {{"ULS", 1.485, 0.0}, {"ULS", 1.265, 1.65}, {"ULS", 0.9, 1.65}, {"SLSCharacteristic", 1.0, 1.0}, {"SLSFrequent", 1.0, 0.5}, {"SLSQuasiPermanent", 1.0, 0.3}}
+        Dim aExpected As Object(,) = {{"ULS", 1.485, 0.0}, {"ULS", 1.265, 1.65}, {"ULS", 0.9, 1.65}, {"SLSCharacteristic", 1.0, 1.0}, {"SLSFrequent", 1.0, 0.5}, {"SLSQuasiPermanent", 1.0, 0.3}, {"Characteristic", 1.0, 0.0}, {"Characteristic", 0.0, 1.0}}
         Assert.Equal(aExpected.GetLength(0), oCode.LoadCombinations.Count)
         For i As Integer = 0 To aExpected.GetLength(0) - 1
             Dim oComb = oCode.LoadCombinations(i)
@@ -143,7 +143,7 @@ Public Class JalmeTraTests
             Assert.Equal(oCode.LoadCases(1).Nr, oComb.LoadCaseFactors(1).LoadCaseNr)
             Assert.All(oComb.LoadCaseFactors.Skip(2), Sub(x) Assert.Equal(0.0, x.Factor))
         Next
-        Assert.Equal(2, oCode.LoadCombinations(1).LeadingCaseNr)
+        Assert.Equal({0, 2, 2, 2, 2, 0, 1, 2}, oCode.LoadCombinations.Select(Function(c) c.LeadingCaseNr).ToArray())
         Assert.Equal("Finland", oCode.NationalAnnex.ToString)
     End Sub
 

@@ -160,6 +160,7 @@ Partial Public Class View3D
         Stopped = 0
         Started = 1
         Paused = 2
+        ObjectSelect = Started
     End Enum
 
     ''' <summary>
@@ -465,6 +466,7 @@ Partial Public Class View3D
         Wireframe
         FlatShading
         Transparent
+        RenderFill = FlatShading
     End Enum
 
     Private _eShademode As eShademodes = eShademodes.Wireframe
@@ -569,8 +571,8 @@ Partial Public Class View3D
             End Select
         Next
         ' Leaves spare slots beyond the model objects for the rubber-band point and the snap
-        ' grid points that DrawGraphics places ahead of them.
-        ReDim aDispObjects(UBound(aObjects) + 2503)
+        ' grid points (61 x 61 at most) that DrawGraphics places ahead of them.
+        ReDim aDispObjects(UBound(aObjects) + 3722)
     End Sub
 
     Public Sub UpdateLanguage()
@@ -699,6 +701,11 @@ Partial Public Class View3D
         Support = 64
         NodalForce = 128
         ContinuousLoad = 256
+        ' Names the add dialogs use. PointSnap picks a support, whose id the footing needs.
+        SingleNode = Node
+        ObjectSnapModes_ExistingNodes = Node
+        Beam = Member
+        PointSnap = Support
     End Enum
 
     ''' <summary>

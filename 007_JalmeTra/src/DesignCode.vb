@@ -363,8 +363,9 @@ Partial Public Class DesignCode
     ''' General 6.10 KFI·(1.35·G + 1.5·Q1 + 1.5·psi0·Qi). Each 6.10b/6.10 combination with a
     ''' leading case is repeated with the permanent load favourable (Finland 0.9, else 1.0).
     ''' SLS: characteristic G + Q1 + psi0·Qi, frequent G + psi1·Q1 + psi2·Qi, quasi-permanent
-    ''' G + psi2·Qi. Each combination holds one factor per LoadCases entry, in that order; Nr
-    ''' runs 1, 2, 3... in list order.
+    ''' G + psi2·Qi. Last, one Characteristic combination per case in use: that case alone, factor
+    ''' 1, leading. Each combination holds one factor per LoadCases entry, in that order; Nr runs
+    ''' 1, 2, 3... in list order.
     ''' </summary>
     Public Sub RefreshLoadCombinations()
         ReDim LoadsInUse(LoadCases.Count - 1)
@@ -444,6 +445,13 @@ Partial Public Class DesignCode
         For Each oWindCase In oWindAlternatives
             AddLoadCombination(clsLoadCombination.CombinationTypes.SLSQuasiPermanent, "SLS", Nothing, oWindCase, 1, 0, 1)
         Next
+        ' Characteristic: each case in use alone with factor 1 and leading, for the deflection
+        ' checks that combine the cases themselves (timber u_inst / u_fin).
+        For i As Integer = 0 To LoadCases.Count - 1
+            If LoadsInUse(i) Then
+                AddLoadCombination(clsLoadCombination.CombinationTypes.Characteristic, "Characteristic", LoadCases(i), Nothing, 0, 1, 0)
+            End If
+        Next
     End Sub
 
     Private Function IsWindCase(ByVal oLoadCase As clsLoadCase) As Boolean
@@ -462,9 +470,9 @@ Partial Public Class DesignCode
 
     ''' <summary>
     ''' Adds one combination. The leading case gets dLeadingFactor (times psi1 in a frequent
-    ''' combination), the other variable cases in use and the one wind case dAccompanyingFactor
-    ''' times psi0 (ULS, characteristic) or psi2 (frequent, quasi-permanent); the dead load gets
-    ''' dPermanentFactor; cases not in use get 0.
+    ''' combination), the dead load dPermanentFactor, the other variable cases in use and the one
+    ''' wind case dAccompanyingFactor times psi0 (ULS, characteristic) or psi2 (frequent,
+    ''' quasi-permanent); cases not in use get 0.
     ''' </summary>
     Private Sub AddLoadCombination(ByVal eType As clsLoadCombination.CombinationTypes, ByVal sName As String, ByVal oLeading As clsLoadCase, ByVal oWindCase As clsLoadCase,
                                    ByVal dPermanentFactor As Double, ByVal dLeadingFactor As Double, ByVal dAccompanyingFactor As Double)
@@ -495,11 +503,11 @@ Partial Public Class DesignCode
             oFactor.LoadCaseNr = oLoadCase.Nr
             oFactor.Factor = 0
             If LoadsInUse(i) Then
-                If oLoadCase.Type = clsLoadCase.Casetype.Dead Then
-                    oFactor.Factor = dPermanentFactor
-                ElseIf oLoadCase Is oLeading Then
+                If oLoadCase Is oLeading Then
                     oFactor.Factor = dLeadingFactor
                     If eType = clsLoadCombination.CombinationTypes.SLSFrequent Then oFactor.Factor *= oLoadCase.Psi1
+                ElseIf oLoadCase.Type = clsLoadCase.Casetype.Dead Then
+                    oFactor.Factor = dPermanentFactor
                 ElseIf Not IsWindCase(oLoadCase) Or oLoadCase Is oWindCase Then
                     Select Case eType
                         Case clsLoadCombination.CombinationTypes.SLSFrequent, clsLoadCombination.CombinationTypes.SLSQuasiPermanent
