@@ -196,7 +196,7 @@ Public Class ReportDiagram
 
         'MAXIMO Y MINIMO de X e Y
         For Each XV In XValues  'ATENCION  OJO
-            If Not (XV Is Nothing) Then
+            If Not (XV Is Nothing) AndAlso XV.Count > 0 Then
                 ' Extremes are seeded from the first value of the first non-Nothing series, so
                 ' they come from the data and not from 0. NaN values never win a comparison and
                 ' are ignored by the scan, unless the seed itself is NaN.
@@ -207,7 +207,7 @@ Public Class ReportDiagram
         Next
 
         For Each YV In YValues
-            If Not (YV Is Nothing) Then
+            If Not (YV Is Nothing) AndAlso YV.Count > 0 Then
                 YV0 = YV(0) * YValuesFactor
                 YV_min = YV(0) * YValuesFactor
                 Exit For

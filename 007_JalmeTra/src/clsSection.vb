@@ -244,7 +244,7 @@ Public Class clsSection
         Square_hollow_section = SHSHotRolled
         SHS = SHSHotRolled
         SHSCold = SHSColdFormed
-        tube_carre_mince = SHSColdFormed
+        tube_carre_mince = ColdFormedTube
         box_girder = BoxWelded
         Box = BoxWelded
         Fabricated_welded_square_jointed_section = BoxWelded

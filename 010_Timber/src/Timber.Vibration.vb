@@ -16,7 +16,6 @@ Partial Public Class TimberMember
         'Beam properties
         '===============
         Dim Ib As Double
-        Beam.DoubleBeams = False
         If Beam.DoubleBeams = True Then
             Ib = 2 * Beam.Section.w * Beam.Section.h ^ 3 / 12
         Else
@@ -115,7 +114,7 @@ Partial Public Class TimberMember
             ' being read on elements that are not loads. Only load cases 1 to 10 are taken, and
             ' each case's Psi2 comes from DesignCode.LoadCases.
             If TypeOf simple_object Is JalmeTra.clsLoad AndAlso (simple_object.LoadCaseNr >= 1 And simple_object.LoadCaseNr <= 10) Then
-                PsiFI = DesignCode.LoadCases(simple_object.LoadCaseNr).Psi2
+                PsiFI = DesignCode.LoadCases(simple_object.LoadCaseNr - 1).Psi2
 
                 'Calculate CL for all trapezoidal loads defined on the beam
                 If TypeOf simple_object Is JalmeTra.clsContinuousTrapezoidalLoad Then
@@ -249,7 +248,7 @@ Partial Public Class TimberMember
             ' two EI values.
             EI2 = Eslab * (Iss + Kg * Aws * [aS] ^ 2) + Eb * (Ib + Kg * Ac * as2 ^ 2)
         Else
-            If Beam.FloorMaterial.Eb > 0 Then
+            If Beam.Material.Eb > 0 Then
                 Eb = Beam.Material.Eb
             Else
                 Eb = Beam.Material.E

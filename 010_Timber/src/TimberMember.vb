@@ -56,7 +56,7 @@ Partial Public Class TimberMember
     Public DeformationLimitY As Double
 
     ''' <summary>
-    ''' This field is public, so writing to it directly skips the trailing backslash that
+    ''' This field is public, so writing to it directly skips the trailing separator that
     ''' ReportFolder adds.
     ''' </summary>
     Public _sReportFolder As String = ""
@@ -73,10 +73,10 @@ Partial Public Class TimberMember
         End Get
         Set(ByVal value As String)
             _sReportFolder = value
-            ' Makes sure the folder ends with a backslash so a file name can be appended directly,
-            ' e.g. "C:\Reports" becomes "C:\Reports\". An empty string becomes "\", and Nothing
-            ' throws on EndsWith.
-            If Not _sReportFolder.EndsWith("\") Then _sReportFolder += "\"
+            ' Makes sure the folder ends with a directory separator so a file name can be appended
+            ' directly, e.g. "C:\Reports" becomes "C:\Reports\". An empty string becomes the bare
+            ' separator, and Nothing throws on EndsWith.
+            If Not _sReportFolder.EndsWith(IO.Path.DirectorySeparatorChar) Then _sReportFolder += IO.Path.DirectorySeparatorChar
         End Set
     End Property
 

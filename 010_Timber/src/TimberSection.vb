@@ -344,11 +344,10 @@ Public Class TimberSection
         kmod = Givekmod()
         PrintReport = PrintR
 
-        ' Despite its name, sigmacm90k holds the design strength in Pa for the BBK04 annexes:
-        ' characteristic × 1e6 × kmod / gammaM.
+        ' Despite its name, sigmacm90k holds the design strength in Pa for every annex but
+        ' NA_BE_GB: characteristic × 1e6 × kmod / gammaM.
         If VerticalCompression = True Then
-            If DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.BBK04_AK1 Or _
-            DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.BBK04_AK0 Then
+            If Not DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NA_BE_GB Then
                 sigmacm90k = Material.ftcE * 1000 * 1000 * kmod / gammaM
             ElseIf DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NA_BE_GB Then
                 ' move and moveGamma are both 1, so for NA_BE_GB the characteristic strength is
@@ -357,8 +356,7 @@ Public Class TimberSection
                 sigmacm90k = Material.ftcE * 1000 * 1000 * move / moveGamma
             End If
         ElseIf VerticalCompression = False Then
-            If DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.BBK04_AK1 Or _
-             DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.BBK04_AK0 Then
+            If Not DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NA_BE_GB Then
                 sigmacm90k = Material.ftcF * 1000 * 1000 * kmod / gammaM
             ElseIf DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NA_BE_GB Then
                 sigmacm90k = Material.ftcE * 1000 * 1000 * move / moveGamma
@@ -402,8 +400,7 @@ Public Class TimberSection
             WriteToReport("<tr><td height='" & LineHeight & "'>l<sub>c,90,ef</sub> = " & String.Format("{0:0}", LeffSum * 1000) & " mm" & "<td align='right'>EN 1995-1-1 / 6.1.5</td></tr>")
             WriteToReport("<tr><td height='" & LineHeight & "'>k<sub>c,90</sub> = " & String.Format("{0:0.00}", kcm90) & " <td align='right'>EN 1995-1-1 6.5.1 (4)</td></tr>")
 
-            If DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.BBK04_AK1 Or _
-               DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.BBK04_AK0 Then
+            If Not DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NA_BE_GB Then
                 WriteToReport("<tr><td height='" & LineHeight & "'>&gamma;<sub>M</sub> = " & String.Format("{0:0.00}", gammaM) & " <td align='right'>" + LDB.GiveLine(386) + "</td></tr>")
                 WriteToReport("<tr><td height='" & LineHeight & "'>k<sub>mod</sub> = " & String.Format("{0:0.00}", kmod) & " <td align='right'>" + LDB.GiveLine(387) + "</td></tr>")
             ElseIf DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NA_BE_GB Then
