@@ -1,0 +1,41 @@
+Imports Xunit
+Imports JalmeTra
+
+Public Class LanguageTests
+
+    Private Shared Function HighestLine(oLanguage As LanguageDataBase) As Integer
+        Dim n As Integer = 0
+        While Not String.IsNullOrEmpty(oLanguage.GiveLine(n + 1))
+            n += 1
+        End While
+        Return n
+    End Function
+
+    ' Each translated file loads through LanguageDataBase up to the same highest line as its English file.
+    <Theory>
+    <InlineData(LanguageDataBase.LanguageSelectionUI.Finnish)>
+    <InlineData(LanguageDataBase.LanguageSelectionUI.Swedish)>
+    Public Sub UILanguageFileRunsAsFarAsEnglish(eLanguage As LanguageDataBase.LanguageSelectionUI)
+        Dim oEnglish As New LanguageDataBase(LanguageDataBase.Report.StaticsUI)
+        Dim oOther As New LanguageDataBase()
+        oOther.LanguageUI = eLanguage
+        oOther.InitializeArray()
+        Assert.Equal(HighestLine(oEnglish), HighestLine(oOther))
+        Assert.NotEqual(oEnglish.GiveLine(939), oOther.GiveLine(939))
+    End Sub
+
+    <Theory>
+    <InlineData(LanguageDataBase.LanguageSelectionReport.Estonian)>
+    <InlineData(LanguageDataBase.LanguageSelectionReport.Finnish)>
+    <InlineData(LanguageDataBase.LanguageSelectionReport.Swedish)>
+    Public Sub ReportLanguageFilesRunAsFarAsEnglish(eLanguage As LanguageDataBase.LanguageSelectionReport)
+        For Each eType As LanguageDataBase.Report In {LanguageDataBase.Report.Statics, LanguageDataBase.Report.Summary, LanguageDataBase.Report.Steel, LanguageDataBase.Report.Timber, LanguageDataBase.Report.Concrete, LanguageDataBase.Report.Footing}
+            Dim oEnglish As New LanguageDataBase(eType)
+            Dim oOther As New LanguageDataBase()
+            oOther.ReportLanguage = eLanguage
+            oOther.ReportType = eType
+            Assert.True(HighestLine(oOther) > 0, eType.ToString())
+            Assert.Equal(HighestLine(oEnglish), HighestLine(oOther))
+        Next
+    End Sub
+End Class
