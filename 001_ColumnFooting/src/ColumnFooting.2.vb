@@ -15,9 +15,9 @@ Partial Public Class ColumnFooting
     ''' </summary>
     Public Sub Design(ByVal InputPrintReport As Boolean)
         ' Report file and image paths are built by plain concatenation of ReportFolder and a file
-        ' name. The folder must therefore end with a backslash.
-        If Me.ReportFolder.EndsWith("\") = False Then
-            Me.ReportFolder = Me.ReportFolder + "\"
+        ' name. The folder must therefore end with a directory separator.
+        If Me.ReportFolder.EndsWith(IO.Path.DirectorySeparatorChar) = False Then
+            Me.ReportFolder = Me.ReportFolder + IO.Path.DirectorySeparatorChar
         End If
         Me.PrintReport = InputPrintReport
         Me.GenerateConcreteSections()
@@ -715,15 +715,13 @@ Partial Public Class ColumnFooting
                     nza = nza + 1.0
                     d1j = d1j + (Me.CrossSectionPier.Rebars.MainRebarDiameters(j) * 1000)
                 End If
-                ' Side bars are split by the sign of MainRebarZ, which is read from CrossSection,
-                ' not from CrossSectionPier. CrossSection must hold the pier bars in the same
-                ' order at this point. d2s and d2js keep the diameter of the last matching bar,
-                ' not an average.
-                If Me.CrossSectionPier.Rebars.MainRebarTypes(j) = clsUIConcreteMember.RebarType.SideFlex And Me.CrossSection.Rebars.MainRebarZ(j) >= 0.0 Then
+                ' Side bars are split by the sign of MainRebarZ. d2s and d2js keep the diameter of
+                ' the last matching bar, not an average.
+                If Me.CrossSectionPier.Rebars.MainRebarTypes(j) = clsUIConcreteMember.RebarType.SideFlex And Me.CrossSectionPier.Rebars.MainRebarZ(j) >= 0.0 Then
                     nzas = nzas + 1.0
                     d2s = (Me.CrossSectionPier.Rebars.MainRebarDiameters(j) * 1000)
                 End If
-                If Me.CrossSectionPier.Rebars.MainRebarTypes(j) = clsUIConcreteMember.RebarType.SideFlex And Me.CrossSection.Rebars.MainRebarZ(j) < 0.0 Then
+                If Me.CrossSectionPier.Rebars.MainRebarTypes(j) = clsUIConcreteMember.RebarType.SideFlex And Me.CrossSectionPier.Rebars.MainRebarZ(j) < 0.0 Then
                     nzais = nzais + 1.0
                     d2js = (Me.CrossSectionPier.Rebars.MainRebarDiameters(j) * 1000)
                 End If
@@ -1771,7 +1769,7 @@ Partial Public Class ColumnFooting
 
                 Else
                     Dim ft1 As Double() = Me.Footing.Support.Reactions(Me.MomentYStabilityCombination)
-                    Me.CalculateStability(ft1(0), ft1(1), ft1(2), ft1(3), ft1(4), ft1(5), Me.MomentXStabilityCombination)
+                    Me.CalculateStability(ft1(0), ft1(1), ft1(2), ft1(3), ft1(4), ft1(5), Me.MomentYStabilityCombination)
 
                 End If
 
@@ -1804,7 +1802,7 @@ Partial Public Class ColumnFooting
                 If Me.MaxURYSlabValue > 0.1 Then
                     Me.SetCrossSectionForces(0, 1, Me.MaxURYSlabCombination, Me.MaxURYSlabPoint)
                     Me.SetCrossSectionGeometryParameters(0, 1, Me.MaxURYSlabPoint)
-                    pos = ResultsSlabY(1).MomentPoints(Me.MaxURYSlabPoint).Position
+                    pos = ResultsSlabY(Me.MaxURYSlabCombination).MomentPoints(Me.MaxURYSlabPoint).Position
                     Me.WriteToReport("<br/><br/><h2>" & Me.LDB.GiveLine(45) & " (y = " & String.Format("{0:0}", pos * 1000) & " mm)</h2><br/>")
                     Me.CrossSection.Report = ""
                     Me.CrossSection.PictureID = Me.PictureID & "Y"
@@ -1827,7 +1825,7 @@ Partial Public Class ColumnFooting
                 If Me.MaxURshearYSlabValue > 0.1 Then
                     Me.SetCrossSectionForces(0, 1, Me.MaxURshearYSlabCombination, Me.MaxURshearYSlabPoint)
                     Me.SetCrossSectionGeometryParameters(0, 1, Me.MaxURshearYSlabPoint)
-                    pos = ResultsSlabX(1).MomentPoints(Me.MaxURshearYSlabPoint).Position
+                    pos = ResultsSlabY(Me.MaxURshearYSlabCombination).MomentPoints(Me.MaxURshearYSlabPoint).Position
                     Me.WriteToReport("<br/><br/><h2>" & Me.LDB.GiveLine(61) & " (y = " & String.Format("{0:0}", pos * 1000) & " mm)</h2><br/>")
 
                     Me.CrossSection.CalculateShearWithoutShearReinforcement(1)
@@ -1899,7 +1897,7 @@ Partial Public Class ColumnFooting
 
                 For i = 0 To Me.ResultsSlabY(Me.MaxURCrackingSlabYCombination).MomentPoints.Count - 1
                     distancescyr.Add(WMaxAllXr)
-                    distancesyr.Add(Me.ResultsSlabX(Me.MaxURCrackingSlabYCombination).MomentPoints(i).Position)
+                    distancesyr.Add(Me.ResultsSlabY(Me.MaxURCrackingSlabYCombination).MomentPoints(i).Position)
                 Next
 
                 For i = 0 To Me.ResultsPier(Me.MaxURCrackingPierXCombination).MomentPoints.Count - 1

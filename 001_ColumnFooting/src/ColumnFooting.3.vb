@@ -27,11 +27,11 @@ Partial Public Class ColumnFooting
         Dim Results As New List(Of clsVector3D)
 
         Forces.i = -oForces.i * Math.Cos(Footing.Rotation) - oForces.j * Math.Sin(Footing.Rotation)
-        Forces.j = -oForces.i * Math.Sin(Footing.Rotation) - oForces.j * Math.Cos(Footing.Rotation)
+        Forces.j = oForces.i * Math.Sin(Footing.Rotation) - oForces.j * Math.Cos(Footing.Rotation)
         Forces.k = -oForces.k
 
         Moments.i = -oMoments.i * Math.Cos(Footing.Rotation) - oMoments.j * Math.Sin(Footing.Rotation)
-        Moments.j = -oMoments.i * Math.Sin(Footing.Rotation) - oMoments.j * Math.Cos(Footing.Rotation)
+        Moments.j = oMoments.i * Math.Sin(Footing.Rotation) - oMoments.j * Math.Cos(Footing.Rotation)
         Moments.k = -oMoments.k
 
         Results.Add(Forces)
@@ -84,9 +84,11 @@ Partial Public Class ColumnFooting
         ConcFooting = oGamma1 * 9.81 * Footing.Width * Footing.Lenght * Footing.Thickness
         ConcPier = oGamma1 * 9.81 * Footing.PierWidth * Footing.PierLenght * Footing.Height
         GroundForce = Footing.GroundLoading * 1000.0 * (Footing.Lenght * Footing.Width - Footing.PierLenght * Footing.PierWidth)        'Input value in kN/m2 but program in N/m2
-        ' All three annexes give the same factors. GammaG keeps its previous value when the
-        ' annex or combination type matches none of these cases.
-        If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Danish Then
+        ' All three blocks give the same factors; the first serves Danish and every annex without
+        ' a block of its own. Combination types not named below (SLS, characteristic) take the
+        ' self-weight unfactored.
+        GammaG = 1.0
+        If DesignCode.NationalAnnex <> DesignCode.NationalAnnexes.Swedish And DesignCode.NationalAnnex <> DesignCode.NationalAnnexes.German Then
             'Determine GammaG factor according to load combination
             If DesignCode.LoadCombinations(CombinationNumber).CombinationType = JalmeTra.clsLoadCombination.CombinationTypes.FundementalGeneral Then
                 GammaG = 1.35

@@ -27,13 +27,13 @@ Partial Public Class ColumnFooting
         FootingView.BackColor = Color.White
 
         'Footing
-        Dim FenceFooting As clsRectangle = FootingView.AddRectangle(New clsPoint2D(0, 0), New clsPoint2D(Footing.Lenght * 1000, Footing.Width * 1000))
+        Dim FenceFooting As LanlaRa.clsRectangle = FootingView.AddRectangle(New clsPoint2D(0, 0), New clsPoint2D(Footing.Lenght * 1000, Footing.Width * 1000))
         FenceFooting.Color = Color.Black
         FenceFooting.LineWidth = ObjectLineWidth * 1.5
         FenceFooting.ScaleWidth = False
 
         'Footing Pier
-        Dim PierFooting As clsRectangle = FootingView.AddRectangle(New clsPoint2D(Footing.Lenght * 1000 * 0.5 - Footing.PierLenght * 1000 * 0.5 + Footing.X * 1000, Footing.Width * 1000 * 0.5 - Footing.PierWidth * 1000 * 0.5 + Footing.Y * 1000), New clsPoint2D(Footing.Lenght * 1000 * 0.5 + Footing.PierLenght * 1000 * 0.5 + Footing.X * 1000, Footing.Width * 1000 * 0.5 + Footing.PierWidth * 1000 * 0.5 + Footing.Y * 1000))
+        Dim PierFooting As LanlaRa.clsRectangle = FootingView.AddRectangle(New clsPoint2D(Footing.Lenght * 1000 * 0.5 - Footing.PierLenght * 1000 * 0.5 + Footing.X * 1000, Footing.Width * 1000 * 0.5 - Footing.PierWidth * 1000 * 0.5 + Footing.Y * 1000), New clsPoint2D(Footing.Lenght * 1000 * 0.5 + Footing.PierLenght * 1000 * 0.5 + Footing.X * 1000, Footing.Width * 1000 * 0.5 + Footing.PierWidth * 1000 * 0.5 + Footing.Y * 1000))
         ' The pier is centred on the footing centre shifted by Footing.X and Footing.Y. Lenght 3.0
         ' m, PierLenght 0.6 m and X 0.2 m place it from 1400 to 2000 mm.
         PierFooting.Color = Color.Black

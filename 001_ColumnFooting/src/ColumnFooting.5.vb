@@ -59,12 +59,11 @@ Partial Public Class ColumnFooting
         GPier = RoS * 9.81 * Footing.PierWidth * Footing.PierLenght * Footing.Height
         GGround = Footing.GroundLoading * 1000 * (Footing.Lenght * Footing.Width - Footing.PierLenght * Footing.PierWidth)
 
-        ' Only these two annexes set GammaG, both to 0.9; any other annex leaves GammaG at the
-        ' value it already had.
+        ' Every annex takes 0.9 for the favourable weights.
         Select Case DesignCode.NationalAnnex
             Case JalmeTra.DesignCode.NationalAnnexes.Romania
                 GammaG = 0.9
-            Case JalmeTra.DesignCode.NationalAnnexes.Recommended
+            Case Else
                 GammaG = 0.9
         End Select
 

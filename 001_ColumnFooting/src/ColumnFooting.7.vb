@@ -11,7 +11,7 @@ Partial Public Class ColumnFooting
 
     Private Sub CalculatePunching(ByVal ForceX As Double, ByVal ForceY As Double, ByVal ForceZ As Double, ByVal MomentX As Double, ByVal MomentY As Double, ByVal MomentZ As Double, ByVal CombinationNumber As Integer)
 
-        Dim LoadFactor As Double
+        Dim LoadFactor As Double = 1.35
 
         Dim ExcentricityX As Double
         Dim ExcentricityY As Double
@@ -48,10 +48,9 @@ Partial Public Class ColumnFooting
         If Me.DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Deutsch Then LoadFactor = 1.35
         If Me.DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Ellinika Then LoadFactor = 1.35
 
-        ' LoadFactor stays 0 unless the annex is Deutsch or Ellinika, so only then is the pier
-        ' weight deducted. Example: 0.5 × 0.5 × 1.0 × 25 × 1.35 = 8.44 is removed from
-        ' ForceZLocal.
-        Slab.ColumnForceZ = ForceZLocal - Footing.PierWidth * Footing.PierLenght * Footing.Height * Footing.Material.Rho * LoadFactor
+        ' Every annex takes 1.35 on the pier weight (Rho in kg/m3). Example: 0.5 × 0.5 × 1.0 ×
+        ' 2500 × 9.81 × 1.35 = 8277 N is removed from ForceZLocal.
+        Slab.ColumnForceZ = ForceZLocal - Footing.PierWidth * Footing.PierLenght * Footing.Height * Footing.Material.Rho * 9.81 * LoadFactor
         ' A horizontal force acting over Footing.Height adds to the moment; the signs differ
         ' between the X and Y axes.
         Slab.ColumnMomentY = MomentYLocal + ForceXLocal * Footing.Height

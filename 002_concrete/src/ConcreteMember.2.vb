@@ -4,15 +4,6 @@ Imports JigiFileIO
 Imports ZenneVan
 Partial Public Class ConcreteMember
 
-    Public Property Beam() As JalmeTra.clsBeamConcrete
-        Get
-            Return _Beam
-        End Get
-        Set(ByVal value As JalmeTra.clsBeamConcrete)
-            _Beam = value
-        End Set
-    End Property
-
     '##################################################################################
     'USAGE RATIOS CRACKING
     '##################################################################################

@@ -23,9 +23,9 @@ Partial Public Class ConcreteMember
         Beam = CType(oBeam, clsBeamConcrete)
         DesignCode = oDesignCode
         ReportFolder = oReportFolder
-        ' The folder always ends with a backslash, so file names can be appended to it directly.
-        If Not ReportFolder.EndsWith("\") Then
-            ReportFolder += "\"
+        ' The folder always ends with a directory separator, so file names can be appended to it directly.
+        If Not ReportFolder.EndsWith(IO.Path.DirectorySeparatorChar) Then
+            ReportFolder += IO.Path.DirectorySeparatorChar
         End If
     End Sub
 #End Region

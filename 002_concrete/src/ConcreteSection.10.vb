@@ -164,7 +164,7 @@ Partial Public Class ConcreteSection
 			k3 = 3.4
 			k4 = 0.425
 		End If
-		If Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.BaseEC2 Then
+		If Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.BaseEC2 Or Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Finland Or Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Sweden Then
 			k3 = 3.4
 			k4 = 0.425
 		End If

@@ -73,7 +73,7 @@ Partial Public Class ConcreteSection
             depthSpacingLimit = 0
             ratioSpacingLimit = 0
             detailingSpacing = 0
-            momentCapacity = CalculateSurfaceRebarArea(Axis, 0, False) * fyd * 1000000.0 / DesignCode.GammaReinforcement * effectiveDepth
+            momentCapacity = CalculateSurfaceRebarArea(Axis, 0, False) * fyd * 1000000.0 * effectiveDepth
             surfaceDiameter1 = CalculateSurfaceRebarDiameter(Axis, 1, True)
             surfaceDiameter2 = CalculateSurfaceRebarDiameter(Axis, 2, True)
             ' The sign of the moment selects the compressed face: positive uses the face 1
@@ -134,11 +134,11 @@ Partial Public Class ConcreteSection
                         unityRatio = URsmaxSpacingZ
                     End If
                 ElseIf hasCompressionBars Then
-                    ' Belgium multiplies the bar diameter by 15, while Recommended and Netherlands
-                    ' multiply it by 20. Any other annex leaves barSpacingLimit at 0.
+                    ' Belgium multiplies the bar diameter by 15, while Recommended, Netherlands, Finland and
+                    ' Sweden multiply it by 20. Any other annex leaves barSpacingLimit at 0.
                     If DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Belgium Then
                         barSpacingLimit = 15 * compressionBarDiameter
-                    ElseIf DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Netherlands Then
+                    ElseIf DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Netherlands Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Finland Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Sweden Then
                         barSpacingLimit = 20 * compressionBarDiameter
                     End If
                     If shearRatioZ > minShearRatio And zGoverns Then
@@ -195,7 +195,7 @@ Partial Public Class ConcreteSection
                 ElseIf hasCompressionBars Then
                     If DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Belgium Then
                         barSpacingLimit = 15 * compressionBarDiameter
-                    ElseIf DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Netherlands Then
+                    ElseIf DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Netherlands Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Finland Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Sweden Then
                         barSpacingLimit = 20 * compressionBarDiameter
                     End If
                     If shearRatioY > minShearRatio And Not zGoverns Then
@@ -255,7 +255,7 @@ Partial Public Class ConcreteSection
                         ' This overwrites the diameter with the multiplied limit, which the report
                         ' then prints as smax1. Example: 0.016 * 15 = 0.24 m.
                         barSpacingLimit = 15 * barSpacingLimit
-                    ElseIf DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Netherlands Then
+                    ElseIf DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Netherlands Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Finland Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Sweden Then
                         barSpacingLimit = 20 * barSpacingLimit
                     End If
                     columnSpacing = Min(governingWidth, barSpacingLimit)
@@ -284,7 +284,7 @@ Partial Public Class ConcreteSection
                     hasCompressionBars = True
                     If DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Belgium Then
                         barSpacingLimit = 15 * barSpacingLimit
-                    ElseIf DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Netherlands Then
+                    ElseIf DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Netherlands Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Finland Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Sweden Then
                         barSpacingLimit = 20 * barSpacingLimit
                     End If
                     columnSpacing = Min(governingWidth, barSpacingLimit)
@@ -311,7 +311,7 @@ Partial Public Class ConcreteSection
                 If hasCompressionBars And DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Belgium Then
                     WriteToReport("<tr><td height='" & LineHeight & "'>s<sub>max1</sub> = 15&#8960; = " & String.Format("{0:0}", barSpacingLimit * 1000) & " mm </td><td align='right'>EN 1992-1-1 9.5.3 (3)</td></tr>")
                 End If
-                If hasCompressionBars And (DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Netherlands) Then
+                If hasCompressionBars And (DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Netherlands Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Finland Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Sweden) Then
                     WriteToReport("<tr><td height='" & LineHeight & "'>s<sub>max1</sub> = 20&#8960; = " & String.Format("{0:0}", barSpacingLimit * 1000) & " mm </td><td align='right'>EN 1992-1-1 9.5 (3)</td></tr>")
                 End If
                 If useDetailingLimit And widthIsBreadth Then
@@ -341,7 +341,7 @@ Partial Public Class ConcreteSection
                 If hasCompressionBars And DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Belgium Then
                     WriteToReport("<tr><td height='" & LineHeight & "'>s<sub>max1</sub> = 15&#8960; = " & String.Format("{0:0}", barSpacingLimit * 1000) & " mm </td><td align='right'>EN 1992-1-1 9.5.3 (3)</td></tr>")
                 End If
-                If hasCompressionBars And (DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Netherlands) Then
+                If hasCompressionBars And (DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Netherlands Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Finland Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Sweden) Then
                     WriteToReport("<tr><td height='" & LineHeight & "'>s<sub>max1</sub> = 20&#8960; = " & String.Format("{0:0}", barSpacingLimit * 1000) & " mm </td><td align='right'>EN 1992-1-1 9.5 (3)</td></tr>")
                 End If
                 If useDetailingLimit And widthIsBreadth Then
@@ -380,7 +380,7 @@ Partial Public Class ConcreteSection
     Public Sub CalculateConcreteStressCharacteristic(ByVal Axis As Integer)
         Dim k1 As Double = 0.6
         ' Every annex listed here gives the same k1 as the default, so k1 is always 0.6.
-        If DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Belgium Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Netherlands Then
+        If DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Belgium Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Netherlands Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Finland Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Sweden Then
             k1 = 0.6
         End If
         Dim stressLimit As Double = Material.fck * k1 * 1000000.0
@@ -435,7 +435,7 @@ Partial Public Class ConcreteSection
     Public Sub CalculateConcreteStressQuasiPerment(ByVal Axis As Integer)
         Dim k2 As Double = 0.45
         ' Every annex listed here gives the same k2 as the default, so k2 is always 0.45.
-        If DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Belgium Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Netherlands Then
+        If DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Belgium Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Netherlands Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Finland Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Sweden Then
             k2 = 0.45
         End If
         ' fck is in MPa; multiplying by 1e6 gives Pa, the same unit as SigmaCY and SigmaCZ.

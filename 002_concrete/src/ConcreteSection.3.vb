@@ -1,4 +1,4 @@
-Imports ZenneVan, JigiFileIO, JalmeTra, System.IO, LanlaRa, System.Text, System.Threading
+Imports ZenneVan, BrimevioFileIO, JalmeTra, System.IO, LanlaRa, System.Text, System.Threading
 
 Partial Public Class ConcreteSection
 
@@ -537,18 +537,18 @@ Partial Public Class ConcreteSection
             ' held, in Pa divided down to GPa.
             If (DesignCode.NationalAnnex = DesignCode.NationalAnnexes.NotDefined Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Sweden Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Norway) Then
                 If Agregate = clsUIConcreteMember.Agregates.Quartzite Then 'Quartzite
-                    WriteToReport("<tr><td height='" & LineHeight & "'>" & "E<sub>cm</sub>(t<sub>0</sub>) = 1.2 (f<sub>cm</sub>(t<sub>0</sub>) / f<sub>cm</sub>)<sup>0.3 </sup> E<sub>cm</sub> = " & String.Format("{0:0.0}", Ecm / 1000000000) & " GPa" & "</td><td align='right'>" & "EN 1992-1-1 (3.5) " & LDB.GiveLine(342) & "</td></tr>")
+                    WriteToReport("<tr><td height='" & LineHeight & "'>" & "E<sub>cm</sub>(t<sub>0</sub>) = 1.0 (f<sub>cm</sub>(t<sub>0</sub>) / f<sub>cm</sub>)<sup>0.3 </sup> E<sub>cm</sub> = " & String.Format("{0:0.0}", Ecm / 1000000000) & " GPa" & "</td><td align='right'>" & "EN 1992-1-1 (3.5) " & LDB.GiveLine(342) & "</td></tr>")
                 End If
                 If Agregate = clsUIConcreteMember.Agregates.Limestone Then ' Limestone
-                    WriteToReport("<tr><td height='" & LineHeight & "'>" & "E<sub>cm</sub>(t<sub>0</sub>) = 1.0 (f<sub>cm</sub>(t<sub>0</sub>) / f<sub>cm</sub>)<sup>0.3 </sup> E<sub>cm</sub> = " & String.Format("{0:0.0}", Ecm / 1000000000) & " GPa" & "</td><td align='right'>" & "EN 1992-1-1 (3.5) " & LDB.GiveLine(343) & "</td></tr>")
+                    WriteToReport("<tr><td height='" & LineHeight & "'>" & "E<sub>cm</sub>(t<sub>0</sub>) = 0.9 (f<sub>cm</sub>(t<sub>0</sub>) / f<sub>cm</sub>)<sup>0.3 </sup> E<sub>cm</sub> = " & String.Format("{0:0.0}", Ecm / 1000000000) & " GPa" & "</td><td align='right'>" & "EN 1992-1-1 (3.5) " & LDB.GiveLine(343) & "</td></tr>")
                 End If
 
                 If Agregate = clsUIConcreteMember.Agregates.Sandstone Then 'Sandstone
-                    WriteToReport("<tr><td height='" & LineHeight & "'>" & "E<sub>cm</sub>(t<sub>0</sub>) = 0.9 (f<sub>cm</sub>(t<sub>0</sub>) / f<sub>cm</sub>)<sup>0.3 </sup> E<sub>cm</sub> = " & String.Format("{0:0.0}", Ecm / 1000000000) & " GPa" & "</td><td align='right'>" & "EN 1992-1-1 (3.5) " & LDB.GiveLine(344) & "</td></tr>")
+                    WriteToReport("<tr><td height='" & LineHeight & "'>" & "E<sub>cm</sub>(t<sub>0</sub>) = 0.7 (f<sub>cm</sub>(t<sub>0</sub>) / f<sub>cm</sub>)<sup>0.3 </sup> E<sub>cm</sub> = " & String.Format("{0:0.0}", Ecm / 1000000000) & " GPa" & "</td><td align='right'>" & "EN 1992-1-1 (3.5) " & LDB.GiveLine(344) & "</td></tr>")
                 End If
 
                 If Agregate = clsUIConcreteMember.Agregates.Basalt Then ' Basalt
-                    WriteToReport("<tr><td height='" & LineHeight & "'>" & "E<sub>cm</sub>(t<sub>0</sub>) = 0.7 (f<sub>cm</sub>(t<sub>0</sub>) / f<sub>cm</sub>)<sup>0.3 </sup> E<sub>cm</sub> = " & String.Format("{0:0.0}", Ecm / 1000000000) & " GPa" & "</td><td align='right'>" & "EN 1992-1-1 (3.5) " & LDB.GiveLine(345) & "</td></tr>")
+                    WriteToReport("<tr><td height='" & LineHeight & "'>" & "E<sub>cm</sub>(t<sub>0</sub>) = 1.2 (f<sub>cm</sub>(t<sub>0</sub>) / f<sub>cm</sub>)<sup>0.3 </sup> E<sub>cm</sub> = " & String.Format("{0:0.0}", Ecm / 1000000000) & " GPa" & "</td><td align='right'>" & "EN 1992-1-1 (3.5) " & LDB.GiveLine(345) & "</td></tr>")
                 End If
             End If
 

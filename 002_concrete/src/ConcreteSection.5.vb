@@ -71,8 +71,8 @@ Partial Public Class ConcreteSection
 
             tcof = Section.tw * Section.tf / Uk
 
-            FSH = Me.CalculateD(1, 0, False) - Section.h
-            WF = Me.CalculateD(2, 0, False) - Section.tw
+            FSH = Section.h - Me.CalculateD(1, 0, False)
+            WF = Section.tw - Me.CalculateD(2, 0, False)
 
 
             If tcof * 0.5 < FSH Then
@@ -198,7 +198,7 @@ Partial Public Class ConcreteSection
 
         '   Nyy
         Dim Nyy As Double
-        If Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.FinlandNA Or Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.SwedenNA Or Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.BulgariaNA Then
+        If Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.FinlandNA Or Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.SwedenNA Or Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.BulgariaNA Or Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Recommended Then
             Nyy = Me.CalculateV()
 
         End If

@@ -88,9 +88,9 @@ Partial Public Class ConcreteSection
         '' Find the tension force due to shear and compression stresses
 
         Dim V1 As Double
-        ' V1 is only assigned for the Norwegian, Danish and Swedish annexes. tau and Vdmax are
+        ' V1 is assigned for the Norwegian, Danish, Swedish, general and Finnish annexes. tau and Vdmax are
         ' both multiplied by it.
-        If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.NorwegianNA Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.DanishNA Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.SwedishNA Then
+        If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.NorwegianNA Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.DanishNA Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.SwedishNA Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Standard Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.FinlandNA Then
             V1 = CalculateV()
         End If
 
@@ -408,7 +408,7 @@ Partial Public Class ConcreteSection
             End If
 
 
-            If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.NorwegianNA Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.DanishNA Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.SwedishNA Then
+            If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.NorwegianNA Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.DanishNA Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.SwedishNA Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Standard Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.FinlandNA Then
                 WriteToReport("<tr><td height='" + CStr(LineHeight) + "'>&sigma;<sub>cp</sub> = " + String.Format("{0:0.0}", (Sigmadp / (10 ^ 6))) + " MPa</td><td align = 'right'>EN 1992-1-1 (3)</td></tr>")
                 ' Sigmadp is in Pa and fcd in MPa, hence the 1e6. Example: fcd 17 MPa sets the
                 ' threshold at 10.2e6 Pa. Only the label depends on this test; alphacw comes from

@@ -11,7 +11,7 @@ Partial Public Class ConcreteSection
     ''' <summary>
     ''' Returns {AlphaCw, concrete compressive stress in Pa}. The stress is positive for
     ''' compression, because a negative NormalForce is compression here. AlphaCw is set only for the
-    ''' SS, Standard and DK annexes and stays 0 otherwise.
+    ''' SS, Standard, DK and Finland annexes and stays 0 otherwise.
     ''' </summary>
     Public Function CalculateAlphaCw(Axis As Integer) As Double()
         Dim Area As Double
@@ -38,7 +38,7 @@ Partial Public Class ConcreteSection
 
         If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.SS Or
             DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Standard Or
-            DesignCode.NationalAnnex = DesignCode.NationalAnnexes.DK Then
+            DesignCode.NationalAnnex = DesignCode.NationalAnnexes.DK Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Finland Then
             ' fcd is in MPa and the stress is in Pa, hence the 1000 * 1000 factor.
             If NEd_Acc <= 0.6 * fcd * 1000 * 1000 Then AlphaCw = 1.0
             If NEd_Acc > 0.6 * fcd * 1000 * 1000 Then
@@ -64,7 +64,7 @@ Partial Public Class ConcreteSection
 
         If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.SS Or
             DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Standard Or
-            DesignCode.NationalAnnex = DesignCode.NationalAnnexes.DK Then
+            DesignCode.NationalAnnex = DesignCode.NationalAnnexes.DK Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Finland Then
             v = 0.6 * (1 - Material.fck / 250)
         End If
 
@@ -76,7 +76,7 @@ Partial Public Class ConcreteSection
 
         If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.SS Or
             DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Standard Or
-            DesignCode.NationalAnnex = DesignCode.NationalAnnexes.DK Then
+            DesignCode.NationalAnnex = DesignCode.NationalAnnexes.DK Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Finland Then
             ' Example: fck = 70 gives 0.55. From fck = 80 upward the formula gives 0.5 or less,
             ' and the floor holds it at 0.5.
             If Material.fck <= 60 Then
@@ -181,7 +181,7 @@ Partial Public Class ConcreteSection
         Dim VMIN As Double
         Dim ks As Double = 0
         Dim k1 As Double
-        ' Only SS, DK and Standard set these factors. Any other annex leaves GC, k1 and VMIN at 0.
+        ' Only SS, DK, Standard and Finland set these factors. Any other annex leaves GC, k1 and VMIN at 0.
         If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.SS Then
             GC = 0.18 / DesignCode.GammaConcrete
             k1 = 0.15
@@ -189,7 +189,7 @@ Partial Public Class ConcreteSection
 
         End If
         If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.DK Or
-           DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Standard Then
+           DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Standard Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Finland Then
             GC = 0.18 / DesignCode.GammaConcrete
             k1 = 0.15
             VMIN = 0.035 * k ^ (3 / 2) * Material.fck ^ 0.5
@@ -312,7 +312,7 @@ Partial Public Class ConcreteSection
                 WriteToReport("<tr><td height='" & LineHeight & "'>v<sub>min</sub> = 0.0035k<sup>3/2</sup> f<sub>ck</sub><sup>1/2</sup> = " & String.Format("{0:0.000}", VMIN) & "</td><td></td></tr>") ' EN 1992-1-1 (6.2b)
             End If
             If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.DK Or
-                DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Standard Then
+                DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Standard Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Finland Then
                 WriteToReport("<tr><td height='" & LineHeight & "'>C<sub>Rd,c</sub> = " & String.Format("{0:0.000}", GC) & "</td><td align='right'>EN 1992-1-1 " & DesignCode.NationalAnnex.ToString & "</td></tr>") ' EN 1992-1-1 (6.2.a)
                 WriteToReport("<tr><td height='" & LineHeight & "'>k<sub>1</sub> = " & k1 & "</td><td align='right'>EN 1992-1-1 " & DesignCode.NationalAnnex.ToString & "</td></tr>") ' EN 1992-1-1 (6.2.a)
                 WriteToReport("<tr><td height='" & LineHeight & "'>v<sub>min</sub> = 0.0035k<sup>3/2</sup> f<sub>ck</sub><sup>1/2</sup> = " & String.Format("{0:0.000}", VMIN) & "</td><td></td></tr>") ' EN 1992-1-1 (6.2b)
@@ -355,7 +355,7 @@ Partial Public Class ConcreteSection
                 WriteToReport("<tr><td height='" & LineHeight & "'>&nu; = 0.6[1 - f<sub>ck</sub> / 250] = " & String.Format("{0:0.000}", v) & "</td><td align='right'>EN 1992-1-1 / (6.6N) " & DesignCode.NationalAnnex.ToString & "</td></tr>") ' EN 1992-1-1 (6.6N)
             End If
             If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.DK Or
-                DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Standard Then
+                DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Standard Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Finland Then
                 WriteToReport("<tr><td height='" & LineHeight & "'>&nu; = 0.6[1 - f<sub>ck</sub> / 250] = " & String.Format("{0:0.000}", v) & "</td><td align='right'>EN 1992-1-1 / (6.6N) " & DesignCode.NationalAnnex.ToString & "</td></tr>") ' EN 1992-1-1 (6.6N)
             End If
             WriteToReport("<tr><td height='" & LineHeight & "'>V<sub>Ed,limit</sub> = 0.5b<sub>w</sub> d &nu; f<sub>cd</sub> = " & String.Format("{0:0}", v_Ed_limit / 1000) & " kN</td><td align='right'>EN 1992-1-1 / (6.5)</td></tr>") ' EN 1992-1-1 (6.5)

@@ -383,7 +383,7 @@ Partial Public Class ConcreteSection
                     Case JalmeTra.DesignCode.ExposureClasses.XD2, JalmeTra.DesignCode.ExposureClasses.XS2, JalmeTra.DesignCode.ExposureClasses.XS3
                         Return 0.0002
                 End Select
-            Case JalmeTra.DesignCode.NationalAnnexes.Recomended
+            Case JalmeTra.DesignCode.NationalAnnexes.Recomended, JalmeTra.DesignCode.NationalAnnexes.Sweden
                 Select Case ExposureClass
                     Case JalmeTra.DesignCode.ExposureClasses.X0
                         Return 0.0005

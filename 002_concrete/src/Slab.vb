@@ -345,7 +345,7 @@ Public Class Slab
             End If
             ' vmin is in MPa because fck is in MPa, as fck / 250 also assumes. Example: kSize = 2,
             ' fck = 30 gives 0.035 × 2.828 × 5.477 = 0.542 MPa.
-            If DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NA = True Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NoAnnex Then
+            If DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NA = True Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NoAnnex Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Finland Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Sweden Then
                 Crdc = 0.18 / Me.DesignCode.GammaConcrete
                 k1 = 0.1
                 vRdmin = 0.035 * kSize ^ (3 / 2) * Me.fck ^ (1 / 2)
@@ -370,7 +370,7 @@ Public Class Slab
                 VRd = minvRd
             End If
 
-            If DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NA = True Or JalmeTra.DesignCode.NationalAnnexes.NoAnnex Then
+            If DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NA = True Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NoAnnex Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Finland Or DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Sweden Then
                 ' fcd is read as MPa. It must already hold its value here: the Calculatefcd call
                 ' in the report block runs only when printing, and only after this line.
                 VRdmax = 0.5 * lambda * fcd * 1000000
@@ -419,7 +419,7 @@ Public Class Slab
                 U1 = CalculateU1Edge(d)
                 Me.WriteToReport("<table width='" & Me.PageWidth & "' cellpadding='0' cellspacing='0' border='0' frame='void'>")
                 Me.WriteToReport("<tr><td height='" & Me.LineHeight & "'></td><td></td></tr>")
-                Me.WriteToReport("<tr><td height='" & Me.LineHeight & "'><h3>" & LDB.GiveLine(359) & "<h/3></td><td></td></tr>")
+                Me.WriteToReport("<tr><td height='" & Me.LineHeight & "'><h3>" & LDB.GiveLine(359) & "</h3></td><td></td></tr>")
                 Me.WriteToReport("<tr><td height='" & Me.LineHeight & "'></td><td></td></tr>")
                 If U1(2) = 1 Then
                     If (ey / ex) < 0.1 And (ey > 0.001 Or ex > 0.001) Or (ex / ey) < 0.1 And (ey > 0.001 Or ex > 0.001) Then
@@ -467,7 +467,7 @@ Public Class Slab
                     Me.WriteToReport("<tr><td height='" & Me.LineHeight & "'>v<sub>min</sub> = " & String.Format("{0}", vRdmin) & " MPa</td><td align='right'>EN 1992-1-1 / NA, 6.4.4(1) " & Me.DesignCode.NationalAnnex.ToString() & "</td></tr>")
                     Me.WriteToReport("<tr><td height='" & Me.LineHeight & "'>&nu; = 0.6[1-(f<sub>ck</sub>/250)] = " & String.Format("{0:0.00}", lambda) & " </td><td align='right'>EN 1992-1-1 / 6.6 " & Me.DesignCode.NationalAnnex.ToString() & "</td></tr>")
                 End If
-                If (Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NA = True Or Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NoAnnex) Then
+                If (Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NA = True Or Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NoAnnex Or Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Finland Or Me.DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.Sweden) Then
                     Me.WriteToReport("<tr><td height='" & Me.LineHeight & "'>C<sub>Rd,c</sub> = 0.18 / &gamma;<sub>c</sub> = " & String.Format("{0:0.00}", Crdc) & " </td><td align='right'>EN 1992-1-1 / 6.2.2 " & Me.DesignCode.NationalAnnex.ToString() & "</td></tr>")
                     Me.WriteToReport("<tr><td height='" & Me.LineHeight & "'>k<sub>1</sub> = " & String.Format("{0:0.00}", k1) & " </td><td align='right'>EN 1992-1-1 / 6.2.2 " & Me.DesignCode.NationalAnnex.ToString() & "</td></tr>")
                     Me.WriteToReport("<tr><td height='" & Me.LineHeight & "'>v<sub>min</sub> = 0.035k<sup>3/2</sup> f<sub>ck</sub><sup>1/2</sup> = " & String.Format("{0:0.000}", vRdmin / 1000000) & " MPa</td><td align='right'>EN 1992-1-1 / 6.2.2 " & Me.DesignCode.NationalAnnex.ToString() & "</td></tr>")

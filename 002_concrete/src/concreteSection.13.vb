@@ -15,6 +15,7 @@ Partial Public Class ConcreteSection
         Plastic
         Hardening
         Linear
+        EPP = Plastic
     End Enum
     Public Enum ConcreteModels
         CompressionParabola
@@ -46,8 +47,9 @@ Partial Public Class ConcreteSection
 
         '')    CHECK: Limitation of Stress under Quasi-Permanent and Frequent Load Combinations
         Dim k3 As Double
-        ' Only these three annexes set k3. Any other annex leaves it at 0, so the limit below is
-        ' 0.
+        ' The recommended 0.8 holds for the general, Finnish and Swedish annexes. Any other annex
+        ' not listed leaves k3 at 0, so the limit below is 0.
+        If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Finland Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Sweden Then k3 = 0.8
         If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.France Then k3 = 0.6
         If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Netherlands Then k3 = 1
         If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Italy Then k3 = 0.8

@@ -381,23 +381,23 @@ Partial Public Class ConcreteSection
         ' a zero maximum disables it. The torsion increment at 336 is added after the cap and can
         ' lift the moment above the maximum.
         If MyEd >= 0 Then
-            MyEd = MyEd + DeltaFtdMy
+            MyEd = MyEd + DeltaMY
             If MyEd > Abs(MaxMomentY) And Abs(MaxMomentY) > 1 Then
                 MyEd = Abs(MaxMomentY)
             End If
             ' Without second-order effects myY2ndOrder was left at 0 above and still receives the
             ' increments here. It is then read only where the second-order flag decides the
             ' outcome.
-            myY2ndOrder = myY2ndOrder + DeltaFtdMy
+            myY2ndOrder = myY2ndOrder + DeltaMY
             ' The second-order cap is |MaxMomentY| + SecondOrderMomentY and applies only when that
             ' sum exceeds 1.
             If myY2ndOrder > Abs(MaxMomentY) + SecondOrderMomentY And Abs(MaxMomentY) + SecondOrderMomentY > 1 Then myY2ndOrder = Abs(MaxMomentY) + SecondOrderMomentY
         Else
-            MyEd = MyEd - DeltaFtdMy
+            MyEd = MyEd - DeltaMY
             If MyEd < -Abs(MaxMomentY) And Abs(MaxMomentY) > 1 Then
                 MyEd = -Abs(MaxMomentY)
             End If
-            myY2ndOrder = myY2ndOrder - DeltaFtdMy
+            myY2ndOrder = myY2ndOrder - DeltaMY
             If myY2ndOrder < -Abs(MaxMomentY) - SecondOrderMomentY And Abs(MaxMomentY) + SecondOrderMomentY > 1 Then myY2ndOrder = -Abs(MaxMomentY) - SecondOrderMomentY
 
         End If
@@ -517,18 +517,18 @@ Partial Public Class ConcreteSection
         If UniAxial = False Then
             ' The z axis repeats the y steps, using the ShearY increment and the z maxima.
             If MzEd >= 0 Then
-                MzEd = MzEd + DeltaFtdMz
+                MzEd = MzEd + DeltaMz
                 If MzEd > Abs(MaxMomentZ) And Abs(MaxMomentZ) > 1 Then
                     MzEd = Abs(MaxMomentZ)
                 End If
-                mzZ2ndOrder = mzZ2ndOrder + DeltaFtdMz
+                mzZ2ndOrder = mzZ2ndOrder + DeltaMz
                 If mzZ2ndOrder > Abs(MaxMomentZ) + SecondOrderMomentZ And Abs(MaxMomentZ) + SecondOrderMomentZ > 1 Then mzZ2ndOrder = Abs(MaxMomentZ) + SecondOrderMomentZ
             Else
-                MzEd = MzEd - DeltaFtdMz
+                MzEd = MzEd - DeltaMz
                 If MzEd < -Abs(MaxMomentZ) And Abs(MaxMomentZ) > 1 Then
                     MzEd = -Abs(MaxMomentZ)
                 End If
-                mzZ2ndOrder = mzZ2ndOrder - DeltaFtdMz
+                mzZ2ndOrder = mzZ2ndOrder - DeltaMz
                 If mzZ2ndOrder < -Abs(MaxMomentZ) - SecondOrderMomentZ And Abs(MaxMomentZ) + SecondOrderMomentZ > 1 Then mzZ2ndOrder = -Abs(MaxMomentZ) - SecondOrderMomentZ
 
             End If

@@ -1,0 +1,70 @@
+Imports Xunit
+Imports JalmeTra
+
+Public Class ColumnFootingTests
+
+    ' A 2.0 x 1.6 x 0.4 m C25/30 pad with a 0.4 x 0.4 x 0.5 m pier, no fill, bars and soil from the UI defaults,
+    ' carrying one load combination of the given type with reactions {Fx, Fy, Fz, Mx, My, Mz} (N, Nm).
+    Private Shared Function NewFooting(eType As clsLoadCombination.CombinationTypes, aReactions() As Double, Optional sFolder As String = "") As ColumnFooting.ColumnFooting
+        Dim oUI As New clsUIColumnFooting With {.Lenght = 2.0, .Width = 1.6, .Thickness = 0.4, .PierLenght = 0.4, .PierWidth = 0.4, .Height = 0.5}
+        oUI.UpdateRebarTable()
+        Dim oFooting As New clsColumnFooting With {.Name = "F1", .Support = New clsSupport, .Lenght = 2.0, .Width = 1.6, .Thickness = 0.4,
+            .PierLenght = 0.4, .PierWidth = 0.4, .Height = 0.5, .FillHeight = 0, .EarthDensity = oUI.EarthDensity, .GroundLoading = 0, .Theta = 45, .DryingTime = 28,
+            .Friction = oUI.Friction, .FrictionAngle = oUI.FrictionAngle, .Cu = oUI.Cu, .Drained = oUI.Drained,
+            .ConcreteCover = 35, .Material = New clsMaterial(clsMaterial.MaterialTypes.Concrete, "C25/30"),
+            .RebarMaterial = New clsMaterial(clsMaterial.MaterialTypes.ReinforcementSteel, "B500B"),
+            .SlabXRebarDiameters = oUI.SlabXRebarDiameters, .SlabXRebarY = oUI.SlabXRebarY, .SlabXRebarZ = oUI.SlabXRebarZ, .SlabXBarTypes = oUI.SlabXBarTypes,
+            .SlabYRebarDiameters = oUI.SlabYRebarDiameters, .SlabYRebarY = oUI.SlabYRebarY, .SlabYRebarZ = oUI.SlabYRebarZ, .SlabYBarTypes = oUI.SlabYBarTypes,
+            .PierRebarDiameters = oUI.PierRebarDiameters, .PierRebarY = oUI.PierRebarY, .PierRebarZ = oUI.PierRebarZ, .PierBarTypes = oUI.PierBarTypes}
+        oFooting.Support.Reactions.Add(aReactions)
+        Dim oCode As New DesignCode
+        oCode.LoadCombinations.Add(New clsLoadCombination With {.Name = "LC 1", .CombinationType = eType})
+        Return New ColumnFooting.ColumnFooting(oFooting, oCode, sFolder)
+    End Function
+
+    <Fact>
+    Public Sub CentricLoadGivesUniformPressureOfLoadPlusSelfWeightOverArea()
+        Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.Characteristic, {0, 0, 500000.0, 0, 0, 0})
+        oCalc.CalculateInternalForces()
+        Dim dG As Double = 2500 * 9.81 * (2.0 * 1.6 * 0.4 + 0.4 * 0.4 * 0.5)
+        Dim dExpected As Double = (500000.0 + dG) / (2.0 * 1.6)
+        For Each dP As Double In {oCalc.PosPx(0), oCalc.NegPx(0), oCalc.PosPy(0), oCalc.NegPy(0)}
+            Assert.Equal(dExpected, dP, 3)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub EccentricLoadRaisesOneEdgePressureAndRotatedFootingKeepsTheMoment()
+        ' My = 40 kNm along L = 2.0 m: edge pressures N/A +- 6 M / (B L^2).
+        Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.Characteristic, {0, 0, 500000.0, 0, 40000.0, 0})
+        oCalc.CalculateInternalForces()
+        Dim dMean As Double = (500000.0 + 2500 * 9.81 * (2.0 * 1.6 * 0.4 + 0.4 * 0.4 * 0.5)) / (2.0 * 1.6)
+        Dim dDelta As Double = 6 * 40000.0 / (1.6 * 2.0 ^ 2)
+        Assert.Equal(dMean + dDelta, Math.Max(oCalc.PosPx(0), oCalc.NegPx(0)), 3)
+        Assert.Equal(dMean - dDelta, Math.Min(oCalc.PosPx(0), oCalc.NegPx(0)), 3)
+        Assert.Equal(dMean, oCalc.PosPy(0), 3)
+        ' The same footing turned by 45 degrees under Mx = -My: rotating the moment into the footing axes
+        ' keeps its size (sqrt 2 x 40 kNm), so the two edge differences together give it back.
+        oCalc = NewFooting(clsLoadCombination.CombinationTypes.Characteristic, {0, 0, 500000.0, 40000.0, -40000.0, 0})
+        oCalc.Footing.Rotation = Math.PI / 4
+        oCalc.CalculateInternalForces()
+        Dim dMx As Double = (oCalc.PosPy(0) - oCalc.NegPy(0)) / 2 * 2.0 * 1.6 ^ 2 / 6
+        Dim dMy As Double = (oCalc.PosPx(0) - oCalc.NegPx(0)) / 2 * 1.6 * 2.0 ^ 2 / 6
+        Assert.Equal(Math.Sqrt(2) * 40000.0, Math.Sqrt(dMx ^ 2 + dMy ^ 2), 3)
+    End Sub
+
+    <Fact>
+    Public Sub OneUlsCombinationDesignsAndWritesReportsInTheFolder()
+        Dim sFolder As String = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString)
+        Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.ULS, {20000.0, 20000.0, 1200000.0, 30000.0, 30000.0, 0}, sFolder)
+        oCalc.LDB = New LanguageDataBase(LanguageDataBase.Report.Footing)
+        oCalc.LDBConcrete = New LanguageDataBase(LanguageDataBase.Report.Concrete)
+        oCalc.Design(True)
+        ' Large enough for the report to detail Y bending and Y shear of the slab.
+        Assert.True(oCalc.MaxURYSlabValue > 0.1 And oCalc.MaxURshearYSlabValue > 0.1, oCalc.MaxURYSlabValue & " " & oCalc.MaxURshearYSlabValue)
+        Assert.True(IO.File.Exists(IO.Path.Combine(sFolder, IO.Path.GetFileName(oCalc.ReportPath))), oCalc.ReportPath)
+        Assert.True(IO.File.Exists(IO.Path.Combine(sFolder, IO.Path.GetFileName(oCalc.SimpleReportPath))), oCalc.SimpleReportPath)
+        Assert.Contains(oCalc.PictureID & "FootingDrawing.png", IO.File.ReadAllText(oCalc.ReportPath))
+        Assert.True(IO.File.Exists(IO.Path.Combine(sFolder, oCalc.PictureID & "FootingDrawing.png")))
+    End Sub
+End Class

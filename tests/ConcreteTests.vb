@@ -1,0 +1,109 @@
+Imports Xunit
+Imports ZenneVan
+Imports JalmeTra
+
+Public Class ConcreteTests
+
+    ' 300x500 beam, C30/37, B500B (class B), cover 30 mm, 3 bottom bars of 20 mm at 50 mm from the
+    ' bottom (d = 450 mm), no stirrups; the default (General) annex: alpha_cc = 1, gamma_c = 1.5.
+    Private Shared Function NewBeam(L As Double) As clsBeamConcrete
+        Dim oBeam As New clsBeamConcrete With {.StartNode = New clsNode(0, 0, 0), .EndNode = New clsNode(L, 0, 0), .Name = "B1"}
+        oBeam.Section = New clsSection(frmSectionDatabase.MaterialTypes.Concrete, "Rectangular", "300x500")
+        oBeam.Material = New clsMaterial(clsMaterial.MaterialTypes.Concrete, "C30/37")
+        oBeam.RebarMaterial = New clsMaterial(clsMaterial.MaterialTypes.ReinforcementSteel, "B500B")
+        oBeam.DuctilityClass = "B"
+        oBeam.ConcreteCover = 30
+        oBeam.ShearRebarDivision = 0
+        For Each y As Double In {-0.1, 0.0, 0.1}
+            oBeam.MainRebarDiameters.Add(0.02) : oBeam.MainRebarY.Add(y) : oBeam.MainRebarZ.Add(-0.2)
+            oBeam.MainBarTypes.Add(clsUIConcreteMember.RebarType.BottomBar)
+        Next
+        Return oBeam
+    End Function
+
+    ' Hand calculation, EN 1992-1-1 3.1.7 (rectangular block) and 6.2.2 (6.2.a):
+    ' As fyd = 942.5 mm2 * 434.8 MPa = 409.8 kN, x = 409.8 kN / (0.8 * 300 mm * 20 MPa) = 85.4 mm,
+    ' MRd = 409.8 kN * (450 - 0.4 * 85.4) mm = 170.4 kNm;
+    ' k = 1 + sqrt(200 / 450) = 1.667, rho = 942.5 / (300 * 450) = 0.00698,
+    ' VRd,c = 0.18 / 1.5 * 1.667 * (100 * 0.00698 * 30)^(1/3) * 300 * 450 = 74.4 kN (> vmin b d = 55.7 kN).
+    Private Const MRd As Double = 170400.0
+    Private Const VRdc As Double = 74400.0
+
+    <Fact>
+    Public Sub RectangularBeamBendingAndShearRatiosAgreeWithHandCalculation()
+        Dim oBeam As clsBeamConcrete = NewBeam(5)
+        oBeam.TopBars.Add(True) : oBeam.BottomBars.Add(True)
+        Dim oSection As New concrete.ConcreteSection With {.Section = oBeam.Section, .Material = oBeam.Material, .RebarMaterial = oBeam.RebarMaterial,
+            .DucktilityClass = "B", .ConcreteCover = 30, .DesignCode = New DesignCode, .Lenght = 5}
+        oSection.Calculatefcd() : oSection.Calculatefctd() : oSection.CalculateEcm() : oSection.GenerateStrips()
+        oSection.Rebars = oBeam.GetRebarsByPoint(0)
+        oSection.MomentY = 120000.0 : oSection.MaxMomentY = 120000.0 : oSection.MomentZ = 1 : oSection.ShearZ = 60000.0
+        oSection.CalculateReinforcement(True)
+        oSection.CalculateShearWithoutShearReinforcement(1)
+        Assert.InRange(oSection.URY / (120000.0 / MRd), 0.97, 1.03)
+        Assert.Equal(60000.0 / VRdc, oSection.URShearZwithoutShearReinforcement, 2)
+        ' The Finnish annex takes the recommended C_Rd,c, k1 and v_min, not zero.
+        oSection.DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Finland
+        oSection.CalculateShearWithoutShearReinforcement(1)
+        Assert.Equal(60000.0 / VRdc, oSection.URShearZwithoutShearReinforcement, 2)
+        oSection.DesignCode.NationalAnnex = DesignCode.NationalAnnexes.General
+        ' Shift rule (9.2.1.3): next to a support (M = 0, V = 125 kN) the bars must carry
+        ' dM = 0.5 V cot(theta) z = 0.5 * 125 kN * 0.9 * 0.45 m = 25.3 kNm.
+        oSection.MomentY = 1 : oSection.MaxMomentY = 156250.0 : oSection.ShearZ = 125000.0
+        oSection.CalculateReinforcement(True)
+        Assert.InRange(oSection.URY / (25312.5 / MRd), 0.97, 1.03)
+    End Sub
+
+    <Fact>
+    Public Sub MemberDesignFindsGoverningBendingAndWritesReports()
+        ' Simply supported 5 m beam, 11 points: ULS q = 50 kN/m (M = 156 kNm at mid-span, V = 125 kN
+        ' at the ends) and the characteristic combination at 60 % of it.
+        Dim L As Double = 5
+        Dim oBeam As clsBeamConcrete = NewBeam(L)
+        Dim oCode As New DesignCode
+        Dim nFactor() As Double = {1.0, 0.6}
+        Dim eTypes() As clsLoadCombination.CombinationTypes = {clsLoadCombination.CombinationTypes.ULS, clsLoadCombination.CombinationTypes.SLS_characteristic}
+        For c As Integer = 0 To 1
+            oCode.LoadCombinations.Add(New clsLoadCombination With {.Nr = c + 1, .Name = "LC " & (c + 1), .CombinationType = eTypes(c)})
+            Dim oResult As New clsBeamResults
+            For i As Integer = 0 To 10
+                Dim x As Double = L * i / 10
+                oResult.ForcePoints.Add(New clsResultVector(x, New clsVector3D(0, 0, nFactor(c) * 50000.0 * (L / 2 - x))))
+                oResult.MomentPoints.Add(New clsResultVector(x, New clsVector3D(0, nFactor(c) * 25000.0 * x * (L - x), 0)))
+                oResult.TiltedDeformations.Add(New clsResultVector(x, New clsVector3D()))
+                oResult.GlobalDeformations.Add(New clsResultVector(x, New clsVector3D()))
+            Next
+            oBeam.Results.Add(oResult)
+        Next
+        For i As Integer = 0 To 10
+            oBeam.TopBars.Add(True) : oBeam.BottomBars.Add(True)
+        Next
+        Dim sFolder As String = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString)
+        ' Supports at both ends (300 mm wide) and the next, in-line piece of the beam, which is no support.
+        Dim oModel As New clsModel(New clsVector3D(0.0, 0.0, -1.0, False), New clsVector3D(1.0, 0.0, 0.0, False), New clsVector3D(1.0, 2.0, -1.0, True))
+        oModel.Elements.Add(New clsSupport(oBeam.StartNode, "S1", New clsRelease()))
+        oModel.Elements.Add(New clsSupport(oBeam.EndNode, "S2", New clsRelease()))
+        oModel.Elements.Add(New clsBeamConcrete With {.StartNode = oBeam.EndNode, .EndNode = New clsNode(L + 2, 0, 0)})
+        Dim oMember As New concrete.ConcreteMember(oBeam, oCode, sFolder) With {.LDB = New LanguageDataBase(LanguageDataBase.Report.Concrete), .oModel = oModel}
+        oMember.Design(True)
+
+        Assert.InRange(oMember.MaxURYvalue / (156250.0 / MRd), 0.97, 1.03)
+        Assert.Equal(5, oMember.MaxURYPoint)
+        Assert.Equal(0, oMember.MaxURYCombination)
+        ' Points within d of a support face are not checked for shear (6.2.1 (8)): the shear at
+        ' x = 1 m and 4 m (75 kN) governs.
+        Assert.Equal(2, oMember.BearingChecks.Count)
+        Assert.Equal(75000.0 / VRdc, oMember.MaxURshearZvalue, 2)
+        Assert.Equal(8, oMember.MaxURshearZPoint)
+        ' The larger of the two governs and names its check and combination.
+        Assert.Equal(Math.Max(oMember.MaxURYZValue, oMember.MaxURshearZvalue), oMember.UR, 9)
+        Assert.Equal("V<sub>Ed</sub>", oMember.DesignFor)
+        Assert.Equal("Z", oMember.WeakestDirection)
+        Assert.Equal("LC 1", oMember.WeakestCombination)
+        Assert.InRange(oMember.MaxURDisplacementZValue(0), 0.01, 1.0)
+        Assert.Equal(sFolder, IO.Path.GetDirectoryName(oMember.ReportPath))
+        Assert.Contains("<table", IO.File.ReadAllText(oMember.ReportPath))
+        Assert.True(IO.File.Exists(oMember.SimpleReportPath))
+    End Sub
+
+End Class
