@@ -70,7 +70,7 @@ Public NotInheritable Class frmAbout
     Public Sub GetSubscriptionDays(ByVal oMyDelegate As SubscriptionCheckDelegate)
         Try
 
-            Dim request As HttpWebRequest = WebRequest.Create("http://203.0.113.10/BrimevioWebStoreActivation/GetSubscriptionDays.aspx?key=" & sCurrentActivationKey)
+            Dim request As HttpWebRequest = WebRequest.Create(frmMain.GetWebServerAddress() & "BrimevioWebStoreActivation/GetSubscriptionDays.aspx?key=" & sCurrentActivationKey)
 
             request.Timeout = 5000
 

@@ -10,7 +10,9 @@ Public Class frmMain
 #Region "Threading declarations"
     Dim TestAcess As Boolean = False
 
-    Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Long)
+    Public Shared Sub Sleep(ByVal dwMilliseconds As Long)
+        Thread.Sleep(CInt(dwMilliseconds))
+    End Sub
 #End Region
 
 #Region "DPI Support functions"
@@ -442,7 +444,7 @@ Public Class frmMain
 
     Shared Function GetSubscriptionDays(ByRef nDaysLeft As Integer, ByVal sActivationKey As String) As Boolean
         Try
-            Dim objRequest As System.Net.HttpWebRequest = System.Net.HttpWebRequest.Create("http://203.0.113.10/BrimevioWebStoreActivation/GetSubscriptionDays.aspx?key=" & sActivationKey)
+            Dim objRequest As System.Net.HttpWebRequest = System.Net.HttpWebRequest.Create(GetWebServerAddress() & "BrimevioWebStoreActivation/GetSubscriptionDays.aspx?key=" & sActivationKey)
             objRequest.Timeout = 5000
             Dim objResponse As System.Net.HttpWebResponse = objRequest.GetResponse
 
@@ -642,6 +644,14 @@ Public Class frmMain
         Catch ex As Exception
 
         End Try
+    End Function
+
+    'Address of the web server: [SETTINGS] ActivationDomain in settings.txt, else the default one
+    Shared Function GetWebServerAddress() As String
+        Dim sAddress As String = New IniFile(clsPaths.GetApplicationDataFolder & SettingsFileName).GetString("SETTINGS", "ActivationDomain", "http://203.0.113.10/")
+        If sAddress.ToLower.StartsWith("http://") = False Then sAddress = "http://" & sAddress
+        If sAddress.EndsWith("/") = False Then sAddress &= "/"
+        Return sAddress
     End Function
 
     'Return application version as a string
@@ -900,7 +910,7 @@ Public Class frmMain
 
 
                                 'Determine the tab name from the file name
-                                Dim sFileName As String = szFilename.Substring(szFilename.LastIndexOf("\") + 1)
+                                Dim sFileName As String = szFilename.Substring(szFilename.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                                 'Create new tab
                                 Dim oStaticsModule As StaticsUI = CreateNewStatics(sFileName)
                                 oStaticsModule.OpenFile(szFilename)
@@ -908,7 +918,7 @@ Public Class frmMain
                             ElseIf sValue = "trussjoint" Then
 
                                 'Determine the tab name from the file name
-                                Dim sFileName As String = szFilename.Substring(szFilename.LastIndexOf("\") + 1)
+                                Dim sFileName As String = szFilename.Substring(szFilename.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                                 'Create new tab
                                 Dim oDesignModule As DesignModule = CreateNewTrussJoint(sFileName)
                                 'File load
@@ -1012,7 +1022,7 @@ Public Class frmMain
             End If
 
             Dim sFilename As String = oSaveDialog.FileName
-            oTab.Text = sFilename.Substring(sFilename.LastIndexOf("\") + 1)
+            oTab.Text = sFilename.Substring(sFilename.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
 
         End If
     End Sub
@@ -1065,13 +1075,13 @@ Public Class frmMain
         Dim oNewsTab As New TabPage
         oNewsTab.Name = "News"
         oNewsTab.Text = oLanguage.GiveLine(992)
-        TabControl_Documents.TabPages.Add(oNewsTab)
         oNewsTab.ImageKey = "Brimevio_logo-16.png"
 
         'Add tab
         oNews.Dock = DockStyle.Fill
        
         oNewsTab.Controls.Add(oNews)
+        TabControl_Documents.TabPages.Add(oNewsTab)
         oNews.PanelBrowser.Controls.Add(oNewsWebBrowser)
         oNewsWebBrowser.Dock = DockStyle.Fill
         oNewsWebBrowser.ScriptErrorsSuppressed = True
@@ -1088,17 +1098,17 @@ Public Class frmMain
         Select Case oLanguage.LanguageUI
 
             Case LanguageDataBase.LanguageSelectionUI.English 
-                sStartpagePath = "http://203.0.113.10/NewsEng.html"
+                sStartpagePath = GetWebServerAddress() & "NewsEng.html"
             Case LanguageDataBase.LanguageSelectionUI.Finnish 
-                sStartpagePath = "http://203.0.113.10/NewsFin.html"
+                sStartpagePath = GetWebServerAddress() & "NewsFin.html"
             Case LanguageDataBase.LanguageSelectionUI.Swedish 
-                sStartpagePath = "http://203.0.113.10/NewsEng.html"
+                sStartpagePath = GetWebServerAddress() & "NewsEng.html"
         End Select
 
         If ConnectionAvailable(sStartpagePath) Then
             oNewsWebBrowser.Url = New Uri(sStartpagePath)
         Else
-            oNewsWebBrowser.Url = New Uri(Application.StartupPath & "\Startpage.html")
+            oNewsWebBrowser.Url = New Uri(IO.Path.Combine(Application.StartupPath, "Startpage.html"))
         End If
 
     End Sub

@@ -186,7 +186,7 @@ Public Class frmSingleLicenseWizard
 
     Private Function ActivateWithActivationKey(ByVal sActivationKey As String, ByVal sHostID As String, ByVal sPreviousActivationKey As String) As String
 
-        Dim sActivationUrl As String = "http://203.0.113.10/BrimevioWebStoreActivation/Activate.aspx?activationkey=" & sActivationKey & "&hostid=" & sHostID & "&previousactivationkey=" & sPreviousActivationKey
+        Dim sActivationUrl As String = frmMain.GetWebServerAddress() & "BrimevioWebStoreActivation/Activate.aspx?activationkey=" & sActivationKey & "&hostid=" & sHostID & "&previousactivationkey=" & sPreviousActivationKey
         Try
             Dim httpReq As HttpWebRequest = HttpWebRequest.Create(sActivationUrl)
             httpReq.Timeout = 10000

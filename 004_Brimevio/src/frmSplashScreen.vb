@@ -51,6 +51,8 @@ Public Class frmSplashScreen
     ''' Close have run on the form's own thread.
     ''' </summary>
     Public Sub CloseSplash()
+        'Already closed (before the first-run trial dialog): its thread has ended
+        If Me.InvokeRequired AndAlso Not Me.IsHandleCreated Then Return
         If Me.InvokeRequired Then
             Dim d As New CloseDelegate(AddressOf CloseSplash)
             Me.Invoke(d)
@@ -65,9 +67,10 @@ Public Class frmSplashScreen
     ''' be too busy to process paint messages.
     ''' </summary>
     Public Sub ShowStatus(ByVal message As String)
+        If lblStatus.InvokeRequired AndAlso Not lblStatus.IsHandleCreated Then Return
         If lblStatus.InvokeRequired Then
             Dim d As New UpdateStatusDelegate(AddressOf ShowStatus)
-            Me.Invoke(d, New Object() {message})
+            lblStatus.Invoke(d, New Object() {message})
         Else
             lblStatus.Text = message
             Refresh()

@@ -506,7 +506,7 @@ Public Class ColumnFootingDesignParameters
             If clsTextConversion.StringToDouble(TextBoxAllowedPressure.Text) > 0 Then
                 ' This is the inverse of the scaling in UpdateControl: typing 250 stores 0.25.
                 ' Zero or a negative value leaves the stored pressure unchanged.
-                UIObject.AllowedPressure = Math.Abs(clsTextConversion.StringToDouble(TextBoxAllowedPressure.Text / 1000))
+                UIObject.AllowedPressure = Math.Abs(clsTextConversion.StringToDouble(TextBoxAllowedPressure.Text) / 1000)
                 UpdateModel()
             End If
         End If

@@ -204,7 +204,7 @@ Partial Public Class DesignModule
 
     End Sub
 
-    Private Sub ToolStripButton_LoadCombinations_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton_LoadCombinations_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton_LoadCombinations.Click
 
         ' A new combinations dialog each time, sharing this module's language and design code; it
         ' is modal, so the module waits until it closes.
@@ -270,12 +270,12 @@ Partial Public Class DesignModule
 
     End Sub
 
-    Private Sub ToolStripButton_Report_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton_Report_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton_Report.Click
         'create report
         DesignUI.ShowReport()
     End Sub
 
-    Private Sub ToolStripButtonLoads_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButtonLoads_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonLoads.Click
 
 
         ' Without a license the load form is not opened; a message from the language database is
@@ -311,5 +311,12 @@ Partial Public Class DesignModule
     End Sub
 
     Public oMainform As Form
+
+    ''' <summary>
+    ''' Called by the host before the module is closed or hidden: hides the design form's dialogs.
+    ''' </summary>
+    Public Sub CloseDialogs()
+        DesignUI.CloseDialogs()
+    End Sub
 
 End Class

@@ -368,10 +368,10 @@ Public Class ReportTable
                 ' cell is one column right and the partner of a Full cell is one column left.
                 ' Reordering _BeamColumns breaks this.
                 CellOtherRadio = DataGridView_Beams.Item(e.ColumnIndex + 1, e.RowIndex)
-                DataGridView_Beams.Item(e.ColumnIndex + 1, 0).Value = False
+                DataGridView_Beams.Item(e.ColumnIndex + 1, e.RowIndex).Value = False
             ElseIf e.ColumnIndex = DataGridView_Beams.Columns("Column_Full").Index Then
                 CellOtherRadio = DataGridView_Beams.Item(e.ColumnIndex - 1, e.RowIndex)
-                DataGridView_Beams.Item(e.ColumnIndex - 1, 0).Value = False
+                DataGridView_Beams.Item(e.ColumnIndex - 1, e.RowIndex).Value = False
             ElseIf e.ColumnIndex = DataGridView_Beams.Columns("Column_Statics").Index Then
 
             Else

@@ -11,11 +11,6 @@ Partial Public Class StaticsUI
     Inherits System.Windows.Forms.UserControl
 
 #Region "Methods"
-    ''' <summary>
-    ''' Lets UpdateModel be called from any thread. The delegate must keep this signature so it can
-    ''' wrap UpdateModel itself.
-    ''' </summary>
-    Private Delegate Sub UpdateModelDelegate(ByVal saveModel As Boolean)
     Public Sub UpdateModel(Optional ByVal saveModel As Boolean = False)
         ' If either the tree or the 3D view is owned by another thread, the whole rebuild is
         ' handed to the UI thread. Invoke blocks until that run has finished.
@@ -102,7 +97,7 @@ Partial Public Class StaticsUI
                             Else
                                 ' An existing intermediate node near the position is reused before
                                 ' a new one is made.
-                                Dim nodeNearBy As clsNode = clsModelMaker.GetNodeCloseToDistance(UIMember.IntermediateNodes, UIloadForceOnMember.Position, UIloadForceOnMember.PositionFrom, distance)
+                                Dim nodeNearBy As clsNode = GetNodeCloseToDistance(UIMember.IntermediateNodes, UIloadForceOnMember.Position, UIloadForceOnMember.PositionFrom, distance)
                                 If nodeNearBy Is Nothing Then
                                     Dim iNode As New clsNode
                                     iNode.x = LoadPoint.x
@@ -110,7 +105,7 @@ Partial Public Class StaticsUI
                                     iNode.z = LoadPoint.z
                                     ' A GUID name keeps the hidden node distinct from user node
                                     ' names, which are used for name lookups.
-                                    iNode.Name = Guid.NewGuid.ToString
+                                    iNode.Name = System.Guid.NewGuid.ToString
                                     ' The node exists only to carry the load, so it is not drawn.
                                     iNode.Visible = False
                                     UIloadForceOnMember.Node = iNode
@@ -174,7 +169,7 @@ Partial Public Class StaticsUI
                                 End If
 
                             Else
-                                Dim nodeNearBy As clsNode = clsModelMaker.GetNodeCloseToDistance(
+                                Dim nodeNearBy As clsNode = GetNodeCloseToDistance(
                                     UIMember.IntermediateNodes,
                                     UIContinuousLoad.StartPosition,
                                     UIContinuousLoad.PositionFrom,
@@ -185,7 +180,7 @@ Partial Public Class StaticsUI
                                     iNode.x = startLoadPoint.x
                                     iNode.y = startLoadPoint.y
                                     iNode.z = startLoadPoint.z
-                                    iNode.Name = Guid.NewGuid.ToString
+                                    iNode.Name = System.Guid.NewGuid.ToString
                                     iNode.Visible = False
                                     UIContinuousLoad.StartNode = iNode
                                     oModel.AddElement(iNode)
@@ -216,7 +211,7 @@ Partial Public Class StaticsUI
                                 UIContinuousLoad.EndNode = EndNode
 
                             Else
-                                Dim nodeNearBy As clsNode = clsModelMaker.GetNodeCloseToDistance(
+                                Dim nodeNearBy As clsNode = GetNodeCloseToDistance(
                                     UIMember.IntermediateNodes,
                                     UIContinuousLoad.EndPosition,
                                     UIContinuousLoad.PositionFrom,
@@ -227,7 +222,7 @@ Partial Public Class StaticsUI
                                     iNode.x = EndLoadPoint.x
                                     iNode.y = EndLoadPoint.y
                                     iNode.z = EndLoadPoint.z
-                                    iNode.Name = Guid.NewGuid.ToString
+                                    iNode.Name = System.Guid.NewGuid.ToString
                                     iNode.Visible = False
                                     UIContinuousLoad.EndNode = iNode
                                     oModel.AddElement(iNode)
@@ -440,7 +435,7 @@ Partial Public Class StaticsUI
                     ConcreteMember.Theta = UIConcreteMember.Theta
                     ConcreteMember.DryingOutside = UIConcreteMember.DryingOutside
                     ConcreteMember.DryingTime = UIConcreteMember.DryingTime
-                    ConcreteMember.CementClass = UIConcreteMember.CementClass
+                    ConcreteMember.CementClass = CType(UIConcreteMember.CementClass, clsBeamConcrete.CementClasses)
 
                     ConcreteMember.MainRebarDiameters = UIConcreteMember.MainRebarDiameters
                     ConcreteMember.MainRebarZ = UIConcreteMember.MainRebarZ
@@ -573,7 +568,7 @@ Partial Public Class StaticsUI
                 oFooting.PierWidth = footing.PierWidth
                 oFooting.Height = footing.Height
                 oFooting.FillHeight = footing.FillHeight
-                oFooting.DryingTime = footing.DyingTime
+                oFooting.DryingTime = footing.DryingTime
                 oFooting.DryingOutside = footing.DryingOutside
                 oFooting.EarthDensity = footing.EarthDensity
                 oFooting.GroundLoading = footing.GroundLoading

@@ -193,7 +193,7 @@ Partial Public Class StaticsUI
                         oChildContLoad.ZLoadEnd = nLoadStartZ + nZPerc * nChildEnd
 
                         ' A fresh GUID keeps every child load name distinct.
-                        oChildContLoad.Name = Guid.NewGuid.ToString
+                        oChildContLoad.Name = System.Guid.NewGuid.ToString
                         oChildContLoad.StartNode = oChild.StartNode
                         oChildContLoad.EndNode = oChild.EndNode
                         oChildContLoad.IsProjectedLoad = oContLoad.IsProjectedLoad

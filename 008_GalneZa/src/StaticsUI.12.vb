@@ -218,7 +218,6 @@ Partial Public Class StaticsUI
 #End Region
 
 #Region "Run Analysis"
-    Private Delegate Sub SetResultsAvailabilityDelegate(ByVal bState As Boolean)
     Public Sub SetResultsAvailability(ByVal bState As Boolean)
         ' A call from another thread is handed to the UI thread through Invoke. Invoke waits until
         ' the update has finished.

@@ -77,9 +77,9 @@ Partial Public Class StaticsUI
                 oBeamConcrete.ShearReinforcementFactor.Clear()
 
                 '' First tests
-                If oBeamConcrete.Results Is Nothing Then Exit Sub
-                If oBeamConcrete.Results.Count = 0 Then Exit Sub
-                If oBeamConcrete.Results(0).MomentPoints Is Nothing Then Exit Sub
+                If oBeamConcrete.Results Is Nothing Then Continue For
+                If oBeamConcrete.Results.Count = 0 Then Continue For
+                If oBeamConcrete.Results(0).MomentPoints Is Nothing Then Continue For
 
                 ''Create the concrete section.
                 Dim oSection As New concrete.ConcreteSection

@@ -35,7 +35,7 @@ Partial Public Class StaticsUI
             fs.WriteLine("<td>")
             ' The image is saved with a full path into _sReportFolder but linked by file name
             ' only, so the HTML file must be written to the same folder for the image to show.
-            Dim sImageFileName = _sReportFolder & "\" & GUID & ".png"
+            Dim sImageFileName = _sReportFolder & IO.Path.DirectorySeparatorChar & GUID & ".png"
             Dim nSize() As Integer = oGDIView.GetPictureSize()
             Dim oBitmap As New Bitmap(nSize(0), nSize(1))
             Dim oGraphics As Graphics = Graphics.FromImage(oBitmap)

@@ -114,6 +114,9 @@ Partial Public Class StaticsUI
                 Dim oMember As clsBeamSteel
                 oMember = oListOfMembers(i)
                 Dim oSteelMember As New Steel.SteelMember(oMember, DesignCode, sOutputReportLocation)
+                oSteelMember.oUIMember = DataModel.getMemberWithId(oMember.Id)
+                oSteelMember.oModel = oModel
+                oSteelMember.LDB = oLDBSteel
                 oSteelMember.Design(True)
                 oListOfOutputHTMLs.Add(oSteelMember.ReportPath)
             End If
@@ -121,6 +124,9 @@ Partial Public Class StaticsUI
                 Dim oMember As clsBeamConcrete
                 oMember = oListOfMembers(i)
                 Dim oConcreteMember As New concrete.ConcreteMember(oMember, DesignCode, sOutputReportLocation)
+                oConcreteMember.oUIMember = DataModel.getMemberWithId(oMember.Id)
+                oConcreteMember.oModel = oModel
+                oConcreteMember.LDB = oLDBConcrete
                 oConcreteMember.Design(True)
                 oListOfOutputHTMLs.Add(oConcreteMember.ReportPath)
             End If
@@ -128,6 +134,9 @@ Partial Public Class StaticsUI
                 Dim oMember As clsBeamTimber
                 oMember = oListOfMembers(i)
                 Dim oTimberMember As New Timber.TimberMember(oMember, DesignCode, sOutputReportLocation)
+                oTimberMember.oUIMember = DataModel.getMemberWithId(oMember.Id)
+                oTimberMember.oModel = oModel
+                oTimberMember.LDB = oLDBTimber
                 oTimberMember.Design(True)
                 oListOfOutputHTMLs.Add(oTimberMember.ReportPath)
             End If
@@ -346,9 +355,9 @@ Partial Public Class StaticsUI
                             aLoadIds2.Add(oTJoint.Id)
                         End If
                     End If
-                    For Each iLoad As Long In aLoadIds2
-                        DataModel.removeLoad(iLoad)
-                    Next
+                Next
+                For Each iLoad As Long In aLoadIds2
+                    DataModel.removeJoint(iLoad)
                 Next
 
                 '   Delete Continuous Loads attached to this member

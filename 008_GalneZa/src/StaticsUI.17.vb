@@ -38,6 +38,9 @@ Partial Public Class StaticsUI
         Application.DoEvents()
         For Each oBeamConcrete As clsBeamConcrete In oElements
             Dim oConcreteMember As New concrete.ConcreteMember(CType(oBeamConcrete, clsBeam), DesignCode, _sReportFolder)
+            oConcreteMember.oUIMember = DataModel.getMemberWithId(oBeamConcrete.Id)
+            oConcreteMember.oModel = oModel
+            oConcreteMember.LDB = oLDBConcrete
             oConcreteMember.Design(True)
             ReportFiles.Add(oConcreteMember.ReportPath)
             CurrentValue += 1

@@ -49,7 +49,7 @@ Partial Public Class StaticsUI
         ' The Properties tab is kept and the Statics tab is only emptied. Every other tab is
         ' removed.
         If TabControl_Element.TabPages.Count > 1 Then
-            For Each TabPage As TabPage In TabControl_Element.TabPages
+            For Each TabPage As TabPage In TabControl_Element.TabPages.Cast(Of TabPage).ToList()
                 Select Case TabPage.Name
                     Case Is = "TabPage_Properties" : Continue For
                     Case Is = "TabPage_Statics" : TabPage.Controls.Clear()
@@ -221,6 +221,7 @@ Partial Public Class StaticsUI
             ' DataModel is declared WithEvents, so this assignment moves the tree view handlers to
             ' the restored model.
             DataModel = UndoModels.Pop
+            DesignCode.LoadList = DataModel.LoadList
 
             UpdateTreeView()
             UpdateModel(False)
@@ -239,6 +240,7 @@ Partial Public Class StaticsUI
 
             DataModel = Nothing
             DataModel = RedoModels.Pop
+            DesignCode.LoadList = DataModel.LoadList
 
             UpdateTreeView()
             UpdateModel(False)

@@ -7,8 +7,6 @@ Partial Public Class StaticsUI
 
 #Region "Declaration"
 
-    Private VersionOfOpenedFile As Double
-
 #End Region
 
 #Region "Load"

@@ -3,12 +3,6 @@ Imports JalmeTra
 Partial Public Class StaticsUI
     Inherits System.Windows.Forms.UserControl
 
-    ''' <summary>
-    ''' Compared against 2012.1 while reading members. At or above it, end nodes are found by
-    ''' numeric id and members are added with their own Id. Below it, nodes are found by name.
-    ''' </summary>
-    Private VersionOfOpenedFile As Double
-
 #Region " RRW: Reading File"
     ''' <summary>
     ''' Parses one SECTION line of quoted attributes. It rebuilds it as a "name = v1,v2,..." line

@@ -10,8 +10,6 @@ Imports BrimevioFileIO
 Partial Public Class StaticsUI
     Inherits System.Windows.Forms.UserControl
 
-    Private VersionOfOpenedFile As Double
-
     Private Sub ReadColumnFooting(ByVal oFile As StreamReader, ByVal szLine As String, ByVal oParentNode As TreeNode)
 
         Dim oColumnFooting As New clsUIColumnFooting

@@ -107,10 +107,10 @@ Partial Public Class StaticsUI
             Case "usesecondaryeffects"
 
                 'Set wood member proprties
-            Case "bucklinglenghtz" : oObject.BucklingLenghtZ = clsTextConversion.StringToDouble(szPropertyValue)
+            Case "bucklinglenghtz" : oObject.BucklingLenghtZ = ZenneVan.clsTextConversion.StringToDouble(szPropertyValue)
             ' Keys keep the property spelling "lenght". A name spelled "length" matches no Case
             ' and is silently ignored.
-            Case "bucklinglenghty" : oObject.BucklingLenghtY = clsTextConversion.StringToDouble(szPropertyValue)
+            Case "bucklinglenghty" : oObject.BucklingLenghtY = ZenneVan.clsTextConversion.StringToDouble(szPropertyValue)
             ' CInt on text rounds a fraction to the nearest integer, taking the even one on a tie:
             ' "2.5" gives 2 and "3.5" gives 4. Values outside the Int32 range throw
             ' OverflowException.

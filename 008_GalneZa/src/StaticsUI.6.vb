@@ -9,11 +9,6 @@ Partial Public Class StaticsUI
 #End Region
 
 #Region "Members"
-    ''' <summary>
-    ''' This is compared against 2012.1 and 2017.1 to choose between name-based and number-based
-    ''' references. It must be set before any Read routine runs.
-    ''' </summary>
-    Private VersionOfOpenedFile As Double
 
 
     ''' <summary>
@@ -131,7 +126,7 @@ Partial Public Class StaticsUI
             ElseIf szLine.StartsWith("<FORCEONMEMBER ") Then
                 ReadForceOnMember(szLine, oLoadParent)
 
-            ElseIf szLine.StartsWith("<CONTINUOUSCONSTANTLOAD ") OrElse szLine.StartsWith("<CONTINOUSLOAD ") Then
+            ElseIf szLine.StartsWith("<CONTINUOUSCONSTANTLOAD ") OrElse szLine.StartsWith("<CONTINUOUSLOAD ") Then
                 ' Both spellings of the start tag are read as a constant load.
                 ReadContinuousConstantLoad(szLine, oLoadParent)
 

@@ -99,7 +99,7 @@ Partial Public Class StaticsUI
             If TabControl_Element.TabPages.Count > 1 Then
                 ' Keeps TabPage_Properties untouched, empties TabPage_Statics, and drops every
                 ' other tab, such as the design tabs added for the previous element.
-                For Each oTabpage As TabPage In TabControl_Element.TabPages
+                For Each oTabpage As TabPage In TabControl_Element.TabPages.Cast(Of TabPage).ToList()
                     Select Case oTabpage.Name
                         Case "TabPage_Properties"
                         Case "TabPage_Statics"
@@ -401,7 +401,7 @@ Partial Public Class StaticsUI
         ' Any tab other than Properties and Statics is removed before new ones are added, so a
         ' later call does not pile up a second set of design tabs.
         If oTabControl.TabPages.Count > 2 Then
-            For Each oTabpage As TabPage In oTabControl.TabPages
+            For Each oTabpage As TabPage In oTabControl.TabPages.Cast(Of TabPage).ToList()
                 Select Case oTabpage.Name
                     Case "TabPage_Properties"
                     Case "TabPage_Statics"

@@ -7,8 +7,6 @@ Imports System.IO
 Partial Public Class StaticsUI
     Inherits UserControl
 
-    Private VersionOfOpenedFile As Double
-
 #Region "OpenFile"
 
     Private Sub ReadContinuousTrapezoidalLoad(ByVal szLine As String, ByVal oParentNode As TreeNode)

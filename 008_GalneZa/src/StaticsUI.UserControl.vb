@@ -573,7 +573,7 @@ Partial Public Class StaticsUI
         Dim strTempFolder As String = System.IO.Path.GetTempPath
 
         'HTML file with geometry and loads:
-        Dim sFileName As String = _sReportFolder + "\" & GUID + "_statics.html"
+        Dim sFileName As String = _sReportFolder + IO.Path.DirectorySeparatorChar & GUID + "_statics.html"
         CreateStaticsReport(sFileName, strCSSLink)
 
         Return sFileName

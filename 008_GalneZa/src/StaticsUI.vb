@@ -85,7 +85,7 @@ Partial Public Class StaticsUI
     ''' UpdateLanguage reads only element 0 of this list, and only when the list is not empty.
     ''' </summary>
     Public SelectedUIObjects As New List(Of clsUIObject)
-    Dim VersionOfOpenedFile = -1.0
+    Private VersionOfOpenedFile As Double = -1.0
 
     'Undo/Redo Models
     Private UndoModels As New Stack(Of DataModel)
@@ -369,15 +369,15 @@ Partial Public Class StaticsUI
     End Sub
     ''' <summary>
     ''' Returns True only when the dialog closes with OK. The chosen path is left in
-    ''' oMainForm.OpenFileDialog1.FileName for the caller. oMainForm must be set before this is
-    ''' called.
+    ''' OpenFileDialog1.FileName for the caller.
     ''' </summary>
+    Private OpenFileDialog1 As New OpenFileDialog With {.Filter = "Brimevio document files|*.brimevio"}
     Private Function QueryFilename() As Boolean
         'Result: true if a file has been chosen
 
         Dim sResult As Boolean = False
 
-        With Me.oMainForm.OpenFileDialog1
+        With Me.OpenFileDialog1
             ' Clearing FileName stops the dialog from opening with the last chosen file already
             ' filled in.
             .FileName = ""

@@ -135,7 +135,7 @@ Public Class TimberMemberDesignParameters
     ''' This reads the UI object without a null check, so it must already be set.
     ''' </summary>
     Private Sub SetSupports()
-        TextBox_MemberSupportWidth.Text = Me._oUIObject.MemberSupportWidth()
+        TextBox_MemberSupportWidth.Text = Me._oUIObject.MemberSupportWidth
         TextBox_OtherWidths.Text = Me._oUIObject.OtherSupportWidth
         If Me._oUIObject.UseManualMemberwidth Then
             RadioButtonManWidth.Checked = True

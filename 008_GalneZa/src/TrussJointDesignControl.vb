@@ -38,6 +38,9 @@ Public Class TrussJointDesignControl
 
         Dim FilePath As String = BrimevioFileIO.clsPaths.GetTempPath & System.Guid.NewGuid.ToString
 
+        ' A new joint for each run, so braces of the previously shown joint do not carry over.
+        TrussDesign = New Steel.TrussJoint
+        TrussDesign.ReportFolder = FilePath
         TrussDesign.oDesignCode = UIControl.DesignCode
         TrussDesign.LDB = UIControl.oLDBSteel
 

@@ -206,7 +206,7 @@ Partial Public Class frmAddForceOnMember
         End If
 
         ' SelectedIndex is stored straight into the enum, so the combo's item order must match
-        ' LoadCoordinateSystems. Index 0 is the member system and 1 is the world system, as the
+        ' LoadCoordinateSystems. Index 0 is the world system and 1 is the member system, as the
         ' load handler and the label switch assume.
         Me.CoordinateSystem = Me.ComboBox_CoordinateSystem.SelectedIndex
         _sLoadName = Me.TextBox_Name.Text
@@ -266,14 +266,14 @@ Partial Public Class frmAddForceOnMember
         ' Index 0 needs at least one load case. If the list is empty, this line throws.
         Me.ComboBox_Case.SelectedIndex = 0
         If oLoad.CoordinateSystem = LoadCoordinateSystems.WorldCoordinateSystem Then
-            Me.ComboBox_CoordinateSystem.SelectedIndex = 1
-        End If
-        If oLoad.CoordinateSystem = LoadCoordinateSystems.MemberCoordinateSystem Then
             Me.ComboBox_CoordinateSystem.SelectedIndex = 0
         End If
-        ' World labels are lower case and member labels upper case. This must agree with the
+        If oLoad.CoordinateSystem = LoadCoordinateSystems.MemberCoordinateSystem Then
+            Me.ComboBox_CoordinateSystem.SelectedIndex = 1
+        End If
+        ' Member labels are lower case and world labels upper case. This must agree with the
         ' SelectedIndexChanged handler.
-        If oLoad.CoordinateSystem = LoadCoordinateSystems.WorldCoordinateSystem Then
+        If oLoad.CoordinateSystem = LoadCoordinateSystems.MemberCoordinateSystem Then
             Me.LabelFX.Text = "fx"
             Me.LabelFY.Text = "fy"
             Me.LabelFZ.Text = "fz"

@@ -426,6 +426,8 @@ Public Class frmImportModel
         If MemberType = frmAddMember.MemberTypes.Steel Then _oMaterial = New clsMaterial(clsMaterial.MaterialTypes.Steel, "S355")
         If MemberType = frmAddMember.MemberTypes.Timber Then _oMaterial = New clsMaterial(clsMaterial.MaterialTypes.Timber, "C24")
         If MemberType = frmAddMember.MemberTypes.Concrete Then _oMaterial = New clsMaterial(clsMaterial.MaterialTypes.Concrete, "C25/30")
+        TextBox_Material.Text = _oMaterial.Name
+        SelectedMaterial = _oMaterial
 
         If MemberType = frmAddMember.MemberTypes.Steel Then SelectedSection = New clsSection(frmSectionDatabase.MaterialTypes.Steel, sSubName, sPartName)
         If MemberType = frmAddMember.MemberTypes.Timber Then SelectedSection = New clsSection(frmSectionDatabase.MaterialTypes.Timber, sSubName, sPartName)

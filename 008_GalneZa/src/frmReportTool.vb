@@ -106,7 +106,7 @@ Public Class frmReportTool
             Return _StaticsAllFile
         End Get
         Set(ByVal Value As String)
-            Value = _StaticsAllFile
+            _StaticsAllFile = Value
         End Set
     End Property
 
@@ -168,7 +168,7 @@ Public Class frmReportTool
             Return _PrintReportFile
         End Get
         Set(ByVal Value As String)
-            Value = _PrintReportFile
+            _PrintReportFile = Value
         End Set
     End Property
 

@@ -1,0 +1,277 @@
+Imports System.Reflection
+Imports Xunit
+Imports GalneZa
+Imports JalmeTra
+Imports ZenneVan
+
+Public Class GalneZaDesignTests
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Private Shared Function Language() As LanguageDataBase
+        Dim oLanguage As New LanguageDataBase(LanguageDataBase.Report.Report_english)
+        oLanguage.InitializeArray()
+        Return oLanguage
+    End Function
+
+    ' The statics tab as frmMain.CreateNewStatics builds it (licence granted), shown in a host window.
+    Private Shared Function NewStatics() As StaticsUI
+        ' frmMain's start-up copies the empty user section libraries into the user's folder.
+        For Each sFile In {"UserSteelSections.txt", "UserTimberSections.txt", "UserConcreteSections.txt"}
+            Dim sTarget = BrimevioFileIO.clsPaths.GetUserRoamingApplicationDataFolder() & sFile
+            If Not IO.File.Exists(sTarget) Then IO.File.Copy(BrimevioFileIO.clsPaths.GetResourcesPath() & sFile, sTarget)
+        Next
+        Dim oHost As New Form With {.Width = 1200, .Height = 800}
+        Dim oUI As New StaticsUI
+        oUI.oLanguage = Language()
+        oUI.oMainForm = oHost
+        Dim oCode As New DesignCode
+        oCode.oLanguage = oUI.oLanguage
+        oCode.SetDefaultGammaFactors()
+        oCode.RefreshCases()
+        oUI.DesignCode = oCode
+        Dim oTabs As New TabControl With {.Dock = DockStyle.Fill}
+        oHost.Controls.Add(oTabs)
+        Dim oTab As New TabPage("Statics")
+        oTabs.TabPages.Add(oTab)
+        oTab.Controls.Add(oUI)
+        oUI.Dock = DockStyle.Fill
+        oUI.License = True
+        oHost.Show()
+        Application.DoEvents()
+        Return oUI
+    End Function
+
+    Private Shared Function Member(ByVal o As Object, ByVal sName As String) As Object
+        Dim p = o.GetType().GetProperty(sName, Flags)
+        If p IsNot Nothing Then Return p.GetValue(o)
+        Return o.GetType().GetField(sName, Flags).GetValue(o)
+    End Function
+
+    Private Shared Sub Click(ByVal o As Object, ByVal sName As String)
+        Dim oItem = Member(o, sName)
+        If TypeOf oItem Is ToolStripItem Then CType(oItem, ToolStripItem).PerformClick() Else CType(oItem, Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Dialog(ByVal oUI As StaticsUI, ByVal sField As String) As Form
+        Dim oForm As Form = Member(oUI, sField)
+        oForm.Show()
+        Application.DoEvents()
+        Return oForm
+    End Function
+
+    ' Answers the pending snap requests as clicks in the 3D view do, then runs the callback.
+    Private Shared Sub Snap(ByVal oUI As StaticsUI, ByVal ParamArray aPicks() As Object)
+        With oUI.oGDIView
+            For Each oPick In aPicks
+                Dim oRequest = .SnapRequests(0)
+                If TypeOf oPick Is clsPoint3D Then oRequest.SelectedPoint = oPick Else oRequest.SelectedObject = oPick
+                .FinishedSnapRequests.Add(oRequest)
+                .SnapRequests.Remove(oRequest)
+            Next
+            .IsSelectionModeActive = False
+            .SnapFinishedFunction()
+        End With
+        Application.DoEvents()
+    End Sub
+
+    ' A steel column (0,0,0)-(0,0,3) on a fixed support with a column footing, a timber beam
+    ' (0,0,3)-(3,0,3) and a concrete beam (0,0,3)-(0,3,3), 10 kN in X at the column top; analysed.
+    Private Shared Function AnalysedFrame() As StaticsUI
+        Dim oUI = NewStatics()
+        Dim oAddMember = Dialog(oUI, "ofrmAddMember")
+        Dim oType As ComboBox = Member(oAddMember, "ComboBox_MemberType")
+        Dim aEnds As clsPoint3D() = {New clsPoint3D(0, 0, 0), New clsPoint3D(3, 0, 3), New clsPoint3D(0, 3, 3)}
+        For iType As Integer = 0 To 2
+            If iType > 0 Then oType.SelectedIndex = iType
+            Click(oAddMember, "Button_Draw")
+            If iType = 0 Then Snap(oUI, aEnds(0), New clsPoint3D(0, 0, 3)) Else Snap(oUI, New clsPoint3D(0, 0, 3), aEnds(iType))
+        Next
+        Dim oAddSupport = Dialog(oUI, "ofrmAddSupport")
+        Click(oAddSupport, "Button_Draw")
+        Snap(oUI, New clsPoint3D(0, 0, 0))
+        Dim oAddFooting = Dialog(oUI, "ofrmAddColumnFooting")
+        Click(oAddFooting, "btnOK")
+        Snap(oUI, oUI.oModel.GetElement(oUI.DataModel.SupportList(0).Name, "clsSupport"))
+        Dim oAddForce = Dialog(oUI, "ofrmAddForceOnMember")
+        CType(Member(oAddForce, "TextBox_Fx"), TextBox).Text = "10"
+        CType(Member(oAddForce, "RadioButtonEnd"), RadioButton).Checked = True
+        Click(oAddForce, "Button_OK")
+        Dim oColumn As clsBeam = oUI.oModel.GetElement(oUI.DataModel.MemberList(0).Name, "clsBeamSteel")
+        Snap(oUI, New clsMemberLine(New List(Of clsPoint3D) From {oColumn.StartPoint, oColumn.EndPoint}) With {.ModelElementReference = oColumn})
+        Click(oUI, "ToolStripButton_RunAnalysis")
+        Assert.True(oUI.ResultsAreValid)
+        Return oUI
+    End Function
+
+    ' What the design tab shows as the highest ratio, e.g. "87 %".
+    Private Shared Function ShownRatio(ByVal oControl As Control) As String
+        Return oControl.Controls.Find("Label_MaxRatio", True)(0).Text
+    End Function
+
+    Private Shared Function Percent(ByVal dUR As Double) As String
+        Return String.Format("{0:0}", 100 * dUR) & " %"
+    End Function
+
+    <Fact>
+    Public Sub DesignTabsOfSelectedElementsShowTheirRatios()
+        Dim oUI = AnalysedFrame()
+        Dim sFolder As String = BrimevioFileIO.clsPaths.GetTempPath & Guid.NewGuid.ToString
+
+        ' Steel column.
+        Dim oUISteel As clsUIMember = oUI.DataModel.MemberList(0)
+        oUI.SelectObject(oUISteel.TreeNode, False)
+        Dim oSteelControl As SteelMemberDesignControl = Member(oUI, "oSteelMemberDesignControl")
+        Assert.True(CType(oSteelControl.Controls.Find("GroupBox_Ratio", True)(0), GroupBox).Enabled)
+        Dim oSteel As New Steel.SteelMember(oUI.oModel.GetElement(oUISteel.Name, "clsBeamSteel"), oUI.DesignCode, sFolder)
+        oSteel.oUIMember = oUISteel
+        oSteel.oModel = oUI.oModel
+        oSteel.LDB = oUI.oLDBSteel
+        oSteel.Design(False)
+        Assert.True(oSteel.UR > 0)
+        Assert.Equal(Percent(oSteel.UR), ShownRatio(oSteelControl))
+
+        ' Timber beam.
+        Dim oUITimber As clsUIMember = oUI.DataModel.MemberList(1)
+        oUI.SelectObject(oUITimber.TreeNode, False)
+        Dim oTimberControl As TimberMemberDesignControl = Member(oUI, "oTimberMemberDesignControl")
+        Dim oTimber As New Timber.TimberMember(oUI.oModel.GetElement(oUITimber.Name, "clsBeamTimber"), oUI.DesignCode, sFolder)
+        oTimber.oUIMember = oUITimber
+        oTimber.oModel = oUI.oModel
+        oTimber.LDB = oUI.oLDBTimber
+        oTimber.Design(False)
+        Assert.True(oTimber.UR > 0)
+        Assert.Equal(Percent(oTimber.UR), ShownRatio(oTimberControl))
+
+        ' Concrete beam.
+        Dim oUIConcrete As clsUIMember = oUI.DataModel.MemberList(2)
+        oUI.SelectObject(oUIConcrete.TreeNode, False)
+        Dim oConcreteControl As ConcreteMemberDesignControl = Member(oUI, "oConcreteMemberDesignControl")
+        Dim oConcrete As New concrete.ConcreteMember(oUI.oModel.GetElement(oUIConcrete.Name, "clsBeamConcrete"), oUI.DesignCode, sFolder)
+        oConcrete.oUIMember = oUIConcrete
+        oConcrete.oModel = oUI.oModel
+        oConcrete.LDB = oUI.oLDBConcrete
+        oConcrete.Design(False)
+        Assert.True(oConcrete.UR > 0)
+        Assert.Equal(Percent(oConcrete.UR), ShownRatio(oConcreteControl))
+
+        ' Column footing.
+        Dim oUIFooting As clsUIColumnFooting = oUI.DataModel.ColumnFootingList(0)
+        oUI.SelectObject(oUIFooting.TreeNode, False)
+        Dim oFooting As New ColumnFooting.ColumnFooting(oUI.oModel.GetElement(oUIFooting.Name, "clsColumnFooting"), oUI.DesignCode, sFolder)
+        oFooting.LDB = oUI.oLDBFooting
+        oFooting.LDBConcrete = oUI.oLDBConcrete
+        oFooting.Design(False)
+        Assert.True(oFooting.UR > 0)
+        Assert.Equal(Percent(oFooting.UR), ShownRatio(oUI.oColumnFootingDesignControl))
+    End Sub
+
+    <Fact>
+    Public Sub WithoutLicenceTheRatioGroupStaysDisabled()
+        Dim oUI = AnalysedFrame()
+        oUI.License = False
+        oUI.SelectObject(oUI.DataModel.MemberList(0).TreeNode, False)
+        Assert.False(CType(oUI.oSteelMemberDesignControl.Controls.Find("GroupBox_Ratio", True)(0), GroupBox).Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub ReportToolWritesSummaryAndMaterialListOfTheMembers()
+        Dim oUI = AnalysedFrame()
+        Dim sSummary As String = Nothing, sMaterials As String = Nothing, aRatios As New Dictionary(Of String, Double)
+        ' The report tool is modal: read its pages once it is up, then close it.
+        Dim oTimer As New Timer With {.Interval = 100}
+        AddHandler oTimer.Tick, Sub()
+                                    For Each oForm As Form In Application.OpenForms
+                                        If TypeOf oForm Is frmReportTool Then
+                                            oTimer.Stop()
+                                            Dim oTool As frmReportTool = oForm
+                                            sSummary = IO.File.ReadAllText(oTool.SummaryReportFile)
+                                            sMaterials = IO.File.ReadAllText(oTool.MaterialListFile)
+                                            For Each oPair In CType(Member(oTool, "ReportFiles"), IDictionary)
+                                                aRatios.Add(oPair.Key, oPair.Value.Ratio)
+                                            Next
+                                            oTool.Close()
+                                            Exit For
+                                        End If
+                                    Next
+                                End Sub
+        oTimer.Start()
+        Try
+            Click(oUI, "ToolStripButton_Report")
+        Finally
+            oTimer.Dispose()
+        End Try
+        Assert.NotNull(sSummary)
+        For Each oUIMember As clsUIMember In oUI.DataModel.MemberList
+            Assert.Contains(oUIMember.Name, sSummary)
+            Assert.Contains(oUIMember.Name, aRatios.Keys)
+            Assert.Contains(String.Format("{0:0.00}", aRatios(oUIMember.Name)), sSummary)
+            Assert.Contains(oUIMember.Material.Name, sMaterials)
+        Next
+        Assert.Contains(oUI.DataModel.ColumnFootingList(0).Name, sSummary)
+    End Sub
+
+    <Fact>
+    Public Sub TrussJointModuleCalculatesSavesAndOpensTheSameJoint()
+        ' As frmMain.CreateNewTrussJoint builds the module.
+        Dim oHost As New Form With {.Width = 1200, .Height = 800}
+        Dim NewModule = Function() As DesignModule
+                            Dim oModule As New DesignModule
+                            oModule.oLanguage = Language()
+                            oModule.oMainform = oHost
+                            oModule.DesignCode = New DesignCode
+                            oModule.DesignUI = New TrussJointDesignForm
+                            oModule.License = True
+                            oHost.Controls.Clear()
+                            oHost.Controls.Add(oModule)
+                            oModule.Dock = DockStyle.Fill
+                            Application.DoEvents()
+                            Return oModule
+                        End Function
+        oHost.Show()
+        Dim oFirst = NewModule()
+        Dim oForm As TrussJointDesignForm = oFirst.DesignUI
+        Assert.True(oForm.oJoint.UR > 0)
+
+        ' A gap of 30 mm and a 5 mm weld change the joint; the ratio follows.
+        CType(Member(oForm, "TextBoxGap"), TextBox).Text = "30"
+        CType(Member(oForm, "TextBoxWelda"), TextBox).Text = "5"
+        Application.DoEvents()
+        Dim dUR As Double = oForm.oJoint.UR
+        Dim dURWeld As Double = oForm.oJoint.URWeld1
+
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".brimevio")
+        Try
+            oForm.SaveFile(sFile)
+            Dim oSecond = NewModule()
+            Dim oOpened As TrussJointDesignForm = oSecond.DesignUI
+            oOpened.OpenFile(sFile)
+            Assert.Equal(30.0, oOpened.oJoint.g, 6)
+            Assert.Equal(5.0, oOpened.oJoint.a, 6)
+            Assert.Equal(oForm.oJoint.Chord.Section.Name, oOpened.oJoint.Chord.Section.Name)
+            Assert.Equal(dUR, oOpened.oJoint.UR, 6)
+            Assert.Equal(dURWeld, oOpened.oJoint.URWeld1, 6)
+
+            ' The toolbar's Report button shows the joint's report file in a modal window.
+            Dim sReport As String = Nothing
+            Dim oTimer As New Timer With {.Interval = 100}
+            AddHandler oTimer.Tick, Sub()
+                                        For Each oOpen As Form In Application.OpenForms
+                                            If TypeOf oOpen Is DesignModuleReport Then
+                                                oTimer.Stop()
+                                                sReport = CType(oOpen, DesignModuleReport).oReportControl.HTMLFile
+                                                oOpen.Close()
+                                                Exit For
+                                            End If
+                                        Next
+                                    End Sub
+            oTimer.Start()
+            Click(oSecond, "ToolStripButton_Report")
+            oTimer.Dispose()
+            Assert.True(IO.File.Exists(sReport))
+            Assert.Contains(oOpened.oJoint.Name, IO.File.ReadAllText(sReport))
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+End Class

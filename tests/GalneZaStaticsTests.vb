@@ -1,0 +1,261 @@
+Imports System.Reflection
+Imports Xunit
+Imports GalneZa
+Imports JalmeTra
+Imports ZenneVan
+
+Public Class GalneZaStaticsTests
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ' The statics tab as frmMain.CreateNewStatics builds it, shown in a host window.
+    Private Shared Function NewStatics() As StaticsUI
+        ' frmMain's start-up copies the empty user section libraries into the user's folder.
+        For Each sFile In {"UserSteelSections.txt", "UserTimberSections.txt", "UserConcreteSections.txt"}
+            Dim sTarget = BrimevioFileIO.clsPaths.GetUserRoamingApplicationDataFolder() & sFile
+            If Not IO.File.Exists(sTarget) Then IO.File.Copy(BrimevioFileIO.clsPaths.GetResourcesPath() & sFile, sTarget)
+        Next
+        Dim oLanguage As New LanguageDataBase(LanguageDataBase.Report.Report_english)
+        oLanguage.InitializeArray()
+        Dim oHost As New Form With {.Width = 1200, .Height = 800}
+        Dim oUI As New StaticsUI
+        oUI.oLanguage = oLanguage
+        oUI.oMainForm = oHost
+        Dim oCode As New DesignCode
+        oCode.oLanguage = oLanguage
+        oCode.SetDefaultGammaFactors()
+        oCode.RefreshCases()
+        oUI.DesignCode = oCode
+        Dim oTabs As New TabControl With {.Dock = DockStyle.Fill}
+        oHost.Controls.Add(oTabs)
+        Dim oTab As New TabPage("Statics")
+        oTabs.TabPages.Add(oTab)
+        oTab.Controls.Add(oUI)
+        oUI.Dock = DockStyle.Fill
+        oUI.License = True
+        oHost.Show()
+        Application.DoEvents()
+        Return oUI
+    End Function
+
+    Private Shared Function Member(ByVal o As Object, ByVal sName As String) As Object
+        Dim p = o.GetType().GetProperty(sName, Flags)
+        If p IsNot Nothing Then Return p.GetValue(o)
+        Return o.GetType().GetField(sName, Flags).GetValue(o)
+    End Function
+
+    Private Shared Sub Click(ByVal o As Object, ByVal sName As String)
+        Dim oItem = Member(o, sName)
+        If TypeOf oItem Is ToolStripItem Then CType(oItem, ToolStripItem).PerformClick() Else CType(oItem, Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Dialog(ByVal oUI As StaticsUI, ByVal sField As String) As Form
+        Dim oForm As Form = Member(oUI, sField)
+        oForm.Show()
+        Application.DoEvents()
+        Return oForm
+    End Function
+
+    ' Answers the pending snap requests as a click in the 3D view does, then runs the callback.
+    Private Shared Sub Snap(ByVal oUI As StaticsUI, ByVal ParamArray aPicks() As Object)
+        With oUI.oGDIView
+            For Each oPick In aPicks
+                Dim oRequest = .SnapRequests(0)
+                If TypeOf oPick Is clsPoint3D Then oRequest.SelectedPoint = oPick Else oRequest.SelectedObject = oPick
+                .FinishedSnapRequests.Add(oRequest)
+                .SnapRequests.Remove(oRequest)
+            Next
+            .IsSelectionModeActive = False
+            .SnapFinishedFunction()
+        End With
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function MemberLine(ByVal oUI As StaticsUI, ByVal oUIMember As clsUIMember) As clsMemberLine
+        For Each oElement In oUI.oModel.Elements
+            If TypeOf oElement Is clsBeam AndAlso CType(oElement, clsBeam).Id = oUIMember.Id Then
+                Dim oBeam As clsBeam = oElement
+                Return New clsMemberLine(New List(Of clsPoint3D) From {oBeam.StartPoint, oBeam.EndPoint}) With {.ModelElementReference = oBeam}
+            End If
+        Next
+        Return Nothing
+    End Function
+
+    ' Column (0,0,0)-(0,0,3), beam (0,0,3)-(4,0,3), fixed support at the column base, 10 kN in X at the column top.
+    Private Shared Function BuildFrame() As StaticsUI
+        Dim oUI = NewStatics()
+        Dim oAddMember = Dialog(oUI, "ofrmAddMember")
+        Click(oAddMember, "Button_Draw")
+        Snap(oUI, New clsPoint3D(0, 0, 0), New clsPoint3D(0, 0, 3))
+        Click(oAddMember, "Button_Draw")
+        Snap(oUI, New clsPoint3D(0, 0, 3), New clsPoint3D(4, 0, 3))
+        Dim oAddSupport = Dialog(oUI, "ofrmAddSupport")
+        Click(oAddSupport, "Button_Draw")
+        Snap(oUI, New clsPoint3D(0, 0, 0))
+        Dim oAddForce = Dialog(oUI, "ofrmAddForceOnMember")
+        CType(Member(oAddForce, "TextBox_Fx"), TextBox).Text = "10"
+        CType(Member(oAddForce, "RadioButtonEnd"), RadioButton).Checked = True
+        Click(oAddForce, "Button_OK")
+        Snap(oUI, MemberLine(oUI, oUI.DataModel.MemberList(0)))
+        Return oUI
+    End Function
+
+    <Fact>
+    Public Sub FrameFromAddDialogsGivesHandCalculatedReactionAndMoment()
+        Dim oUI = BuildFrame()
+        Assert.Equal(2, oUI.DataModel.MemberList.Count)
+        oUI.SelectObject(oUI.DataModel.MemberList(0).TreeNode, False)
+        Click(oUI, "ToolStripButton_RunAnalysis")
+        Assert.True(oUI.oGDIView.ResultsAreValid)
+        ' The selected column gets its results and design tabs, each holding its panel.
+        Dim oTabs As TabControl = Member(oUI, "TabControl_Element")
+        Assert.True(oTabs.TabPages.Count > 2)
+        Assert.All(oTabs.TabPages.Cast(Of TabPage), Sub(p) Assert.Single(p.Controls))
+
+        ' Characteristic SLS: the dead case (load and self weight) with factor 1.
+        Dim iComb As Integer = oUI.DesignCode.LoadCombinations.FindIndex(Function(c) c.CombinationType = clsLoadCombination.CombinationTypes.SLSCharacteristic)
+        Dim oColumn As clsUIMember = oUI.DataModel.MemberList(0)
+        Dim w As Double = 9.81 * oColumn.Section.Area * oColumn.Material.Rho / 1000 ' kN/m
+        Dim oSupport As clsSupport = oUI.oModel.GetElement(oUI.DataModel.SupportList(0).Name, "clsSupport")
+        Dim aReaction As Double() = oSupport.Reactions(iComb)
+        Assert.Equal(10.0, Math.Abs(aReaction(0)) / 1000, 2)
+        Assert.Equal(7 * w, Math.Abs(aReaction(2)) / 1000, 2)
+        Assert.Equal(10 * 3 + w * 4 * 2, Math.Abs(aReaction(4)) / 1000, 2)
+
+        ' The column's moment at its base carries the same 30 kNm + beam self weight.
+        Dim oBeam As clsBeam = oUI.oModel.GetElement(oColumn.Name, "clsBeamSteel")
+        Dim v = oBeam.Results(iComb).MomentPoints(0).Vector
+        Dim dMax = Math.Max(Math.Abs(v.i), Math.Max(Math.Abs(v.j), Math.Abs(v.k)))
+        Assert.Equal(10 * 3 + w * 4 * 2, dMax / 1000, 2)
+    End Sub
+
+    <Fact>
+    Public Sub SavedModelOpensInNewStaticsWithItsValues()
+        Dim oUI = BuildFrame()
+        ' A uniform -2 kN/m on the beam and a footing under the support, drying time 90 days.
+        Dim oAddLoad = Dialog(oUI, "ofrmAddContinuousTrapezoidalLoad")
+        CType(Member(oAddLoad, "TextBox_FzStart"), TextBox).Text = "-2"
+        Click(oAddLoad, "Button_OK")
+        Snap(oUI, MemberLine(oUI, oUI.DataModel.MemberList(1)))
+        Dim oAddFooting = Dialog(oUI, "ofrmAddColumnFooting")
+        Click(oAddFooting, "btnOK")
+        Snap(oUI, New clsDrawSupport With {.Id = oUI.DataModel.SupportList(0).Id})
+        oUI.DataModel.ColumnFootingList(0).DryingTime = 90
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".brimevio")
+        Try
+            oUI.SaveFile(sFile)
+            Dim oOpened = NewStatics()
+            oOpened.OpenFile(sFile)
+            With oOpened.DataModel
+                Assert.Equal(2, .MemberList.Count)
+                Assert.Equal(oUI.DataModel.NodeList.Count, .NodeList.Count)
+                Assert.Equal(3.0, .MemberList(0).Lenght, 6)
+                Assert.Equal(4.0, .MemberList(1).Lenght, 6)
+                Assert.Equal(oUI.DataModel.MemberList(1).Section.Name, .MemberList(1).Section.Name)
+                Assert.True(.SupportList(0).TX And .SupportList(0).RY)
+                Assert.Equal(0.0, .SupportList(0).Node.z, 6)
+                Dim oForce As clsUIForceOnMember = .LoadList.Find(Function(l) TypeOf l Is clsUIForceOnMember)
+                Assert.Equal(10.0, oForce.FX, 6)
+                Assert.Equal(3.0, oForce.Position, 6)
+                Assert.Equal(clsLoad.LoadCoordinateSystems.World, oForce.CoordinateSystem)
+                Assert.Same(.MemberList(0), oForce.Member)
+                Dim oLine As clsUIContinuousTrapezoidalLoad = .LoadList.Find(Function(l) TypeOf l Is clsUIContinuousTrapezoidalLoad AndAlso Not TypeOf l Is clsUISelfWeight)
+                Assert.Equal(-2.0, oLine.ZDirectionEnd, 6)
+                Assert.Same(.MemberList(1), oLine.Member)
+                Assert.Same(.SupportList(0), .ColumnFootingList(0).Support)
+            End With
+            ' The footing's drying time reaches the analysis model.
+            Dim oFooting = oOpened.oModel.Elements.OfType(Of clsColumnFooting)().Single()
+            Assert.Equal(90.0, oFooting.DryingTime)
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DxfWithTwoLinesImportsTwoMembersOfTheirLengths()
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".dxf")
+        IO.File.WriteAllLines(sFile, {"0", "SECTION", "2", "ENTITIES",
+            "0", "LINE", "8", "0", "10", "0", "20", "0", "30", "0", "11", "3000", "21", "0", "31", "0",
+            "0", "LINE", "8", "0", "10", "3000", "20", "0", "30", "0", "11", "3000", "21", "4000", "31", "0",
+            "0", "ENDSEC", "0", "EOF"})
+        Dim oUI = NewStatics()
+        ' The import dialog is modal: fill it in (file, millimetres, timber) and press OK once it is up.
+        Dim oTimer As New Timer With {.Interval = 50}
+        AddHandler oTimer.Tick, Sub()
+                                    For Each oForm As Form In Application.OpenForms
+                                        If TypeOf oForm Is frmImportModel Then
+                                            oTimer.Stop()
+                                            CType(Member(oForm, "TextBox_File"), TextBox).Text = sFile
+                                            CType(Member(oForm, "ComboBox_TypeOfMembers"), ComboBox).SelectedIndex = frmAddMember.MemberTypes.Timber
+                                            Click(oForm, "Button_OK")
+                                            Exit For
+                                        End If
+                                    Next
+                                End Sub
+        oTimer.Start()
+        Try
+            Click(oUI, "ReadDXFToolStripMenuItem")
+            Dim aLengths As Double() = oUI.DataModel.MemberList.Select(Function(m) CDbl(Math.Round(m.Lenght, 6))).OrderBy(Function(d) d).ToArray()
+            Assert.Equal(New Double() {3.0, 4.0}, aLengths)
+            Assert.All(oUI.DataModel.MemberList, Sub(m) Assert.Equal(clsMaterial.MaterialTypes.Timber, m.Material.MaterialType))
+        Finally
+            oTimer.Dispose()
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DeletingAMemberRemovesItsLoadAndTrussJoint()
+        Dim oUI = BuildFrame()
+        ' Joint at the column top: the beam as chord, the column as vertical.
+        Dim oAddJoint = Dialog(oUI, "ofrmAddTrussJoint")
+        CType(Member(oAddJoint, "ComboBoxchord"), ComboBox).SelectedIndex = 2
+        CType(Member(oAddJoint, "ComboBoxDiagonal1"), ComboBox).SelectedIndex = 0
+        CType(Member(oAddJoint, "ComboBoxDiagonal2"), ComboBox).SelectedIndex = 0
+        CType(Member(oAddJoint, "ComboBoxVertical3"), ComboBox).SelectedIndex = 1
+        Click(oAddJoint, "ButtonAddJoint")
+        Assert.Single(oUI.DataModel.JointList)
+
+        oUI.SelectObject(oUI.DataModel.MemberList(0).TreeNode, False)
+        oUI.DeleteSelectedObjects()
+        Assert.Single(oUI.DataModel.MemberList)
+        Assert.Empty(oUI.DataModel.JointList)
+        Assert.Empty(oUI.DataModel.LoadList.OfType(Of clsUIForceOnMember)())
+    End Sub
+
+    <Fact>
+    Public Sub CopyMoveTranslatesSelectionAndUndoRestoresIt()
+        Dim oUI = BuildFrame()
+        Dim oBeam As clsUIMember = oUI.DataModel.MemberList(1)
+        oUI.SelectObject(oBeam.TreeNode, False)
+        Click(oUI, "CopyMoveToolStripMenuItem")
+        Dim oCopyMove As frmCopyMove = Member(oUI, "ofrmCopyMove")
+        Assert.True(oCopyMove.Visible)
+        Assert.Same(oBeam, oCopyMove.UIObjectsToCopyMove.Single())
+
+        ' Move by two picked points (0, 2, 0 apart): both beam nodes move, the column follows its top.
+        Click(oCopyMove, "Button_TranslateMethod1")
+        Snap(oUI, New clsPoint3D(4, 0, 3), New clsPoint3D(4, 2, 3))
+        Assert.Equal(2.0, oBeam.StartNode.y, 6)
+        Assert.Equal(2.0, oBeam.EndNode.y, 6)
+        Assert.Equal(Math.Sqrt(9 + 4), oUI.DataModel.MemberList(0).Lenght, 6)
+
+        Click(oUI, "UndoToolStripMenuItem")
+        Dim oRestored = oUI.DataModel.MemberList(1)
+        Assert.Equal(0.0, oRestored.StartNode.y, 6)
+        Assert.Equal(0.0, oRestored.EndNode.y, 6)
+        Assert.Equal(3.0, oUI.DataModel.MemberList(0).Lenght, 6)
+
+        ' Copy twice along X: two more beams at x + 5 and x + 10.
+        oUI.SelectObject(oRestored.TreeNode, False)
+        Assert.Same(oRestored, oCopyMove.UIObjectsToCopyMove.Single())
+        CType(Member(oCopyMove, "CheckBoxCopy"), CheckBox).Checked = True
+        CType(Member(oCopyMove, "ComboBoxRepetitons"), ComboBox).SelectedIndex = 1
+        CType(Member(oCopyMove, "TranslateMethod3dX"), TextBox).Text = "5"
+        CType(Member(oCopyMove, "TranslateMethod3dY"), TextBox).Text = "0"
+        Click(oCopyMove, "Button_TranslateMethod3")
+        Assert.Equal(4, oUI.DataModel.MemberList.Count)
+        Assert.Equal(10.0, oUI.DataModel.MemberList(3).StartNode.x, 6)
+    End Sub
+End Class
