@@ -1,80 +1,9 @@
-Imports System.Reflection
 Imports Xunit
 Imports GalneZa
 Imports JalmeTra
 Imports ZenneVan
 
 Public Class GalneZaDesignTests
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    Private Shared Function Language() As LanguageDataBase
-        Dim oLanguage As New LanguageDataBase(LanguageDataBase.Report.Report_english)
-        oLanguage.InitializeArray()
-        Return oLanguage
-    End Function
-
-    ' The statics tab as frmMain.CreateNewStatics builds it (licence granted), shown in a host window.
-    Private Shared Function NewStatics() As StaticsUI
-        ' frmMain's start-up copies the empty user section libraries into the user's folder.
-        For Each sFile In {"UserSteelSections.txt", "UserTimberSections.txt", "UserConcreteSections.txt"}
-            Dim sTarget = BrimevioFileIO.clsPaths.GetUserRoamingApplicationDataFolder() & sFile
-            If Not IO.File.Exists(sTarget) Then IO.File.Copy(BrimevioFileIO.clsPaths.GetResourcesPath() & sFile, sTarget)
-        Next
-        Dim oHost As New Form With {.Width = 1200, .Height = 800}
-        Dim oUI As New StaticsUI
-        oUI.oLanguage = Language()
-        oUI.oMainForm = oHost
-        Dim oCode As New DesignCode
-        oCode.oLanguage = oUI.oLanguage
-        oCode.SetDefaultGammaFactors()
-        oCode.RefreshCases()
-        oUI.DesignCode = oCode
-        Dim oTabs As New TabControl With {.Dock = DockStyle.Fill}
-        oHost.Controls.Add(oTabs)
-        Dim oTab As New TabPage("Statics")
-        oTabs.TabPages.Add(oTab)
-        oTab.Controls.Add(oUI)
-        oUI.Dock = DockStyle.Fill
-        oUI.License = True
-        oHost.Show()
-        Application.DoEvents()
-        Return oUI
-    End Function
-
-    Private Shared Function Member(ByVal o As Object, ByVal sName As String) As Object
-        Dim p = o.GetType().GetProperty(sName, Flags)
-        If p IsNot Nothing Then Return p.GetValue(o)
-        Return o.GetType().GetField(sName, Flags).GetValue(o)
-    End Function
-
-    Private Shared Sub Click(ByVal o As Object, ByVal sName As String)
-        Dim oItem = Member(o, sName)
-        If TypeOf oItem Is ToolStripItem Then CType(oItem, ToolStripItem).PerformClick() Else CType(oItem, Button).PerformClick()
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Function Dialog(ByVal oUI As StaticsUI, ByVal sField As String) As Form
-        Dim oForm As Form = Member(oUI, sField)
-        oForm.Show()
-        Application.DoEvents()
-        Return oForm
-    End Function
-
-    ' Answers the pending snap requests as clicks in the 3D view do, then runs the callback.
-    Private Shared Sub Snap(ByVal oUI As StaticsUI, ByVal ParamArray aPicks() As Object)
-        With oUI.oGDIView
-            For Each oPick In aPicks
-                Dim oRequest = .SnapRequests(0)
-                If TypeOf oPick Is clsPoint3D Then oRequest.SelectedPoint = oPick Else oRequest.SelectedObject = oPick
-                .FinishedSnapRequests.Add(oRequest)
-                .SnapRequests.Remove(oRequest)
-            Next
-            .IsSelectionModeActive = False
-            .SnapFinishedFunction()
-        End With
-        Application.DoEvents()
-    End Sub
-
     ' A steel column (0,0,0)-(0,0,3) on a fixed support with a column footing, a timber beam
     ' (0,0,3)-(3,0,3) and a concrete beam (0,0,3)-(0,3,3), 10 kN in X at the column top; analysed.
     Private Shared Function AnalysedFrame() As StaticsUI
@@ -97,8 +26,7 @@ Public Class GalneZaDesignTests
         CType(Member(oAddForce, "TextBox_Fx"), TextBox).Text = "10"
         CType(Member(oAddForce, "RadioButtonEnd"), RadioButton).Checked = True
         Click(oAddForce, "Button_OK")
-        Dim oColumn As clsBeam = oUI.oModel.GetElement(oUI.DataModel.MemberList(0).Name, "clsBeamSteel")
-        Snap(oUI, New clsMemberLine(New List(Of clsPoint3D) From {oColumn.StartPoint, oColumn.EndPoint}) With {.ModelElementReference = oColumn})
+        Snap(oUI, MemberLine(oUI, oUI.DataModel.MemberList(0)))
         Click(oUI, "ToolStripButton_RunAnalysis")
         Assert.True(oUI.ResultsAreValid)
         Return oUI
@@ -179,23 +107,14 @@ Public Class GalneZaDesignTests
         Dim oUI = AnalysedFrame()
         Dim sSummary As String = Nothing, sMaterials As String = Nothing, aRatios As New Dictionary(Of String, Double)
         ' The report tool is modal: read its pages once it is up, then close it.
-        Dim oTimer As New Timer With {.Interval = 100}
-        AddHandler oTimer.Tick, Sub()
-                                    For Each oForm As Form In Application.OpenForms
-                                        If TypeOf oForm Is frmReportTool Then
-                                            oTimer.Stop()
-                                            Dim oTool As frmReportTool = oForm
-                                            sSummary = IO.File.ReadAllText(oTool.SummaryReportFile)
-                                            sMaterials = IO.File.ReadAllText(oTool.MaterialListFile)
-                                            For Each oPair In CType(Member(oTool, "ReportFiles"), IDictionary)
-                                                aRatios.Add(oPair.Key, oPair.Value.Ratio)
-                                            Next
-                                            oTool.Close()
-                                            Exit For
-                                        End If
-                                    Next
-                                End Sub
-        oTimer.Start()
+        Dim oTimer = WhenShown(Of frmReportTool)(Sub(oTool)
+                                                    sSummary = IO.File.ReadAllText(oTool.SummaryReportFile)
+                                                    sMaterials = IO.File.ReadAllText(oTool.MaterialListFile)
+                                                    For Each oPair In CType(Member(oTool, "ReportFiles"), IDictionary)
+                                                        aRatios.Add(oPair.Key, oPair.Value.Ratio)
+                                                    Next
+                                                    oTool.Close()
+                                                End Sub)
         Try
             Click(oUI, "ToolStripButton_Report")
         Finally
@@ -254,18 +173,10 @@ Public Class GalneZaDesignTests
 
             ' The toolbar's Report button shows the joint's report file in a modal window.
             Dim sReport As String = Nothing
-            Dim oTimer As New Timer With {.Interval = 100}
-            AddHandler oTimer.Tick, Sub()
-                                        For Each oOpen As Form In Application.OpenForms
-                                            If TypeOf oOpen Is DesignModuleReport Then
-                                                oTimer.Stop()
-                                                sReport = CType(oOpen, DesignModuleReport).oReportControl.HTMLFile
-                                                oOpen.Close()
-                                                Exit For
-                                            End If
-                                        Next
-                                    End Sub
-            oTimer.Start()
+            Dim oTimer = WhenShown(Of DesignModuleReport)(Sub(oOpen)
+                                                             sReport = oOpen.oReportControl.HTMLFile
+                                                             oOpen.Close()
+                                                         End Sub)
             Click(oSecond, "ToolStripButton_Report")
             oTimer.Dispose()
             Assert.True(IO.File.Exists(sReport))

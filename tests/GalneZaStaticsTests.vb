@@ -1,86 +1,9 @@
-Imports System.Reflection
 Imports Xunit
 Imports GalneZa
 Imports JalmeTra
 Imports ZenneVan
 
 Public Class GalneZaStaticsTests
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    ' The statics tab as frmMain.CreateNewStatics builds it, shown in a host window.
-    Private Shared Function NewStatics() As StaticsUI
-        ' frmMain's start-up copies the empty user section libraries into the user's folder.
-        For Each sFile In {"UserSteelSections.txt", "UserTimberSections.txt", "UserConcreteSections.txt"}
-            Dim sTarget = BrimevioFileIO.clsPaths.GetUserRoamingApplicationDataFolder() & sFile
-            If Not IO.File.Exists(sTarget) Then IO.File.Copy(BrimevioFileIO.clsPaths.GetResourcesPath() & sFile, sTarget)
-        Next
-        Dim oLanguage As New LanguageDataBase(LanguageDataBase.Report.Report_english)
-        oLanguage.InitializeArray()
-        Dim oHost As New Form With {.Width = 1200, .Height = 800}
-        Dim oUI As New StaticsUI
-        oUI.oLanguage = oLanguage
-        oUI.oMainForm = oHost
-        Dim oCode As New DesignCode
-        oCode.oLanguage = oLanguage
-        oCode.SetDefaultGammaFactors()
-        oCode.RefreshCases()
-        oUI.DesignCode = oCode
-        Dim oTabs As New TabControl With {.Dock = DockStyle.Fill}
-        oHost.Controls.Add(oTabs)
-        Dim oTab As New TabPage("Statics")
-        oTabs.TabPages.Add(oTab)
-        oTab.Controls.Add(oUI)
-        oUI.Dock = DockStyle.Fill
-        oUI.License = True
-        oHost.Show()
-        Application.DoEvents()
-        Return oUI
-    End Function
-
-    Private Shared Function Member(ByVal o As Object, ByVal sName As String) As Object
-        Dim p = o.GetType().GetProperty(sName, Flags)
-        If p IsNot Nothing Then Return p.GetValue(o)
-        Return o.GetType().GetField(sName, Flags).GetValue(o)
-    End Function
-
-    Private Shared Sub Click(ByVal o As Object, ByVal sName As String)
-        Dim oItem = Member(o, sName)
-        If TypeOf oItem Is ToolStripItem Then CType(oItem, ToolStripItem).PerformClick() Else CType(oItem, Button).PerformClick()
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Function Dialog(ByVal oUI As StaticsUI, ByVal sField As String) As Form
-        Dim oForm As Form = Member(oUI, sField)
-        oForm.Show()
-        Application.DoEvents()
-        Return oForm
-    End Function
-
-    ' Answers the pending snap requests as a click in the 3D view does, then runs the callback.
-    Private Shared Sub Snap(ByVal oUI As StaticsUI, ByVal ParamArray aPicks() As Object)
-        With oUI.oGDIView
-            For Each oPick In aPicks
-                Dim oRequest = .SnapRequests(0)
-                If TypeOf oPick Is clsPoint3D Then oRequest.SelectedPoint = oPick Else oRequest.SelectedObject = oPick
-                .FinishedSnapRequests.Add(oRequest)
-                .SnapRequests.Remove(oRequest)
-            Next
-            .IsSelectionModeActive = False
-            .SnapFinishedFunction()
-        End With
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Function MemberLine(ByVal oUI As StaticsUI, ByVal oUIMember As clsUIMember) As clsMemberLine
-        For Each oElement In oUI.oModel.Elements
-            If TypeOf oElement Is clsBeam AndAlso CType(oElement, clsBeam).Id = oUIMember.Id Then
-                Dim oBeam As clsBeam = oElement
-                Return New clsMemberLine(New List(Of clsPoint3D) From {oBeam.StartPoint, oBeam.EndPoint}) With {.ModelElementReference = oBeam}
-            End If
-        Next
-        Return Nothing
-    End Function
-
     ' Column (0,0,0)-(0,0,3), beam (0,0,3)-(4,0,3), fixed support at the column base, 10 kN in X at the column top.
     Private Shared Function BuildFrame() As StaticsUI
         Dim oUI = NewStatics()
@@ -181,19 +104,11 @@ Public Class GalneZaStaticsTests
             "0", "ENDSEC", "0", "EOF"})
         Dim oUI = NewStatics()
         ' The import dialog is modal: fill it in (file, millimetres, timber) and press OK once it is up.
-        Dim oTimer As New Timer With {.Interval = 50}
-        AddHandler oTimer.Tick, Sub()
-                                    For Each oForm As Form In Application.OpenForms
-                                        If TypeOf oForm Is frmImportModel Then
-                                            oTimer.Stop()
-                                            CType(Member(oForm, "TextBox_File"), TextBox).Text = sFile
-                                            CType(Member(oForm, "ComboBox_TypeOfMembers"), ComboBox).SelectedIndex = frmAddMember.MemberTypes.Timber
-                                            Click(oForm, "Button_OK")
-                                            Exit For
-                                        End If
-                                    Next
-                                End Sub
-        oTimer.Start()
+        Dim oTimer = WhenShown(Of frmImportModel)(Sub(oForm)
+                                                     CType(Member(oForm, "TextBox_File"), TextBox).Text = sFile
+                                                     CType(Member(oForm, "ComboBox_TypeOfMembers"), ComboBox).SelectedIndex = frmAddMember.MemberTypes.Timber
+                                                     Click(oForm, "Button_OK")
+                                                 End Sub)
         Try
             Click(oUI, "ReadDXFToolStripMenuItem")
             Dim aLengths As Double() = oUI.DataModel.MemberList.Select(Function(m) CDbl(Math.Round(m.Lenght, 6))).OrderBy(Function(d) d).ToArray()

@@ -1,0 +1,102 @@
+Imports System.Reflection
+Imports GalneZa
+Imports JalmeTra
+Imports ZenneVan
+
+' Shared by GalneZaStaticsTests and GalneZaDesignTests: the statics tab as frmMain builds it, and
+' reflection helpers to reach the program's private fields, buttons and dialogs.
+Friend Module StaticsHarness
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Public Function Language() As LanguageDataBase
+        Dim oLanguage As New LanguageDataBase(LanguageDataBase.Report.Report_english)
+        oLanguage.InitializeArray()
+        Return oLanguage
+    End Function
+
+    ' The statics tab as frmMain.CreateNewStatics builds it (licence granted), shown in a host window.
+    Public Function NewStatics() As StaticsUI
+        ' frmMain's start-up copies the empty user section libraries into the user's folder.
+        For Each sFile In {"UserSteelSections.txt", "UserTimberSections.txt", "UserConcreteSections.txt"}
+            Dim sTarget = BrimevioFileIO.clsPaths.GetUserRoamingApplicationDataFolder() & sFile
+            If Not IO.File.Exists(sTarget) Then IO.File.Copy(BrimevioFileIO.clsPaths.GetResourcesPath() & sFile, sTarget)
+        Next
+        Dim oHost As New Form With {.Width = 1200, .Height = 800}
+        Dim oUI As New StaticsUI
+        oUI.oLanguage = Language()
+        oUI.oMainForm = oHost
+        Dim oCode As New DesignCode
+        oCode.oLanguage = oUI.oLanguage
+        oCode.SetDefaultGammaFactors()
+        oCode.RefreshCases()
+        oUI.DesignCode = oCode
+        Dim oTabs As New TabControl With {.Dock = DockStyle.Fill}
+        oHost.Controls.Add(oTabs)
+        Dim oTab As New TabPage("Statics")
+        oTabs.TabPages.Add(oTab)
+        oTab.Controls.Add(oUI)
+        oUI.Dock = DockStyle.Fill
+        oUI.License = True
+        oHost.Show()
+        Application.DoEvents()
+        Return oUI
+    End Function
+
+    Public Function Member(ByVal o As Object, ByVal sName As String) As Object
+        Dim p = o.GetType().GetProperty(sName, Flags)
+        If p IsNot Nothing Then Return p.GetValue(o)
+        Return o.GetType().GetField(sName, Flags).GetValue(o)
+    End Function
+
+    Public Sub Click(ByVal o As Object, ByVal sName As String)
+        Dim oItem = Member(o, sName)
+        If TypeOf oItem Is ToolStripItem Then CType(oItem, ToolStripItem).PerformClick() Else CType(oItem, Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Public Function Dialog(ByVal oUI As StaticsUI, ByVal sField As String) As Form
+        Dim oForm As Form = Member(oUI, sField)
+        oForm.Show()
+        Application.DoEvents()
+        Return oForm
+    End Function
+
+    ' For a modal window: runs oAction on the first open form of type T once it is up. The caller disposes the timer.
+    Public Function WhenShown(Of T As Form)(ByVal oAction As Action(Of T)) As Timer
+        Dim oTimer As New Timer With {.Interval = 100}
+        AddHandler oTimer.Tick, Sub()
+                                    Dim oForm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                    If oForm Is Nothing Then Return
+                                    oTimer.Stop()
+                                    oAction(oForm)
+                                End Sub
+        oTimer.Start()
+        Return oTimer
+    End Function
+
+    ' Answers the pending snap requests as clicks in the 3D view do, then runs the callback.
+    Public Sub Snap(ByVal oUI As StaticsUI, ByVal ParamArray aPicks() As Object)
+        With oUI.oGDIView
+            For Each oPick In aPicks
+                Dim oRequest = .SnapRequests(0)
+                If TypeOf oPick Is clsPoint3D Then oRequest.SelectedPoint = oPick Else oRequest.SelectedObject = oPick
+                .FinishedSnapRequests.Add(oRequest)
+                .SnapRequests.Remove(oRequest)
+            Next
+            .IsSelectionModeActive = False
+            .SnapFinishedFunction()
+        End With
+        Application.DoEvents()
+    End Sub
+
+    ' The line of a member in the 3D view, as a click on it picks it.
+    Public Function MemberLine(ByVal oUI As StaticsUI, ByVal oUIMember As clsUIMember) As clsMemberLine
+        For Each oElement In oUI.oModel.Elements
+            If TypeOf oElement Is clsBeam AndAlso CType(oElement, clsBeam).Id = oUIMember.Id Then
+                Dim oBeam As clsBeam = oElement
+                Return New clsMemberLine(New List(Of clsPoint3D) From {oBeam.StartPoint, oBeam.EndPoint}) With {.ModelElementReference = oBeam}
+            End If
+        Next
+        Return Nothing
+    End Function
+End Module
