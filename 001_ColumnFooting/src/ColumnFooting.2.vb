@@ -1159,7 +1159,7 @@ Partial Public Class ColumnFooting
                 Me.UR = URStability
                 Me.WeakestComponent = Me.LDB.GiveLine(84)
                 Me.DesignFor = "EQU"
-                If Me.URUpliftValue > Me.URMomentXStabilityValue Or Me.URMomentYStabilityValue Then
+                If Me.URUpliftValue > Me.URMomentXStabilityValue And Me.URUpliftValue > Me.URMomentYStabilityValue Then
                     Me.WeakestDirection = "Z"
                 Else
                     If Me.URMomentXStabilityValue >= Me.URMomentYStabilityValue Then

@@ -507,9 +507,7 @@ Partial Public Class StaticsUI
     Public Sub TrimObjectsMethod1()
         ' The undo copy is saved before any check, so it is taken even when no member changes.
         Me.SaveUndoModel()
-        ' d is an Integer, so the typed distance or division count is rounded to a whole number
-        ' when assigned.
-        Dim d As Integer
+        Dim d As Double
 
         If ofrmCopyMove.TRimMethod1RBDistance.Checked Then
             d = ZenneVan.clsTextConversion.StringToDouble(ofrmCopyMove.TrimMethod1TextBoxDist.Text)
@@ -541,7 +539,7 @@ Partial Public Class StaticsUI
         End If
 
         If ofrmCopyMove.TrimMethod1RBDivision.Checked Then
-            d = ZenneVan.clsTextConversion.StringToDouble(ofrmCopyMove.TrimMethod1TextBoxDiv.Text)
+            d = CInt(ZenneVan.clsTextConversion.StringToDouble(ofrmCopyMove.TrimMethod1TextBoxDiv.Text))
             If d > 0 Then
                 For Each otObj As clsUIObject In ofrmCopyMove.UIObjectsToCopyMove
                     If TypeOf otObj Is clsUIMember Then
