@@ -24,7 +24,7 @@ Public Class LanguageDataBase
         Timber
         Footing
         StaticsUI
-        Report = StaticsUI
+        Report = Statics
         Report_english = StaticsUI
         Report3dONG = Steel
         TimberreportFI = Timber
