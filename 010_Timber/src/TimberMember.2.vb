@@ -2747,7 +2747,7 @@ Partial Public Class TimberMember
                         CrossSection.Report += "<h2>" & LDB.GiveLine(2) & "</h2><br/>"
                         CrossSection.Report += "<table width='" & PageWidth & "' cellpadding='0' cellspacing='0' border='0' frame='void'>"
                         CrossSection.Report += "<tr><td height='" & LineHeight & "'>" & LDB.GiveLine(3) & ":  " & clsTextConversion.NameToHtml(Beam.Name) & "</td><td></td></tr>"
-                        CrossSection.Report += "<tr><td height='" & LineHeight & "'>" & LDB.GiveLine(210) & ":  " & Math.Round(Beam.Length * 1000, 0) & " mm</td><td></td></tr>"
+                        CrossSection.Report += "<tr><td height='" & LineHeight & "'>" & LDB.GiveLine(4) & ":  " & Math.Round(Beam.Length * 1000, 0) & " mm</td><td></td></tr>"
                         CrossSection.Report += "<tr><td height='" & LineHeight & "'>" & LDB.GiveLine(5) & ":  " & Beam.Section.Name & "</td><td></td></tr>"
                         CrossSection.Report += "<tr><td height='" & LineHeight & "'>" & LDB.GiveLine(6) & ":  " & Beam.Material.Name & "</td><td></td></tr>"
                         CrossSection.Report += "</table>"
