@@ -64,11 +64,14 @@ Public Class GalneZaStaticsTests
         Click(oAddFooting, "btnOK")
         Snap(oUI, New clsDrawSupport With {.Id = oUI.DataModel.SupportList(0).Id})
         oUI.DataModel.ColumnFootingList(0).DryingTime = 90
+        oUI.DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Finland
+        oUI.UpdateCodeData()
         Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".brimevio")
         Try
             oUI.SaveFile(sFile)
             Dim oOpened = NewStatics()
             oOpened.OpenFile(sFile)
+            Assert.Equal(DesignCode.NationalAnnexes.Finland, oOpened.DesignCode.NationalAnnex)
             With oOpened.DataModel
                 Assert.Equal(2, .MemberList.Count)
                 Assert.Equal(oUI.DataModel.NodeList.Count, .NodeList.Count)

@@ -271,8 +271,13 @@ Partial Public Class StaticsUI
         Do
             szLine = oFile.ReadLine.Trim
             If szLine.StartsWith("<SETTING ") Then
+                Dim sValue As String = szLine.Split(Chr(34))(1)
+                If szLine.StartsWith("<SETTING NationalAnnex=") Then DesignCode.NationalAnnex = CInt(sValue)
+                If szLine.StartsWith("<SETTING ReliabilityClass=") Then DesignCode.ReliabilityClass = CInt(sValue)
             End If
         Loop Until szLine = "</DESIGNCODE>" Or oFile.EndOfStream
+        DesignCode.SetDefaultGammaFactors()
+        DesignCode.RefreshCases()
     End Sub
 
     Private Sub OpenReadSettings(ByVal oFile As System.IO.StreamReader)
