@@ -64,6 +64,7 @@ Public Class GalneZaStaticsTests
         Click(oAddFooting, "btnOK")
         Snap(oUI, New clsDrawSupport With {.Id = oUI.DataModel.SupportList(0).Id})
         oUI.DataModel.ColumnFootingList(0).DryingTime = 90
+        oUI.DataModel.ColumnFootingList(0).PierShearRebarDiameter = 10
         oUI.DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Finland
         oUI.UpdateCodeData()
         Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".brimevio")
@@ -89,6 +90,7 @@ Public Class GalneZaStaticsTests
                 Assert.Equal(-2.0, oLine.ZDirectionEnd, 6)
                 Assert.Same(.MemberList(1), oLine.Member)
                 Assert.Same(.SupportList(0), .ColumnFootingList(0).Support)
+                Assert.Equal(10.0, .ColumnFootingList(0).PierShearRebarDiameter)
             End With
             ' The footing's drying time reaches the analysis model.
             Dim oFooting = oOpened.oModel.Elements.OfType(Of clsColumnFooting)().Single()

@@ -239,6 +239,7 @@ Partial Public Class StaticsUI
             Case "slabxbottomspacing" : oObject.SlabXBottomSpacing = CInt(szPropertyValue)
             Case "slabybottomspacing" : oObject.SlabYBottomSpacing = CInt(szPropertyValue)
             Case "pierdiameter" : oObject.PierDiameter = CDbl(szPropertyValue)
+            Case "piershearrebardiameter" : oObject.PierShearRebarDiameter = CDbl(szPropertyValue)
             Case "piershearrebarspacing" : oObject.PierShearRebarSpacing = CInt(szPropertyValue)
             Case "piernx" : oObject.PierNx = CInt(szPropertyValue)
             Case "pierny" : oObject.PierNy = CInt(szPropertyValue)
