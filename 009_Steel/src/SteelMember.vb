@@ -1265,21 +1265,21 @@ Public Class SteelMember
                 UR = URInteraction
                 WeakestComponent = LDB.GiveLine(211)
                 Me.DesignFor = "Y&Z"
-                WeakestDirection = "Y&Z)"
+                WeakestDirection = "Y&Z"
                 WeakestCombination = ZenneVan.clsTextConversion.NameToHtml(DesignCode.LoadCombinations(Me.MaxURInteractionCombination).Name)
             End If
             If UR < URDisplacementZ Then
                 UR = URDisplacementZ
                 WeakestComponent = LDB.GiveLine(135)
                 Me.DesignFor = "Disp"
-                WeakestDirection = "Z)"
+                WeakestDirection = "Z"
                 WeakestCombination = ZenneVan.clsTextConversion.NameToHtml(DesignCode.LoadCombinations(Me.DisplacementZMaxCombination(1)).Name)
             End If
             If UR < URDisplacementY Then
                 UR = URDisplacementY
                 WeakestComponent = LDB.GiveLine(136)
                 Me.DesignFor = "Disp"
-                WeakestDirection = "Y)"
+                WeakestDirection = "Y"
                 WeakestCombination = ZenneVan.clsTextConversion.NameToHtml(DesignCode.LoadCombinations(Me.DisplacementYMaxCombination(1)).Name)
             End If
             ' DesignFor is not changed here, so it keeps the label of the previous winner. The

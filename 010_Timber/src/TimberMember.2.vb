@@ -2924,7 +2924,7 @@ Partial Public Class TimberMember
 
                             WeakestComponent = LDB.GiveLine(135)
                             DesignFor = "Disp"
-                            WeakestDirection = "Z)"
+                            WeakestDirection = "Z"
                             WeakestCombination = clsTextConversion.NameToHtml(DesignCode.LoadCombinations(DisplacementZMaxCombination(1)).Name)
 
                         End If
@@ -2934,7 +2934,7 @@ Partial Public Class TimberMember
                             UR = URDisplacementY
                             WeakestComponent = LDB.GiveLine(136)
                             DesignFor = "Disp"
-                            WeakestDirection = "Y)"
+                            WeakestDirection = "Y"
                             WeakestCombination = clsTextConversion.NameToHtml(DesignCode.LoadCombinations(DisplacementYMaxCombination(1)).Name)
 
                         End If
