@@ -51,26 +51,6 @@ Public Class ColumnFootingDesignControl
         End Set
     End Property
 
-    Private _bAllowModelUpdate As Boolean = False
-    Public Property AllowModelUpdate() As Boolean
-        Get
-            Return _bAllowModelUpdate
-        End Get
-        Set(ByVal value As Boolean)
-            _bAllowModelUpdate = value
-        End Set
-    End Property
-
-    Private _sReportPath As String = ""
-    Public Property ReportPath() As String
-        Get
-            Return _sReportPath
-        End Get
-        Set(ByVal value As String)
-            _sReportPath = value
-        End Set
-    End Property
-
     ''' <summary>
     ''' Refreshes the panel from UIObject. Without a license the ratio group is disabled.
     ''' </summary>
@@ -80,13 +60,10 @@ Public Class ColumnFootingDesignControl
             Exit Sub
         End If
 
-        AllowModelUpdate = False
         GroupBox_Ratio.Enabled = UIControl.License
 
         ComboBox_FootingRatio.SelectedIndex = 0
         AnalyzeColumnFooting(False)
-
-        AllowModelUpdate = True
 
     End Sub
 
@@ -118,7 +95,6 @@ Public Class ColumnFootingDesignControl
         oFootingDesign.LDBConcrete = UIControl.oLDBConcrete
         oFootingDesign.Design(PrintReport)
 
-        _sReportPath = oFootingDesign.ReportPath
 
         ' Exactly 1 counts as OK.
         Label_MaxRatio.Text = String.Format("{0:0}", 100 * oFootingDesign.UR) & " %"

@@ -92,16 +92,6 @@ Public Class ConcreteMemberDesignControl
         End Set
     End Property
 
-    Private _sReportPath As String = ""
-    Public Property ReportPath() As String
-        Get
-            Return _sReportPath
-        End Get
-        Set(ByVal value As String)
-            _sReportPath = value
-        End Set
-    End Property
-
     ''' <summary>
     ''' Refreshes the panel from UIObject. Without a license the ratio group is disabled.
     ''' </summary>
@@ -169,7 +159,6 @@ Public Class ConcreteMemberDesignControl
 
         oBeamDesign.Design(PrintReport)
 
-        _sReportPath = oBeamDesign.ReportPath
 
         ' Curves per item; the index follows the item order in the designer list.
         Dim arrCurves()() As Double = {oBeamDesign.URY, oBeamDesign.URshearZ, oBeamDesign.URDisplacementZ, oBeamDesign.URZ, oBeamDesign.URshearY, oBeamDesign.URDisplacementY, oBeamDesign.URYZ, oBeamDesign.URNormalForce, oBeamDesign.URTorsion, oBeamDesign.URCrackingY, oBeamDesign.URCrackingZ}
