@@ -648,7 +648,8 @@ Public Class frmMain
 
     'Address of the web server: [SETTINGS] ActivationDomain in settings.txt, else the default one
     Shared Function GetWebServerAddress() As String
-        Dim sAddress As String = New IniFile(clsPaths.GetApplicationDataFolder & SettingsFileName).GetString("SETTINGS", "ActivationDomain", "http://203.0.113.10/")
+        Dim sAddress As String = New IniFile(clsPaths.GetApplicationDataFolder & SettingsFileName).GetString("SETTINGS", "ActivationDomain", "")
+        If sAddress = "" Then sAddress = "http://203.0.113.10/"
         If sAddress.ToLower.StartsWith("http://") = False Then sAddress = "http://" & sAddress
         If sAddress.EndsWith("/") = False Then sAddress &= "/"
         Return sAddress
