@@ -112,17 +112,15 @@ Public Class ColumnFootingDesignControl
     End Sub
 
     ''' <summary>
-    ''' Draws the slab section cut along X with its bars (through LanlaRa.CrossSectionPlot, which
-    ''' writes a PNG) into oRebarPicture.
+    ''' Draws the slab section cut along X with its bars (through LanlaRa.CrossSectionPlot)
+    ''' into oRebarPicture.
     ''' </summary>
     Private Sub DrawRebarPicture()
 
         oRebarPicture = Nothing
         If oFootingDesign.CrossSectionSlabX.Section Is Nothing Then Exit Sub
 
-        Dim sPicturePath As String = BrimevioFileIO.clsPaths.GetTempPath & System.Guid.NewGuid.ToString & ".png"
         Dim oPlot As New LanlaRa.CrossSectionPlot
-        oPlot.FilePath = sPicturePath
         oPlot.Width = PictureBox_Rebars.Width
         oPlot.Height = PictureBox_Rebars.Height
         oPlot.Scale = 10
@@ -131,15 +129,7 @@ Public Class ColumnFootingDesignControl
         oPlot.ConcreteCover = _oFooting.ConcreteCover
         oPlot.DrawAxis = False
         oPlot.ClipHorizontal = True
-        oPlot.Draw()
-
-        ' The file is read into memory, so it can be deleted at once.
-        If IO.File.Exists(sPicturePath) Then
-            Using oImage As Image = Image.FromFile(sPicturePath)
-                oRebarPicture = New Bitmap(oImage)
-            End Using
-            IO.File.Delete(sPicturePath)
-        End If
+        oRebarPicture = ConcreteMemberDesignControl.DrawPlot(oPlot)
 
     End Sub
 

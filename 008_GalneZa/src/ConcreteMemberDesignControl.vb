@@ -214,9 +214,7 @@ Public Class ConcreteMemberDesignControl
             oRebars.MainRebarTypes.Add(UIObject.MainBarTypes(iBar))
         Next
 
-        Dim sPicturePath As String = BrimevioFileIO.clsPaths.GetTempPath & System.Guid.NewGuid.ToString & ".png"
         Dim oPlot As New LanlaRa.CrossSectionPlot
-        oPlot.FilePath = sPicturePath
         oPlot.Width = PictureBox_Rebars.Width
         oPlot.Height = PictureBox_Rebars.Height
         oPlot.Scale = 10
@@ -224,17 +222,26 @@ Public Class ConcreteMemberDesignControl
         oPlot.Rebars = oRebars
         oPlot.ConcreteCover = UIObject.ConcreteCover
         oPlot.DrawAxis = False
-        oPlot.Draw()
-
-        ' The file is read into memory, so it can be deleted at once.
-        If IO.File.Exists(sPicturePath) Then
-            Using oImage As Image = Image.FromFile(sPicturePath)
-                oRebarPicture = New Bitmap(oImage)
-            End Using
-            IO.File.Delete(sPicturePath)
-        End If
+        oRebarPicture = DrawPlot(oPlot)
 
     End Sub
+
+    ''' <summary>
+    ''' Draws the plot (CrossSectionPlot writes a PNG) and returns the picture read back into
+    ''' memory, so the file can be deleted at once; Nothing when no file was written.
+    ''' </summary>
+    Friend Shared Function DrawPlot(ByVal oPlot As LanlaRa.CrossSectionPlot) As Bitmap
+        Dim sPicturePath As String = BrimevioFileIO.clsPaths.GetTempPath & System.Guid.NewGuid.ToString & ".png"
+        oPlot.FilePath = sPicturePath
+        oPlot.Draw()
+        If IO.File.Exists(sPicturePath) = False Then Return Nothing
+        Dim oPicture As Bitmap
+        Using oImage As Image = Image.FromFile(sPicturePath)
+            oPicture = New Bitmap(oImage)
+        End Using
+        IO.File.Delete(sPicturePath)
+        Return oPicture
+    End Function
 
     Private Sub PictureBox_Rebars_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox_Rebars.Paint
         If oRebarPicture Is Nothing Then Exit Sub
