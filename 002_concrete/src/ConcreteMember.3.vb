@@ -110,30 +110,10 @@ Partial Public Class ConcreteMember
                     SetCrossSectionForces(CombinationNumber, PointNumber)
                     RunULSChecks()
 
-                    If CrossSection.URY > URY(PointNumber) Then URY(PointNumber) = CrossSection.URY
-                    If MaxURYvalue <= CrossSection.URY Then
-                        MaxURYvalue = CrossSection.URY
-                        MaxURYCombination = CombinationNumber
-                        MaxURYPoint = PointNumber
-                    End If
-                    If CrossSection.URZ > URZ(PointNumber) Then URZ(PointNumber) = CrossSection.URZ
-                    If MaxURZvalue <= CrossSection.URZ Then
-                        MaxURZvalue = CrossSection.URZ
-                        MaxURZCombination = CombinationNumber
-                        MaxURZPoint = PointNumber
-                    End If
-                    If CrossSection.URYZ > URYZ(PointNumber) Then URYZ(PointNumber) = CrossSection.URYZ
-                    If MaxURYZValue <= CrossSection.URYZ Then
-                        MaxURYZValue = CrossSection.URYZ
-                        MaxURYZCombination = CombinationNumber
-                        MaxURYZPoint = PointNumber
-                    End If
-                    If CrossSection.URNormalForce > URNormalForce(PointNumber) Then URNormalForce(PointNumber) = CrossSection.URNormalForce
-                    If MaxURNormalForceValue <= CrossSection.URNormalForce Then
-                        MaxURNormalForceValue = CrossSection.URNormalForce
-                        MaxURNormalForceCombination = CombinationNumber
-                        MaxURNormalForcePoint = PointNumber
-                    End If
+                    TrackRatio(CrossSection.URY, URY, MaxURYvalue, MaxURYCombination, MaxURYPoint, CombinationNumber, PointNumber)
+                    TrackRatio(CrossSection.URZ, URZ, MaxURZvalue, MaxURZCombination, MaxURZPoint, CombinationNumber, PointNumber)
+                    TrackRatio(CrossSection.URYZ, URYZ, MaxURYZValue, MaxURYZCombination, MaxURYZPoint, CombinationNumber, PointNumber)
+                    TrackRatio(CrossSection.URNormalForce, URNormalForce, MaxURNormalForceValue, MaxURNormalForceCombination, MaxURNormalForcePoint, CombinationNumber, PointNumber)
                     If Abs(CrossSection.SecondOrderMomentY) > Abs(SecondOrderMomentY(PointNumber)) Then SecondOrderMomentY(PointNumber) = CrossSection.SecondOrderMomentY
                     If Abs(CrossSection.SecondOrderMomentZ) > Abs(SecondOrderMomentZ(PointNumber)) Then SecondOrderMomentZ(PointNumber) = CrossSection.SecondOrderMomentZ
                     If Abs(CrossSection.SecondOrderMomentY) > MaxSecondOrderMomentY Then MaxSecondOrderMomentY = Abs(CrossSection.SecondOrderMomentY)
@@ -141,63 +121,18 @@ Partial Public Class ConcreteMember
 
                     Dim ShearRatioZ As Double = ShearRatio(1)
                     Dim ShearRatioY As Double = ShearRatio(2)
-                    If ShearRatioZ > URshearZ(PointNumber) Then URshearZ(PointNumber) = ShearRatioZ
-                    If MaxURshearZvalue <= ShearRatioZ Then
-                        MaxURshearZvalue = ShearRatioZ
-                        MaxURshearZCombination = CombinationNumber
-                        MaxURshearZPoint = PointNumber
-                    End If
-                    If ShearRatioY > URshearY(PointNumber) Then URshearY(PointNumber) = ShearRatioY
-                    If MaxURshearYvalue <= ShearRatioY Then
-                        MaxURshearYvalue = ShearRatioY
-                        MaxURshearYCombination = CombinationNumber
-                        MaxURshearYPoint = PointNumber
-                    End If
-                    If CrossSection.URTorsion > URTorsion(PointNumber) Then URTorsion(PointNumber) = CrossSection.URTorsion
-                    If MaxURTorsionValue <= CrossSection.URTorsion Then
-                        MaxURTorsionValue = CrossSection.URTorsion
-                        MaxURTorsionCombination = CombinationNumber
-                        MaxURTorsionPoint = PointNumber
-                    End If
+                    TrackRatio(ShearRatioZ, URshearZ, MaxURshearZvalue, MaxURshearZCombination, MaxURshearZPoint, CombinationNumber, PointNumber)
+                    TrackRatio(ShearRatioY, URshearY, MaxURshearYvalue, MaxURshearYCombination, MaxURshearYPoint, CombinationNumber, PointNumber)
+                    TrackRatio(CrossSection.URTorsion, URTorsion, MaxURTorsionValue, MaxURTorsionCombination, MaxURTorsionPoint, CombinationNumber, PointNumber)
 
                     If HasStirrups() Then
-                        If CrossSection.URsmaxSpacingZ > URsmaxSpacingZ(PointNumber) Then URsmaxSpacingZ(PointNumber) = CrossSection.URsmaxSpacingZ
-                        If URsmaxSpacingZValue <= CrossSection.URsmaxSpacingZ Then
-                            URsmaxSpacingZValue = CrossSection.URsmaxSpacingZ
-                            URsmaxSpacingZCombination = CombinationNumber
-                            URsmaxSpacingZPoint = PointNumber
-                        End If
-                        If CrossSection.URsmaxSpacingY > URsmaxSpacingY(PointNumber) Then URsmaxSpacingY(PointNumber) = CrossSection.URsmaxSpacingY
-                        If URsmaxSpacingYValue <= CrossSection.URsmaxSpacingY Then
-                            URsmaxSpacingYValue = CrossSection.URsmaxSpacingY
-                            URsmaxSpacingYCombination = CombinationNumber
-                            URsmaxSpacingYPoint = PointNumber
-                        End If
-                        If CrossSection.URMinimumShearReinforcementY > URMinimumShearReinforcementY(PointNumber) Then URMinimumShearReinforcementY(PointNumber) = CrossSection.URMinimumShearReinforcementY
-                        If MaxURMinimumShearReinforcementYValue <= CrossSection.URMinimumShearReinforcementY Then
-                            MaxURMinimumShearReinforcementYValue = CrossSection.URMinimumShearReinforcementY
-                            MaxURMinimumShearReinforcementYCombination = CombinationNumber
-                            MaxURMinimumShearReinforcementYPoint = PointNumber
-                        End If
-                        If CrossSection.URminimumShearReinforcementZ > URMinimumShearReinforcementZ(PointNumber) Then URMinimumShearReinforcementZ(PointNumber) = CrossSection.URminimumShearReinforcementZ
-                        If MaxURMinimumShearReinforcementZValue <= CrossSection.URminimumShearReinforcementZ Then
-                            MaxURMinimumShearReinforcementZValue = CrossSection.URminimumShearReinforcementZ
-                            MaxURMinimumShearReinforcementZCombination = CombinationNumber
-                            MaxURMinimumShearReinforcementZPoint = PointNumber
-                        End If
+                        TrackRatio(CrossSection.URsmaxSpacingZ, URsmaxSpacingZ, URsmaxSpacingZValue, URsmaxSpacingZCombination, URsmaxSpacingZPoint, CombinationNumber, PointNumber)
+                        TrackRatio(CrossSection.URsmaxSpacingY, URsmaxSpacingY, URsmaxSpacingYValue, URsmaxSpacingYCombination, URsmaxSpacingYPoint, CombinationNumber, PointNumber)
+                        TrackRatio(CrossSection.URMinimumShearReinforcementY, URMinimumShearReinforcementY, MaxURMinimumShearReinforcementYValue, MaxURMinimumShearReinforcementYCombination, MaxURMinimumShearReinforcementYPoint, CombinationNumber, PointNumber)
+                        TrackRatio(CrossSection.URminimumShearReinforcementZ, URMinimumShearReinforcementZ, MaxURMinimumShearReinforcementZValue, MaxURMinimumShearReinforcementZCombination, MaxURMinimumShearReinforcementZPoint, CombinationNumber, PointNumber)
                     End If
-                    If CrossSection.URMinimumReinforcementY > URMinimumReinforcementY(PointNumber) Then URMinimumReinforcementY(PointNumber) = CrossSection.URMinimumReinforcementY
-                    If MaxURMinimumReinforcementYValue <= CrossSection.URMinimumReinforcementY Then
-                        MaxURMinimumReinforcementYValue = CrossSection.URMinimumReinforcementY
-                        MaxURMinimumReinforcementYCombination = CombinationNumber
-                        MaxURMinimumReinforcementYPoint = PointNumber
-                    End If
-                    If CrossSection.URminimumReinforcementZ > URMinimumReinforcementZ(PointNumber) Then URMinimumReinforcementZ(PointNumber) = CrossSection.URminimumReinforcementZ
-                    If MaxURMinimumReinforcementZValue <= CrossSection.URminimumReinforcementZ Then
-                        MaxURMinimumReinforcementZValue = CrossSection.URminimumReinforcementZ
-                        MaxURMinimumReinforcementZCombination = CombinationNumber
-                        MaxURMinimumReinforcementZPoint = PointNumber
-                    End If
+                    TrackRatio(CrossSection.URMinimumReinforcementY, URMinimumReinforcementY, MaxURMinimumReinforcementYValue, MaxURMinimumReinforcementYCombination, MaxURMinimumReinforcementYPoint, CombinationNumber, PointNumber)
+                    TrackRatio(CrossSection.URminimumReinforcementZ, URMinimumReinforcementZ, MaxURMinimumReinforcementZValue, MaxURMinimumReinforcementZCombination, MaxURMinimumReinforcementZPoint, CombinationNumber, PointNumber)
                 Next
             End If
 
@@ -221,30 +156,10 @@ Partial Public Class ConcreteMember
                     If lct = clsLoadCombination.CombinationTypes.SLS_characteristic Then
                         If Abs(CrossSection.CrackWidthY) > Abs(CrackWidthsYCh(PointNumber)) Then CrackWidthsYCh(PointNumber) = CrossSection.CrackWidthY
                         If Abs(CrossSection.CrackWidthZ) > Abs(CrackWidthsZCh(PointNumber)) Then CrackWidthsZCh(PointNumber) = CrossSection.CrackWidthZ
-                        If CrossSection.URConcreteStressYCharacteristic > URConcreteStressYCH(PointNumber) Then URConcreteStressYCH(PointNumber) = CrossSection.URConcreteStressYCharacteristic
-                        If MaxURConcreteStressYValueCH <= CrossSection.URConcreteStressYCharacteristic Then
-                            MaxURConcreteStressYValueCH = CrossSection.URConcreteStressYCharacteristic
-                            MaxURConcreteStressYCombinationCH = CombinationNumber
-                            MaxURConcreteStressYPointCH = PointNumber
-                        End If
-                        If CrossSection.URConcreteStressZCharacteristic > URConcreteStressZCH(PointNumber) Then URConcreteStressZCH(PointNumber) = CrossSection.URConcreteStressZCharacteristic
-                        If MaxURConcreteStressZValueCH <= CrossSection.URConcreteStressZCharacteristic Then
-                            MaxURConcreteStressZValueCH = CrossSection.URConcreteStressZCharacteristic
-                            MaxURConcreteStressZCombinationCH = CombinationNumber
-                            MaxURConcreteStressZPointCH = PointNumber
-                        End If
-                        If CrossSection.URReinforcementStressYCharacteristic > URReinforcementStressYCH(PointNumber) Then URReinforcementStressYCH(PointNumber) = CrossSection.URReinforcementStressYCharacteristic
-                        If MaxURReinforcementStressYValueCH <= CrossSection.URReinforcementStressYCharacteristic Then
-                            MaxURReinforcementStressYValueCH = CrossSection.URReinforcementStressYCharacteristic
-                            MaxURReinforcementStressYCombinationCH = CombinationNumber
-                            MaxURReinforcementStressYPointCH = PointNumber
-                        End If
-                        If CrossSection.URReinforcementStressZCharacteristic > URReinforcementStressZCH(PointNumber) Then URReinforcementStressZCH(PointNumber) = CrossSection.URReinforcementStressZCharacteristic
-                        If MaxURReinforcementStressZValueCH <= CrossSection.URReinforcementStressZCharacteristic Then
-                            MaxURReinforcementStressZValueCH = CrossSection.URReinforcementStressZCharacteristic
-                            MaxURReinforcementStressZCombinationCH = CombinationNumber
-                            MaxURReinforcementStressZPointCH = PointNumber
-                        End If
+                        TrackRatio(CrossSection.URConcreteStressYCharacteristic, URConcreteStressYCH, MaxURConcreteStressYValueCH, MaxURConcreteStressYCombinationCH, MaxURConcreteStressYPointCH, CombinationNumber, PointNumber)
+                        TrackRatio(CrossSection.URConcreteStressZCharacteristic, URConcreteStressZCH, MaxURConcreteStressZValueCH, MaxURConcreteStressZCombinationCH, MaxURConcreteStressZPointCH, CombinationNumber, PointNumber)
+                        TrackRatio(CrossSection.URReinforcementStressYCharacteristic, URReinforcementStressYCH, MaxURReinforcementStressYValueCH, MaxURReinforcementStressYCombinationCH, MaxURReinforcementStressYPointCH, CombinationNumber, PointNumber)
+                        TrackRatio(CrossSection.URReinforcementStressZCharacteristic, URReinforcementStressZCH, MaxURReinforcementStressZValueCH, MaxURReinforcementStressZCombinationCH, MaxURReinforcementStressZPointCH, CombinationNumber, PointNumber)
                     End If
                     If lct = clsLoadCombination.CombinationTypes.SLS_frequent Then
                         If Abs(CrossSection.CrackWidthY) > Abs(CrackWidthsYFr(PointNumber)) Then CrackWidthsYFr(PointNumber) = CrossSection.CrackWidthY
@@ -269,18 +184,8 @@ Partial Public Class ConcreteMember
                     If lct = clsLoadCombination.CombinationTypes.SLS_quasipermanent Then
                         If Abs(CrossSection.CrackWidthY) > Abs(CrackWidthsYQp(PointNumber)) Then CrackWidthsYQp(PointNumber) = CrossSection.CrackWidthY
                         If Abs(CrossSection.CrackWidthZ) > Abs(CrackWidthsZQp(PointNumber)) Then CrackWidthsZQp(PointNumber) = CrossSection.CrackWidthZ
-                        If CrossSection.URConcreteStressYQuasiPermanent > URConcreteStressYQP(PointNumber) Then URConcreteStressYQP(PointNumber) = CrossSection.URConcreteStressYQuasiPermanent
-                        If MaxURConcreteStressYValueQP <= CrossSection.URConcreteStressYQuasiPermanent Then
-                            MaxURConcreteStressYValueQP = CrossSection.URConcreteStressYQuasiPermanent
-                            MaxURConcreteStressYCombinationQP = CombinationNumber
-                            MaxURConcreteStressYPointQP = PointNumber
-                        End If
-                        If CrossSection.URConcreteStressZQuasiPermanent > URConcreteStressZQP(PointNumber) Then URConcreteStressZQP(PointNumber) = CrossSection.URConcreteStressZQuasiPermanent
-                        If MaxURConcreteStressZValueQP <= CrossSection.URConcreteStressZQuasiPermanent Then
-                            MaxURConcreteStressZValueQP = CrossSection.URConcreteStressZQuasiPermanent
-                            MaxURConcreteStressZCombinationQP = CombinationNumber
-                            MaxURConcreteStressZPointQP = PointNumber
-                        End If
+                        TrackRatio(CrossSection.URConcreteStressYQuasiPermanent, URConcreteStressYQP, MaxURConcreteStressYValueQP, MaxURConcreteStressYCombinationQP, MaxURConcreteStressYPointQP, CombinationNumber, PointNumber)
+                        TrackRatio(CrossSection.URConcreteStressZQuasiPermanent, URConcreteStressZQP, MaxURConcreteStressZValueQP, MaxURConcreteStressZCombinationQP, MaxURConcreteStressZPointQP, CombinationNumber, PointNumber)
                     End If
                 Next
             End If
@@ -655,6 +560,19 @@ Partial Public Class ConcreteMember
         Dim Mark As String = "OK.png' alt='OK'"
         If Ratio > 1 Then Mark = "NotOK.png' alt='NotOK'"
         CrossSection.WriteToReport("<tr><td height='" & LineHeight & "'>" & Title & Where & "</td><td align='right'>" & String.Format("{0:0.00}", Ratio) & " <img src='" & clsPaths.GetResourcesPath & "Report" & System.IO.Path.DirectorySeparatorChar & Mark & " height='20'></td></tr>")
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the larger ratio at the point in arrRatios and, when the ratio reaches the largest so
+    ''' far, makes it the governing value with its combination and point.
+    ''' </summary>
+    Private Sub TrackRatio(ByVal nRatio As Double, ByVal arrRatios() As Double, ByRef nMaxValue As Double, ByRef nMaxCombination As Integer, ByRef nMaxPoint As Integer, ByVal CombinationNumber As Integer, ByVal PointNumber As Integer)
+        If nRatio > arrRatios(PointNumber) Then arrRatios(PointNumber) = nRatio
+        If nMaxValue <= nRatio Then
+            nMaxValue = nRatio
+            nMaxCombination = CombinationNumber
+            nMaxPoint = PointNumber
+        End If
     End Sub
 
 End Class
