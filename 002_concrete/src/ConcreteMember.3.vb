@@ -362,10 +362,9 @@ Partial Public Class ConcreteMember
     End Sub
 
     Private Function IsInLine(ByVal oOther As clsBeam) As Boolean
-        Dim a As New clsVector3D(Beam.EndNode.x - Beam.StartNode.x, Beam.EndNode.y - Beam.StartNode.y, Beam.EndNode.z - Beam.StartNode.z)
-        Dim b As New clsVector3D(oOther.EndNode.x - oOther.StartNode.x, oOther.EndNode.y - oOther.StartNode.y, oOther.EndNode.z - oOther.StartNode.z)
-        Dim Cross As Double = Sqrt((a.j * b.k - a.k * b.j) ^ 2 + (a.k * b.i - a.i * b.k) ^ 2 + (a.i * b.j - a.j * b.i) ^ 2)
-        Return Cross <= 0.001 * Sqrt(a.i ^ 2 + a.j ^ 2 + a.k ^ 2) * Sqrt(b.i ^ 2 + b.j ^ 2 + b.k ^ 2)
+        Dim a As clsVector3D = Beam.GetMemberVector()
+        Dim b As clsVector3D = oOther.GetMemberVector()
+        Return clsMatrixTools.CrossProducts(a, b, False).Length <= 0.001 * a.Length * b.Length
     End Function
 
     ''' <summary>
