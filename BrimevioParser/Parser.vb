@@ -2,8 +2,7 @@ Imports System.Globalization
 
 ''' <summary>
 ''' Arithmetic evaluator for the expressions in the shape files: numbers (with "." or "," as
-''' decimal mark), + - * / ^, unary minus, parentheses, PI and the functions sqrt, abs, sin, cos,
-''' tan, asin, acos, atan (radians), exp, ln, log (base 10). Evaluate stores the value as text in
+''' decimal mark), + - * / ^, unary minus and parentheses. Evaluate stores the value as text in
 ''' Result (invariant culture); a blank or unreadable expression gives an empty Result.
 ''' </summary>
 Public Class Parser
@@ -84,7 +83,7 @@ Public Class Parser
         Return nBase
     End Function
 
-    ' primary = number | ( sum ) | name ( sum ) | PI
+    ' primary = number | ( sum )
     Private Function ParsePrimary() As Double
         SkipSpaces()
         If _nPos >= _sExpression.Length Then Throw New FormatException("Unexpected end of expression")
@@ -97,32 +96,6 @@ Public Class Parser
         End If
 
         If Char.IsDigit(c) OrElse c = "."c OrElse c = ","c Then Return ParseNumber()
-
-        If Char.IsLetter(c) Then
-            Dim nStart As Integer = _nPos
-            While _nPos < _sExpression.Length AndAlso Char.IsLetterOrDigit(_sExpression(_nPos))
-                _nPos += 1
-            End While
-            Dim sName As String = _sExpression.Substring(nStart, _nPos - nStart).ToLowerInvariant
-            If sName = "pi" Then Return Math.PI
-            If Accept("("c) = False Then Throw New FormatException("Unknown name " & sName)
-            Dim nArgument As Double = ParseSum()
-            If Accept(")"c) = False Then Throw New FormatException("Missing )")
-            Select Case sName
-                Case "sqrt" : Return Math.Sqrt(nArgument)
-                Case "abs" : Return Math.Abs(nArgument)
-                Case "sin" : Return Math.Sin(nArgument)
-                Case "cos" : Return Math.Cos(nArgument)
-                Case "tan" : Return Math.Tan(nArgument)
-                Case "asin" : Return Math.Asin(nArgument)
-                Case "acos" : Return Math.Acos(nArgument)
-                Case "atan" : Return Math.Atan(nArgument)
-                Case "exp" : Return Math.Exp(nArgument)
-                Case "ln" : Return Math.Log(nArgument)
-                Case "log" : Return Math.Log10(nArgument)
-            End Select
-            Throw New FormatException("Unknown function " & sName)
-        End If
 
         Throw New FormatException("Unexpected character " & c)
     End Function
