@@ -15,10 +15,7 @@ Public Class clsMath
     End Function
 
     Public Shared Function Distance(ByVal p1 As clsPoint3D, ByVal p2 As clsPoint3D) As Double
-        Dim dx As Double = p2.x - p1.x
-        Dim dy As Double = p2.y - p1.y
-        Dim dz As Double = p2.z - p1.z
-        Return Math.Sqrt(dx * dx + dy * dy + dz * dz)
+        Return p1.DistanceTo(p2)
     End Function
 
     ''' <summary>
