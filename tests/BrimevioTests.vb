@@ -101,4 +101,20 @@ Public Class BrimevioTests
         Assert.Equal(sJoint, Assert.IsType(Of DesignModule)(g.TabControl_Documents.TabPages(2).Controls(0)).DesignUI.Filename)
     End Sub
 
+    <Fact>
+    Public Sub CloseModule_AnsweredOk_RemovesTheSelectedTabAndShowsTheMainMenuWithOnlyNewsLeft()
+        WriteSettings()
+        Dim f As frmMain = NewMain()
+        Dim oUI As StaticsUI = f.CreateNewStatics("Statics")
+        Dim oJoint As DesignModule = f.CreateNewTrussJoint("Joint")
+        For Each oModule As Control In {oJoint, oUI}
+            Using oTimer = WhenShown(Of JalmeTra.MessageForm)(Sub(oForm) Click(oForm, "btnAction"))
+                Click(oModule, "ToolStripButtonClose")
+            End Using
+            Assert.DoesNotContain(f.TabControl_Documents.TabPages.Cast(Of TabPage), Function(p) p.Controls.Contains(oModule))
+        Next
+        Assert.Equal(1, f.TabControl_Documents.TabCount)
+        Assert.True(MainMenu(f).Visible)
+    End Sub
+
 End Class

@@ -727,7 +727,8 @@ Public Class frmMain
 
         If bClose Then
 
-            'Remove tab
+            'Remove tab, once the tab before it (at least News) is selected
+            TabControl_Documents.SelectedIndex = nTabNumber - 1
             TabControl_Documents.TabPages.RemoveAt(nTabNumber)
         End If
 
