@@ -82,6 +82,22 @@ Public Class BrimevioTests
     End Sub
 
     <Fact>
+    Public Sub Preferences_AnnexGivesOpenTabsTheFactorsOfANewTab()
+        WriteSettings()
+        Dim f As frmMain = NewMain()
+        Dim oUI As StaticsUI = f.CreateNewStatics("Statics")
+        Dim oJoint As DesignModule = f.CreateNewTrussJoint("Joint")
+        Using oPreferences As New frmPreferences With {.oMainForm = f}
+            oPreferences.Show()
+            oPreferences.ComboBoxNationalAnnex.SelectedIndex = JalmeTra.DesignCode.NationalAnnexes.Finland
+        End Using
+        Dim oNew As JalmeTra.DesignCode = f.CreateNewStatics("New").DesignCode
+        For Each oCode In {oUI.DesignCode, oJoint.DesignCode}
+            Assert.Equal({oNew.TimberGammaMSolid, oNew.GeoGammaRv}, {oCode.TimberGammaMSolid, oCode.GeoGammaRv})
+        Next
+    End Sub
+
+    <Fact>
     Public Sub OpenFile_OpensSavedStaticsAndTrussJointFilesInTheirModules()
         WriteSettings()
         Dim sFolder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())

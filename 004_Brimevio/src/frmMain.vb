@@ -79,6 +79,7 @@ Public Class frmMain
                 oCurrentUI.DesignCode.ReliabilityClass = oDesignCode.ReliabilityClass
                 oCurrentUI.DesignCode.UseWeakSprings = oDesignCode.UseWeakSprings
                 oCurrentUI.DesignCode.GeometryTolerance = oDesignCode.GeometryTolerance
+                oCurrentUI.DesignCode.SetDefaultGammaFactors()
                 oCurrentUI.UpdateCodeData()
             End If
 
@@ -89,6 +90,7 @@ Public Class frmMain
                 oCurrentUI.DesignCode.ReliabilityClass = oDesignCode.ReliabilityClass
                 oCurrentUI.DesignCode.UseWeakSprings = oDesignCode.UseWeakSprings
                 oCurrentUI.DesignCode.GeometryTolerance = oDesignCode.GeometryTolerance
+                oCurrentUI.DesignCode.SetDefaultGammaFactors()
                 oCurrentUI.DesignCode.RefreshCases()
             End If
         Next
