@@ -98,6 +98,15 @@ Public Class BrimevioTests
     End Sub
 
     <Fact>
+    Public Sub About_ShowsTheLicenceAgreementWithTheCopyrightLine()
+        WriteSettings()
+        Using oAbout As New frmAbout With {.MainForm = NewMain(), .oLanguage = Language()}
+            oAbout.Show()
+            Assert.Contains(GetType(frmMain).Assembly.GetCustomAttribute(Of AssemblyCopyrightAttribute)().Copyright, oAbout.RichTextBox_Licence.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OpenFile_OpensSavedStaticsAndTrussJointFilesInTheirModules()
         WriteSettings()
         Dim sFolder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
