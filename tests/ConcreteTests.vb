@@ -106,4 +106,21 @@ Public Class ConcreteTests
         Assert.True(IO.File.Exists(oMember.SimpleReportPath))
     End Sub
 
+    <Fact>
+    Public Sub MemberAndFootingDrawnWithTheAddDialogsGetTheReinforcementSteel()
+        ' A concrete column (0,0,0)-(0,0,3) on a support with a column footing, as a user draws them.
+        Dim oUI = NewStatics()
+        Dim oAddMember = Dialog(oUI, "ofrmAddMember")
+        CType(Member(oAddMember, "ComboBox_MemberType"), ComboBox).SelectedIndex = 2
+        Click(oAddMember, "Button_Draw")
+        Snap(oUI, New clsPoint3D(0, 0, 0), New clsPoint3D(0, 0, 3))
+        Click(Dialog(oUI, "ofrmAddSupport"), "Button_Draw")
+        Snap(oUI, New clsPoint3D(0, 0, 0))
+        Click(Dialog(oUI, "ofrmAddColumnFooting"), "btnOK")
+        Snap(oUI, oUI.oModel.GetElement(oUI.DataModel.SupportList(0).Name, "clsSupport"))
+        ' A500HW: fyk = 500 MPa.
+        Assert.Equal(500.0, CType(oUI.DataModel.MemberList(0), clsUIConcreteMember).RebarMaterial.Re)
+        Assert.Equal(500.0, oUI.DataModel.ColumnFootingList(0).RebarMaterial.Re)
+    End Sub
+
 End Class

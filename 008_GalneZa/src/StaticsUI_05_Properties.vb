@@ -517,7 +517,7 @@ Partial Public Class StaticsUI
             oUIConcreteMember.EndNode = oNode2
 
             'add reinforcement
-            oUIConcreteMember.RebarMaterial = New clsMaterial(clsMaterial.MaterialTypes.Steel, "A500HW")
+            oUIConcreteMember.RebarMaterial = New clsMaterial(clsMaterial.MaterialTypes.Rebar, "A500HW")
             oUIConcreteMember.AddSelfWeights = True
             oUIConcreteMember.UpdateRebarTable()
 
@@ -618,7 +618,7 @@ Partial Public Class StaticsUI
         oColumnFooting.Rotation = ofrmAddColumnFooting.Rotation
         oColumnFooting.Material = ofrmAddColumnFooting.Material
         ' Rebar material is set before UpdateRebarTable, as with concrete members.
-        oColumnFooting.RebarMaterial = New clsMaterial(clsMaterial.MaterialTypes.Steel, "A500HW")
+        oColumnFooting.RebarMaterial = New clsMaterial(clsMaterial.MaterialTypes.Rebar, "A500HW")
         oColumnFooting.UpdateRebarTable()
 
         oTreeNodeColumnFooting.Text = oColumnFooting.Name
