@@ -67,4 +67,14 @@ Public Class ColumnFootingTests
         Assert.Contains(oCalc.PictureID & "FootingDrawing.png", IO.File.ReadAllText(oCalc.ReportPath))
         Assert.True(IO.File.Exists(IO.Path.Combine(sFolder, oCalc.PictureID & "FootingDrawing.png")))
     End Sub
+
+    <Fact>
+    Public Sub PureCompressionPierRatioIsItsAxialRatio()
+        ' 300 kN straight down, no moment: the pier's bending ratios are N / NRd on the compression
+        ' side, NRd = Ac fcd + As fyd = 0.16 m2 * 16.7 MPa + 4 * 113 mm2 * 435 MPa = 2863 kN.
+        Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.ULS, {0, 0, 300000.0, 0, 0, 0})
+        oCalc.Design(False)
+        Assert.InRange(oCalc.MaxURXPierValue / (300.0 / 2863.0), 0.98, 1.02)
+        Assert.InRange(oCalc.MaxURYPierValue / (300.0 / 2863.0), 0.98, 1.02)
+    End Sub
 End Class

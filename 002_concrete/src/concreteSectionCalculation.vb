@@ -409,11 +409,11 @@ Partial Public Class ConcreteSection
             myY2ndOrder = myY2ndOrder - DeltaFtTorsionY
         End If
 
-        ' A zero load would put both points of the load ray at the origin and make the
-        ' intersection denominator zero. The value 0.1 gives the ray a direction along the moment
-        ' axis.
-        If NormalForce = 0 And MyEd = 0 Then MyEd = 0.1
-        If UseSecondOrderEffects = True AndAlso NormalForce = 0 And myY2ndOrder = 0 Then myY2ndOrder = 0.1
+        ' A zero moment would put the load ray on the axial axis (or, with no axial force, at the
+        ' origin), where it meets the curve at both ends. The value 0.1 tilts the ray to the
+        ' moment side, so it meets the curve only on the axial force's own side.
+        If MyEd = 0 Then MyEd = 0.1
+        If UseSecondOrderEffects = True AndAlso myY2ndOrder = 0 Then myY2ndOrder = 0.1
 
 
         X1 = Abs(MyEd / 1000)
@@ -539,8 +539,8 @@ Partial Public Class ConcreteSection
                 MzEd = MzEd - DeltaFtTorsionZ
                 mzZ2ndOrder = mzZ2ndOrder - DeltaFtTorsionZ
             End If
-            If NormalForce = 0 And MzEd = 0 Then MzEd = 0.1
-            If UseSecondOrderEffects = True AndAlso NormalForce = 0 And mzZ2ndOrder = 0 Then mzZ2ndOrder = 0.1
+            If MzEd = 0 Then MzEd = 0.1
+            If UseSecondOrderEffects = True AndAlso mzZ2ndOrder = 0 Then mzZ2ndOrder = 0.1
             X1 = Abs(MzEd / 1000)
             X2 = Abs(mzZ2ndOrder / 1000)
             M = Abs(MzEd / 1000)
