@@ -7,7 +7,7 @@ Public Class ResourcesTests
     ' Each language file must run from C1 to the highest line its users ask for; reading stops at
     ' the first missing or empty key, so a gap leaves every later line Nothing.
     <Theory>
-    <InlineData(LanguageDataBase.Report.StaticsUI, 1426)>
+    <InlineData(LanguageDataBase.Report.StaticsUI, 1428)>
     <InlineData(LanguageDataBase.Report.Statics, 34)>
     <InlineData(LanguageDataBase.Report.Summary, 42)>
     <InlineData(LanguageDataBase.Report.Steel, 364)>

@@ -162,7 +162,7 @@ Public Class ConcreteMemberDesignControl
 
         ' Curves per item; the index follows the item order in the designer list.
         Dim arrCurves()() As Double = {oBeamDesign.URY, oBeamDesign.URshearZ, oBeamDesign.URDisplacementZ, oBeamDesign.URZ, oBeamDesign.URshearY, oBeamDesign.URDisplacementY, oBeamDesign.URYZ, oBeamDesign.URNormalForce, oBeamDesign.URTorsion, oBeamDesign.URCrackingY, oBeamDesign.URCrackingZ}
-        Dim arrTexts() As String = {UIControl.oLanguage.GiveLine(271), UIControl.oLanguage.GiveLine(272), UIControl.oLanguage.GiveLine(273), UIControl.oLanguage.GiveLine(274), UIControl.oLanguage.GiveLine(275), UIControl.oLanguage.GiveLine(276), UIControl.oLanguage.GiveLine(277), UIControl.oLanguage.GiveLine(281), UIControl.oLanguage.GiveLine(292), "Cracking Y (", "Cracking Z ("}
+        Dim arrTexts() As String = {UIControl.oLanguage.GiveLine(271), UIControl.oLanguage.GiveLine(272), UIControl.oLanguage.GiveLine(273), UIControl.oLanguage.GiveLine(274), UIControl.oLanguage.GiveLine(275), UIControl.oLanguage.GiveLine(276), UIControl.oLanguage.GiveLine(277), UIControl.oLanguage.GiveLine(281), UIControl.oLanguage.GiveLine(292), UIControl.oLanguage.GiveLine(1427), UIControl.oLanguage.GiveLine(1428)}
 
         Dim nSelected As Integer = ComboBox_ConcreteRatio.SelectedIndex
         If nSelected < 0 Then nSelected = 0
