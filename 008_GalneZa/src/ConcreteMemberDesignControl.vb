@@ -38,15 +38,6 @@ Public Class ConcreteMemberDesignControl
     ''' </summary>
     Public UIControl As StaticsUI
 
-    Public Sub New(ByVal oUIObject As clsUIConcreteMember)
-
-        ' This call is required by the Windows Form Designer.
-        InitializeComponent()
-
-        _oUIObject = oUIObject
-
-    End Sub
-
     Public Sub New()
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -149,10 +140,7 @@ Public Class ConcreteMemberDesignControl
         Dim sTempPath As String = BrimevioFileIO.clsPaths.GetTempPath
         sTempPath &= System.Guid.NewGuid.ToString
 
-        Dim oCode As DesignCode = _oDesignCode
-        If oCode Is Nothing Then oCode = UIControl.DesignCode
-
-        oBeamDesign = New concrete.ConcreteMember(_oBeam, oCode, sTempPath)
+        oBeamDesign = New concrete.ConcreteMember(_oBeam, _oDesignCode, sTempPath)
         oBeamDesign.oModel = UIControl.oModel
         oBeamDesign.oUIMember = UIObject
         oBeamDesign.LDB = UIControl.oLDBConcrete
