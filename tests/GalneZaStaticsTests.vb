@@ -23,6 +23,12 @@ Public Class GalneZaStaticsTests
         Return oUI
     End Function
 
+    ' Every member (all have self weight on) carries exactly one self-weight load.
+    Private Shared Sub AssertEachMemberHasItsSelfWeight(ByVal oUI As StaticsUI)
+        Dim aSelfWeights = oUI.DataModel.LoadList.OfType(Of clsUISelfWeight)().ToList()
+        Assert.All(oUI.DataModel.MemberList, Sub(m) Assert.Single(aSelfWeights, Function(l) l.Member Is m))
+    End Sub
+
     <Fact>
     Public Sub FrameFromAddDialogsGivesHandCalculatedReactionAndMoment()
         Dim oUI = BuildFrame()
@@ -177,5 +183,18 @@ Public Class GalneZaStaticsTests
         Click(oCopyMove, "Button_TranslateMethod3")
         Assert.Equal(4, oUI.DataModel.MemberList.Count)
         Assert.Equal(10.0, oUI.DataModel.MemberList(3).StartNode.x, 6)
+    End Sub
+
+    <Fact>
+    Public Sub TrimSplitsTheBeamAndEachPieceHasItsSelfWeight()
+        Dim oUI = BuildFrame()
+        oUI.SelectObject(oUI.DataModel.MemberList(1).TreeNode, False)
+        Click(oUI, "CopyMoveToolStripMenuItem")
+        Dim oCopyMove As frmCopyMove = Member(oUI, "ofrmCopyMove")
+        CType(Member(oCopyMove, "TabControl_Methods"), TabControl).SelectedTab = Member(oCopyMove, "TabPage_Trim")
+        ' Split members at the form's default distance, 1 m from the beam's start.
+        Click(oCopyMove, "Button_TrimMethod1")
+        Assert.Equal(3, oUI.DataModel.MemberList.Count)
+        AssertEachMemberHasItsSelfWeight(oUI)
     End Sub
 End Class

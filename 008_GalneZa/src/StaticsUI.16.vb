@@ -575,6 +575,7 @@ Partial Public Class StaticsUI
                 Next otObj
             End If
         End If
+        UpdateSelfWeights()
         UpdateModel(False)
     End Sub
     Public Sub TrimObjectsMethod2()
@@ -604,6 +605,7 @@ Partial Public Class StaticsUI
                 End If
             Next otObj
         End With
+        UpdateSelfWeights()
         UpdateModel(False)
     End Sub
 
