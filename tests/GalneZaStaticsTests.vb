@@ -125,6 +125,7 @@ Public Class GalneZaStaticsTests
             Dim aLengths As Double() = oUI.DataModel.MemberList.Select(Function(m) CDbl(Math.Round(m.Lenght, 6))).OrderBy(Function(d) d).ToArray()
             Assert.Equal(New Double() {3.0, 4.0}, aLengths)
             Assert.All(oUI.DataModel.MemberList, Sub(m) Assert.Equal(clsMaterial.MaterialTypes.Timber, m.Material.MaterialType))
+            AssertEachMemberHasItsSelfWeight(oUI)
         Finally
             oTimer.Dispose()
             IO.File.Delete(sFile)

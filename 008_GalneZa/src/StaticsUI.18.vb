@@ -423,6 +423,7 @@ Partial Public Class StaticsUI
                 Loop Until nEntity >= oStartPoints.Count
 
                 ' The model is refreshed once, after all members exist.
+                UpdateSelfWeights()
                 UpdateModel(False)
 
             End If
