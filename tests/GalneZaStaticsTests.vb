@@ -29,6 +29,28 @@ Public Class GalneZaStaticsTests
         Assert.All(oUI.DataModel.MemberList, Sub(m) Assert.Single(aSelfWeights, Function(l) l.Member Is m))
     End Sub
 
+    ' Runs oTest with "WI 300x200" added under "I, Welded" by the section picker's "+" (frmAddSection
+    ' defaults), then puts the user's steel section file back as it was.
+    Private Shared Sub WithWeldedI(ByVal oTest As Action(Of frmSectionDatabase))
+        Dim sFile As String = BrimevioFileIO.clsPaths.GetUserRoamingApplicationDataFolder() & "UserSteelSections.txt"
+        Dim aKept As Byte() = IO.File.ReadAllBytes(sFile)
+        Dim oPicker As New frmSectionDatabase With {.oLanguage = Language(), .MaterialType = frmSectionDatabase.MaterialTypes.Steel}
+        Dim oTimer = WhenShown(Of frmAddSection)(Sub(oAdd)
+                                                     CType(Member(oAdd, "ComboBox_SubType"), ComboBox).SelectedIndex = frmAddSection.AvailableSectionSubTypesSteel.WeldedIBeam
+                                                     CType(Member(oAdd, "TextBox_SectionName"), TextBox).Text = "WI 300x200"
+                                                     Click(oAdd, "btnOK")
+                                                 End Sub)
+        Try
+            oPicker.Show()
+            Click(oPicker, "Button_SectionPlus")
+            oTest(oPicker)
+        Finally
+            oTimer.Dispose()
+            oPicker.Close()
+            IO.File.WriteAllBytes(sFile, aKept)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub FrameFromAddDialogsGivesHandCalculatedReactionAndMoment()
         Dim oUI = BuildFrame()
@@ -197,5 +219,20 @@ Public Class GalneZaStaticsTests
         Click(oCopyMove, "Button_TrimMethod1")
         Assert.Equal(3, oUI.DataModel.MemberList.Count)
         AssertEachMemberHasItsSelfWeight(oUI)
+    End Sub
+
+    <Fact>
+    Public Sub RemovingAUserSectionLeavesThePickerWorkingAndTheSectionGone()
+        NewStatics() ' puts the user section files in place, as the program's start does
+        WithWeldedI(Sub(oPicker)
+                        Dim oTree As TreeView = Member(oPicker, "TreeView_Sections")
+                        Dim oGroup = oTree.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "I, Welded")
+                        oTree.SelectedNode = oGroup.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "WI 300x200")
+                        Click(oPicker, "Button_SectionMinus")
+                        oPicker.Refresh()
+                        Assert.True(oPicker.Visible)
+                        Assert.Empty(oTree.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "I, Welded").Nodes)
+                        Assert.Equal("", oPicker.SelectedSection)
+                    End Sub)
     End Sub
 End Class

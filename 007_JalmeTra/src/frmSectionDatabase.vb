@@ -838,6 +838,9 @@ Public Class frmSectionDatabase
                     nd.Expand()
                 End If
             Next
+            ' The removed section is no longer selected, so the pictures do not look it up again.
+            SelectedGroup = ""
+            SelectedSection = ""
 
 
         End If
