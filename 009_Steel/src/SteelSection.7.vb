@@ -57,7 +57,7 @@ Partial Public Class SteelSection
                 ' x 8.145e-5 x 0.005 / 0.38 = 4.29e-6 m^4.
                 It1 = 4 * Ap ^ 2 * Section.tf / zh
                 Iw = 0
-            Case clsSection.SectionTypes.BOX_AVULVES
+            Case clsSection.SectionTypes.BOX_AVULVES, clsSection.SectionTypes.BoxWelded
                 ' beffw is the area enclosed by the wall centre lines, not a width. It feeds TTrd
                 ' and both stresses in the second Select Case.
                 beffw = (Section.h - Section.tf) * (Section.w - 2 * Section.g - Section.tw)
@@ -89,10 +89,10 @@ Partial Public Class SteelSection
                 powerOfk = 1 - 2 * Section.tw / Section.w
                 It1 = Math.PI * Section.w ^ 4 * (1 - powerOfk ^ 4) / 32
                 Iw = 0 ' not defined
-            Case clsSection.SectionTypes.I_SECTION
+            Case clsSection.SectionTypes.I_SECTION, clsSection.SectionTypes.IWelded
                 It1 = 1.12 * ((Section.h - Section.tf) * Section.tw ^ 3 + Section.w * Section.tf ^ 3) / 3
                 Iw = Section.w ^ 3 * Section.tf ^ 3 / 144 + (Section.h - 0.5 * Section.tf) ^ 3 * Section.tw ^ 3 / 36
-            Case clsSection.SectionTypes.CHANNEL
+            Case clsSection.SectionTypes.CHANNEL, clsSection.SectionTypes.CWelded
                 It1 = 0.99 * ((Section.h - Section.tf) * Section.tw ^ 3 + Section.w * Section.tf ^ 3) / 3
                 Iw = Section.tf ^ 3 * ((Section.h - 0.5 * Section.tf) ^ 3 + (Section.w - 0.5 * Section.tw) ^ 3) / 36
             Case clsSection.SectionTypes.FLAT_SECTION
@@ -263,7 +263,7 @@ Partial Public Class SteelSection
                 If VplyRd_T < 0 Then VplyRd_T = 0
                 If VplzRd_T < 0 Then VplzRd_T = 0
 
-            Case clsSection.SectionTypes.I_SECTION
+            Case clsSection.SectionTypes.I_SECTION, clsSection.SectionTypes.IWelded
                 If Section.tf >= Section.tw Then TTrd = TauTEdLimit * ItU / Section.tf
                 If Section.tf < Section.tw Then TTrd = TauTEdLimit * ItU / Section.tw
                 TauVyEd = System.Math.Abs(TauTEd) * Section.tf / ItU
@@ -277,7 +277,7 @@ Partial Public Class SteelSection
                 If VplyRd_T < 0 Then VplyRd_T = 0
                 If VplzRd_T < 0 Then VplzRd_T = 0
 
-            Case clsSection.SectionTypes.CHANNEL
+            Case clsSection.SectionTypes.CHANNEL, clsSection.SectionTypes.CWelded
                 If Section.tf >= Section.tw Then TTrd = TauTEdLimit * ItU / Section.tf
                 If Section.tf < Section.tw Then TTrd = TauTEdLimit * ItU / Section.tw
                 TauVyEd = System.Math.Abs(TauTEd) * Section.tf / ItU
@@ -307,7 +307,7 @@ Partial Public Class SteelSection
                 If VplyRd_T < 0 Then VplyRd_T = 0
                 If VplzRd_T < 0 Then VplzRd_T = 0
 
-            Case clsSection.SectionTypes.BOX_AVULVES
+            Case clsSection.SectionTypes.BOX_AVULVES, clsSection.SectionTypes.BoxWelded
                 ' beffw is the enclosed area set in the first Select Case, so this case must stay
                 ' paired with that one.
                 TTrd = 2 * TauTEdLimit * beffw * Section.tw
@@ -434,7 +434,7 @@ Partial Public Class SteelSection
                     WriteToReport("<tr><td height='" & LineHeight & "'> - &tau;<sub>w,y,Ed</sub> / (f<sub>y</sub> / (&gamma;<sub>M0</sub> &radic;3))] = " & String.Format("{0:0.0}", VplyRd_T / 1000) & " kN</td><td align='right'> " & LDB.GiveLine(241) & " </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'>V<sub>pl,T,Rd,Z</sub> = V<sub>pl,z,Rd</sub> [&radic;(1-&tau;<sub>v,z,Ed</sub> / (1,25 f<sub>y</sub> / (&gamma;<sub>M0</sub> &radic;3))) </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'> - &tau;<sub>w,z,Ed</sub> / (f<sub>y</sub> / (&gamma;<sub>M0</sub> &radic;3))] = " & String.Format("{0:0.0}", VplzRd_T / 1000) & " kN</td><td align='right'> " & LDB.GiveLine(241) & " </td></tr>")
-                Case clsSection.SectionTypes.I_SECTION
+                Case clsSection.SectionTypes.I_SECTION, clsSection.SectionTypes.IWelded
                     WriteToReport("<tr><td height='" & LineHeight & "'>T<sub>Rd</sub> = &tau;<sub>Rd</sub> I<sub>t</sub> / t<sub>max</sub> = " & String.Format("{0:0.00}", TTrd / 1000) & " kNm</td><td align='right'> " & LDB.GiveLine(232) & " </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'>I<sub>t</sub> = 1,12 ((h-t<sub>f</sub>)t<sub>w</sub><sup>3</sup> + w t<sub>f</sub><sup>3</sup>) / 3  = " & ItU & " m<sup>4</sup></td><td align='right'> " & LDB.GiveLine(234) & " </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'>I<sub>w</sub> = w<sup>3</sup> t<sub>f</sub><sup>3</sup> / 144 + (h-0,5t<sub>f</sub>)<sup>3</sup> t<sub>w</sub><sup>3</sup> / 36 = " & String.Format("{0:0.000}", Iw * 1.0E+12) & " cm<sup>6</sup></td><td align='right'> " & LDB.GiveLine(235) & " </td></tr>")
@@ -445,7 +445,7 @@ Partial Public Class SteelSection
                     WriteToReport("<tr><td height='" & LineHeight & "'> - &tau;<sub>w,y,Ed</sub> / (f<sub>y</sub> / (&gamma;<sub>M0</sub> &radic;3))] = " & String.Format("{0:0.0}", VplyRd_T / 1000) & " kN</td><td align='right'> " & LDB.GiveLine(241) & " </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'>V<sub>pl,T,Rd,Z</sub> = V<sub>pl,z,Rd</sub> [&radic;(1-&tau;<sub>v,z,Ed</sub> / (1,25 f<sub>y</sub> / (&gamma;<sub>M0</sub> &radic;3))) </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'> - &tau;<sub>w,z,Ed</sub> / (f<sub>y</sub> / (&gamma;<sub>M0</sub> &radic;3))] = " & String.Format("{0:0.0}", VplzRd_T / 1000) & " kN</td><td align='right'> " & LDB.GiveLine(241) & " </td></tr>")
-                Case clsSection.SectionTypes.CHANNEL
+                Case clsSection.SectionTypes.CHANNEL, clsSection.SectionTypes.CWelded
                     WriteToReport("<tr><td height='" & LineHeight & "'>T<sub>Rd</sub> = &tau;<sub>Rd</sub> I<sub>t</sub> / t<sub>max</sub> = " & String.Format("{0:0.00}", TTrd / 1000) & " kNm</td><td align='right'> " & LDB.GiveLine(232) & " </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'>I<sub>t</sub> = 0,99 [(h-t<sub>f</sub>)t<sub>w</sub><sup>3</sup> + w t<sub>f</sub><sup>3</sup>] / 3  = " & ItU & " m<sup>4</sup></td><td align='right'> " & LDB.GiveLine(234) & " </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'>I<sub>w</sub> = t<sub>f</sub><sup>3</sup> [(h-0,5t<sub>f</sub>)<sup>3</sup> + (w-0,5t<sub>w</sub>)<sup>3</sup>] / 36 = " & String.Format("{0:0.0000}", Iw * 1.0E+12) & " cm<sup>6</sup></td><td align='right'> " & LDB.GiveLine(235) & " </td></tr>")
@@ -466,7 +466,7 @@ Partial Public Class SteelSection
                     WriteToReport("<tr><td height='" & LineHeight & "'>&tau;<sub>v,z,Ed</sub> = T<sub>Ed</sub> / (2 A<sub>P</sub> t<sub>w</sub>)  = " & String.Format("{0:0}", TauVzEd / 1000000.0) & " MPa</td><td align='right'> " & LDB.GiveLine(238) & " </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'>V<sub>pl,T,Rd,Y</sub> = V<sub>pl,y,Rd</sub> [1-&tau;<sub>v,y,Ed</sub> / (f<sub>y</sub> / (&gamma;<sub>M0</sub> &radic;3))] = " & String.Format("{0:0.0}", VplyRd_T / 1000) & " kN</td><td align='right'> " & LDB.GiveLine(242) & " </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'>V<sub>pl,T,Rd,Z</sub> = V<sub>pl,z,Rd</sub> [1-&tau;<sub>v,z,Ed</sub> / (f<sub>y</sub> / (&gamma;<sub>M0</sub> &radic;3))] = " & String.Format("{0:0.0}", VplzRd_T / 1000) & " kN</td><td align='right'> " & LDB.GiveLine(242) & " </td></tr>")
-                Case clsSection.SectionTypes.BOX_AVULVES
+                Case clsSection.SectionTypes.BOX_AVULVES, clsSection.SectionTypes.BoxWelded
                     WriteToReport("<tr><td height='" & LineHeight & "'>T<sub>Rd</sub> = &tau;<sub>Rd</sub> A t<sub>w</sub> = " & String.Format("{0:0.00}", TTrd / 1000) & " kNm</td><td align='right'> " & LDB.GiveLine(232) & " </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'>A = (h-t<sub>f</sub>) (w-2g-t<sub>w</sub>) = " & beffw & " m<sup>2</sup></td><td align='right'></td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'>I<sub>w</sub> =  " & Iw & " m<sup>6</sup></td><td align='right'> " & LDB.GiveLine(235) & " </td></tr>")
