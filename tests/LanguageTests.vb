@@ -12,16 +12,19 @@ Public Class LanguageTests
     End Function
 
     ' Each translated file loads through LanguageDataBase up to the same highest line as its English file.
+    ' Lines 170-172 caption the results view's tabs: forces, reactions, deformed shape (frmView).
     <Theory>
-    <InlineData(LanguageDataBase.LanguageSelectionUI.Finnish)>
-    <InlineData(LanguageDataBase.LanguageSelectionUI.Swedish)>
-    Public Sub UILanguageFileRunsAsFarAsEnglish(eLanguage As LanguageDataBase.LanguageSelectionUI)
+    <InlineData(LanguageDataBase.LanguageSelectionUI.Finnish, "Voimat", "Tukireaktiot", "Siirtymät")>
+    <InlineData(LanguageDataBase.LanguageSelectionUI.Swedish, "Krafter", "Reaktioner", "Förskjutningar")>
+    Public Sub UILanguageFileRunsAsFarAsEnglish(eLanguage As LanguageDataBase.LanguageSelectionUI, ParamArray aResultTabs As String())
         Dim oEnglish As New LanguageDataBase(LanguageDataBase.Report.StaticsUI)
         Dim oOther As New LanguageDataBase()
         oOther.LanguageUI = eLanguage
         oOther.InitializeArray()
         Assert.Equal(HighestLine(oEnglish), HighestLine(oOther))
         Assert.NotEqual(oEnglish.GiveLine(939), oOther.GiveLine(939))
+        Assert.Equal({"Forces", "Reactions", "Displacements"}, {oEnglish.GiveLine(170), oEnglish.GiveLine(171), oEnglish.GiveLine(172)})
+        Assert.Equal(aResultTabs, {oOther.GiveLine(170), oOther.GiveLine(171), oOther.GiveLine(172)})
     End Sub
 
     <Theory>
