@@ -33,7 +33,21 @@ Public Class frmTrialLicense
         If sEmail.Contains("@") = False Then bCheckOK = False
 
         If bCheckOK Then
-            Dim sLicenseServerWebSite As String = frmMain.GetWebServerAddress()
+            Dim sLicenseServerWebSite As String = "http://203.0.113.10/"
+
+            If File.Exists(clsPaths.GetApplicationDataFolder & "settings.txt") Then
+                Dim sDomain As String = oSettings.GetString("SETTINGS", "ActivationDomain", "")
+                If sDomain <> "" Then
+                    sLicenseServerWebSite = sDomain
+                End If
+                If sLicenseServerWebSite.ToLower.StartsWith("http://") = False Then
+                    sLicenseServerWebSite = "http://" & sLicenseServerWebSite
+                End If
+                If sLicenseServerWebSite.EndsWith("/") = False Then
+                    sLicenseServerWebSite &= "/"
+                End If
+                oSettings = Nothing
+            End If
 
             Dim sHostID As String = BrimevioLicense.Manager.GetHostID()
             Dim sLicenseURL As String = sLicenseServerWebSite & "BrimevioWebActivation/GetTrialActivation.aspx?hostid=" & sHostID & "&version=" & GetApplicationVersion() & "&name=" & clsPaths.ParseURLCharacters(sUserName, True, True) & "&telephone=" & clsPaths.ParseURLCharacters(sTelephone, True, True) & "&email=" & sEmail
