@@ -6,7 +6,8 @@ Partial Public Class DesignCode
 #Region " Enumerations "
     Enum Codes
         Eurocode
-        PermanentAndVariable
+        PermanentAndVariable = Eurocode
+
     End Enum
     Enum NationalAnnexes
         ' Aliases share the value of the annex they name. The members stand in value order, and

@@ -632,10 +632,10 @@ Public Class FemApplication
         For Each oLoad As clsLoad In colLoads
             LoadFactor = 0
             Select Case oDesignCode.Code
-                Case JalmeTra.DesignCode.Codes.Eurocode, JalmeTra.DesignCode.Codes.PermanentAndVariable
+                Case JalmeTra.DesignCode.Codes.PermanentAndVariable
                     Dim oLoadCombination As clsLoadCombination = oDesignCode.LoadCombinations(nCombinationIndex)
                     For Each usedFactor As clsLoadCaseFactor In oLoadCombination.LoadCaseFactors
-                        ' A load whose case is not in the combination keeps factor 0. When several
+                        ' Only the PermanentAndVariable code sets a factor here. When several
                         ' entries match, the last one wins.
                         If usedFactor.LoadCaseNr = oLoad.LoadCaseNr Then LoadFactor = usedFactor.Factor
                     Next
@@ -800,7 +800,7 @@ Public Class FemApplication
         For Each oLoad As clsLoad In colLoads
             LoadFactor = 0
             Select Case oDesignCode.Code
-                Case JalmeTra.DesignCode.Codes.Eurocode, JalmeTra.DesignCode.Codes.PermanentAndVariable
+                Case JalmeTra.DesignCode.Codes.PermanentAndVariable
                     Dim oLoadCombination As clsLoadCombination = oDesignCode.LoadCombinations(nCombinationIndex)
                     For Each usedFactor As clsLoadCaseFactor In oLoadCombination.LoadCaseFactors
                         If usedFactor.LoadCaseNr = oLoad.LoadCaseNr Then LoadFactor = usedFactor.Factor
