@@ -84,33 +84,11 @@ Public Class IniFile
         Parse()
     End Sub
 
-    ' reads the file once; a missing file reads as empty
+    ' reads the UTF-8 file once; a missing file reads as empty
     Private Sub Load()
         If _colLines IsNot Nothing Then Exit Sub
         _colLines = New List(Of String)
-        If File.Exists(_sFileName) Then
-            Dim aBytes() As Byte = File.ReadAllBytes(_sFileName)
-            Dim sText As String
-            Try
-                ' UTF-8 when the file is valid UTF-8, else the Windows Western code page
-                sText = New UTF8Encoding(False, True).GetString(aBytes)
-            Catch ex As DecoderFallbackException
-                _oEncoding = Encoding.GetEncoding(28591)
-                Try
-                    _oEncoding = Encoding.GetEncoding(1252)
-                Catch exCodePage As Exception
-                End Try
-                sText = _oEncoding.GetString(aBytes)
-            End Try
-            If sText.Length > 0 AndAlso sText(0) = ChrW(&HFEFF) Then sText = sText.Substring(1)
-            Using oReader As New StringReader(sText)
-                Dim sLine As String = oReader.ReadLine()
-                While sLine IsNot Nothing
-                    _colLines.Add(sLine)
-                    sLine = oReader.ReadLine()
-                End While
-            End Using
-        End If
+        If File.Exists(_sFileName) Then _colLines.AddRange(File.ReadAllLines(_sFileName, _oEncoding))
         Parse()
     End Sub
 

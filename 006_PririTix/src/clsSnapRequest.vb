@@ -16,10 +16,6 @@ Public Class clsSnapRequest
     Private _oSelectedObject As Object = Nothing
     Private _eSelectedMemberEnd As clsMember.MemberEnds = clsMember.MemberEnds.MemberStart
 
-    Public Sub New()
-        MyBase.New()
-    End Sub
-
     ''' <summary>
     ''' Flags of View3D.SnapModes the view snaps to while this request is pending.
     ''' </summary>

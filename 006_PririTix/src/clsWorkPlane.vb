@@ -29,10 +29,6 @@ Public Class clsWorkPlane
     Private _dElevation As Double = 0.0
     Private _dGridSpacing As Double = 1.0
 
-    Public Sub New()
-        MyBase.New()
-    End Sub
-
     Public Property BasePlane() As BasePlanes
         Get
             Return _eBasePlane
