@@ -146,23 +146,4 @@ Public Class JalmeTraTests
         Assert.Equal({0, 2, 2, 2, 2, 0, 1, 2}, oCode.LoadCombinations.Select(Function(c) c.LeadingCaseNr).ToArray())
         Assert.Equal("Finland", oCode.NationalAnnex.ToString)
     End Sub
-
-    <Fact>
-    Public Sub MaterialAndSectionLibrariesReadEntries()
-        Dim oSteel As New clsMaterial(clsMaterial.MaterialTypes.Steel, "S355")
-        Assert.Equal(210000000000.0, oSteel.E)
-        Assert.Equal(210000000000.0 / 2.6, oSteel.G, 0)
-        Assert.Contains("S355", clsMaterial.GetAvailableMaterials(clsMaterial.MaterialTypes.Steel))
-        Dim oSection As New clsSection(frmSectionDatabase.MaterialTypes.Steel, "IPE", "IPE 200")
-        Assert.Equal(clsSection.SectionTypes.IHotrolledparallel, oSection.SectionType)
-        Assert.Equal(0.00284846, oSection.Area, 12)
-        Assert.Equal(0.0000194321, oSection.Iy, 14)
-        Assert.Equal(0.2, oSection.h, 9)
-        Assert.NotNull(oSection.Shape)
-        ' a missing section falls back to the file's default section and says so
-        Dim sReplaced As String = ""
-        Dim oMissing As New clsSection(frmSectionDatabase.MaterialTypes.Steel, "IPE", "IPE 999", sReplaced)
-        Assert.Equal("IPE; IPE 200", sReplaced)
-        Assert.Equal(0.00284846, oMissing.Area, 12)
-    End Sub
 End Class

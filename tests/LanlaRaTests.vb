@@ -95,7 +95,7 @@ Public Class LanlaRaTests
     End Sub
 
     <Fact>
-    Public Sub ReportDiagramOfFourSeriesWithLegendsIsWrittenAsPng()
+    Public Sub ReportDiagramDrawsEachSeriesThroughItsValuesAndTheLimitDashed()
         ' Shaped like the footing's crack-width diagram: four series over one x list, the limit
         ' dashed, legends, titles, fixed minimum and a factor.
         Dim aX As New List(Of Double)({0.0, 0.5, 1.0, 1.5, 2.0})
@@ -122,36 +122,16 @@ Public Class LanlaRaTests
         oDiagram.Draw()
 
         Assert.True(IO.File.Exists(oDiagram.FilePath), "no PNG written")
-        Dim aDark As Integer() = DarkColumns(oDiagram.FilePath, 0, 599)
-        ' Frame, curves, ticks and labels: most columns of the plot hold dark pixels.
-        Assert.True(aDark.Skip(200).Take(800).Count(Function(n) n > 0) > 700, "diagram is blank")
-    End Sub
-
-    <Fact>
-    Public Sub LineTypeNamesOfTheCallersDrawSolidOrDashedLines()
-        ' Continuous and Straight are the solid line, Dashed the hidden one: a horizontal series
-        ' across the plot must be drawn whole or in dashes, never left out.
-        For Each eType As clsLineType.LineTypes In {clsLineType.LineTypes.Continuous, clsLineType.LineTypes.Straight, clsLineType.LineTypes.Dashed}
-            Dim oDiagram As New ReportDiagram
-            oDiagram.XValues = {New List(Of Double)({0.0, 10.0})}
-            oDiagram.YValues = {New List(Of Double)({5.0, 5.0})}
-            oDiagram.LineTypes = New List(Of clsLineType.LineTypes)({eType})
-            oDiagram.Legends = {"a"}
-            oDiagram.ShowXValues = False
-            oDiagram.ShowYvalues = False
-            oDiagram.Width = 600
-            oDiagram.Height = 300
-            oDiagram.FilePath = TempPng("line.png")
-            oDiagram.Draw()
-
-            ' The series runs along the middle row, from about x 31 to 354.
-            Dim aDark As Integer() = DarkColumns(oDiagram.FilePath, 147, 153)
-            Dim nShare As Double = aDark.Skip(60).Take(240).Count(Function(n) n > 0) / 240.0
-            If eType = clsLineType.LineTypes.Dashed Then
-                Assert.InRange(nShare, 0.3, 0.85)
-            Else
-                Assert.True(nShare > 0.95, eType.ToString() & " line not drawn whole: " & nShare)
-            End If
+        ' Row 469 is 0 and row 55 is 0.3 mm; x 0.5, 1 and 1.5 m are columns 378, 575 and 773. The
+        ' solid series pass through their values there, the limit is dashed along row 55.
+        Dim aColumn As Integer() = {0, 378, 575, 773}
+        For nSeries As Integer = 0 To 2
+            For i As Integer = 1 To 3
+                Dim nRow As Integer = CInt(469 - aY(nSeries)(i) * 1380000.0)
+                Assert.True(DarkColumns(oDiagram.FilePath, nRow - 2, nRow + 2)(aColumn(i)) > 0, "series " & nSeries & " missing at x " & aX(i))
+            Next
         Next
+        Dim nShare As Double = DarkColumns(oDiagram.FilePath, 55, 55).Skip(200).Take(750).Count(Function(n) n > 0) / 750.0
+        Assert.InRange(nShare, 0.3, 0.85)
     End Sub
 End Class
