@@ -233,5 +233,12 @@ Public Class TrussJointDesignControl
 
 
     End Sub
+
+    Private Sub ComboBox_SteelRatio_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox_SteelRatio.SelectedIndexChanged
+        If AllowUpdate = False Then Exit Sub
+
+        PictureBox_Ratios.Invalidate()
+
+    End Sub
 #End Region
 End Class
