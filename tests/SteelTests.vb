@@ -87,7 +87,11 @@ Public Class SteelTests
         Next
         Assert.Equal(oJoint.UR, Math.Max(oJoint.URElement1, Math.Max(oJoint.URElement2, oJoint.URWeld)), 9)
         Assert.Equal(sFolder, IO.Path.GetDirectoryName(oJoint.ReportPath))
-        Assert.Contains("<h1>", IO.File.ReadAllText(oJoint.ReportPath))
+        Dim sReport As String = IO.File.ReadAllText(oJoint.ReportPath)
+        Assert.Contains("<h1>", sReport)
+        ' The brace pulled with +100 kN is labelled tension, the one pushed with -100 kN compression.
+        Assert.Contains(String.Format("= {0:0.0} kN </td><td align='right'>Design normal force, tension<", 100.0), sReport)
+        Assert.Contains(String.Format("= {0:0.0} kN </td><td align='right'>Design normal force, compression<", -100.0), sReport)
         Assert.True(IO.File.Exists(oJoint.SimpleReportPath))
     End Sub
 
