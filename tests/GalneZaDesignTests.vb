@@ -106,12 +106,22 @@ Public Class GalneZaDesignTests
     Public Sub ReportToolWritesSummaryAndMaterialListOfTheMembers()
         Dim oUI = AnalysedFrame()
         Dim sSummary As String = Nothing, sMaterials As String = Nothing, aRatios As New Dictionary(Of String, Double)
+        Dim aPages As New List(Of String), aMisplaced As New List(Of String)
         ' The report tool is modal: read its pages once it is up, then close it.
         Dim oTimer = WhenShown(Of frmReportTool)(Sub(oTool)
                                                     sSummary = IO.File.ReadAllText(oTool.SummaryReportFile)
                                                     sMaterials = IO.File.ReadAllText(oTool.MaterialListFile)
                                                     For Each oPair In CType(Member(oTool, "ReportFiles"), IDictionary)
                                                         aRatios.Add(oPair.Key, oPair.Value.Ratio)
+                                                    Next
+                                                    ' Each page should lie in the report folder and find the graphs it links beside it.
+                                                    aPages.AddRange({oTool.SummaryReportFile, oTool.MaterialListFile, oTool.DetailedReportFile, oTool.SimpleReportFile})
+                                                    aPages.AddRange(oTool.StaticsReportFiles.Values)
+                                                    For Each sPage In aPages
+                                                        If IO.Path.GetDirectoryName(sPage) <> oTool.ReportFolder Then aMisplaced.Add(sPage)
+                                                        For Each oLink As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(sPage), "<img src='([^'/]+)'")
+                                                            If Not IO.File.Exists(IO.Path.Combine(IO.Path.GetDirectoryName(sPage), oLink.Groups(1).Value)) Then aMisplaced.Add(oLink.Value)
+                                                        Next
                                                     Next
                                                     oTool.Close()
                                                 End Sub)
@@ -128,6 +138,10 @@ Public Class GalneZaDesignTests
             Assert.Contains(oUIMember.Material.Name, sMaterials)
         Next
         Assert.Contains(oUI.DataModel.ColumnFootingList(0).Name, sSummary)
+        Assert.Equal(4 + oUI.DataModel.MemberList.Count + oUI.DataModel.ColumnFootingList.Count, aPages.Count)
+        Assert.Empty(aMisplaced)
+        ' The footing, 3 x 2 x 0.4 m with a 0.6 x 0.6 x 0.6 m pier of C25/30 (2500 kg/m3): 2.616 m3, 6540 kg.
+        Assert.Contains("<td>6540</td>", sMaterials)
     End Sub
 
     <Fact>

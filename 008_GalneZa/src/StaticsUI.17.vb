@@ -325,7 +325,7 @@ Partial Public Class StaticsUI
         Dim sFullReportPath As String = ReportFolder
         ' A new GUID file name is used on every call, so earlier combined reports are never
         ' overwritten.
-        If sFullReportPath.EndsWith("\") = False Then sFullReportPath += "\"
+        If sFullReportPath.EndsWith(IO.Path.DirectorySeparatorChar) = False Then sFullReportPath += IO.Path.DirectorySeparatorChar
         sFullReportPath += System.Guid.NewGuid.ToString & ".html"
 
         'Style path for html reports

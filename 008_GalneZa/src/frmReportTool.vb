@@ -330,7 +330,7 @@ Public Class frmReportTool
     ''' </summary>
     Private Sub CreateSummaryReport()
         'Määritetään dataan liittyviä asioita
-        _SummaryReportFile = _sReportFolder & "\" & GUID & "_summary.html"
+        _SummaryReportFile = IO.Path.Combine(_sReportFolder, GUID & "_summary.html")
 
         'Get the resources path
         Dim sRelPath As String = BrimevioFileIO.clsPaths.GetResourcesPath
@@ -777,7 +777,7 @@ Public Class frmReportTool
         '''''
 
         'Määritetään dataan liittyviä asioita
-        _MaterialListFile = _sReportFolder & "\" & GUID & "_materiallist.html"
+        _MaterialListFile = IO.Path.Combine(_sReportFolder, GUID & "_materiallist.html")
 
         'Get the resources path
         Dim sRelPath As String = BrimevioFileIO.clsPaths.GetResourcesPath
@@ -1019,6 +1019,7 @@ Public Class frmReportTool
             iMass = CInt(oMember.Section.Area * dLenght * dDensity)
         ElseIf TypeOf oObject Is clsColumnFooting Then
             Dim oFoot As clsColumnFooting = DirectCast(oObject, clsColumnFooting)
+            dDensity = oFoot.Material.Rho
             iMass = CInt((oFoot.Lenght * oFoot.Width * oFoot.Thickness + oFoot.PierLenght * oFoot.PierWidth * oFoot.Height) * dDensity)
         End If
         Return CStr(iMass)
@@ -1046,7 +1047,7 @@ Public Class frmReportTool
                 ''''''''''''''''''''''
                 'Write the statics reports
                 ''''''''''''''''''''''
-                _StaticsDetailReportFile = _sReportFolder & "\" & System.Guid.NewGuid.ToString & ".html"
+                _StaticsDetailReportFile = IO.Path.Combine(_sReportFolder, System.Guid.NewGuid.ToString & ".html")
                 Dim LDB As LanguageDataBase
                 LDB = LDBStatics
                 Using oWriter As New StreamWriter(_StaticsDetailReportFile)
@@ -1074,7 +1075,7 @@ Public Class frmReportTool
                 ''''''''''''''''''''''
                 'Write the statics reports
                 ''''''''''''''''''''''
-                _StaticsDetailReportFile = _sReportFolder & "\" & System.Guid.NewGuid.ToString & ".html"
+                _StaticsDetailReportFile = IO.Path.Combine(_sReportFolder, System.Guid.NewGuid.ToString & ".html")
 
                 'Count the loads
                 Dim iNodal As Integer = 0
@@ -1103,9 +1104,7 @@ Public Class frmReportTool
                     oWriter.WriteLine("<tr>")
                     oWriter.WriteLine("<td class='header'>" & LDB.GiveLine(5) & "</td><td class='header'>" & LDB.GiveLine(6) & "</td><td class='header'>" & LDB.GiveLine(7) & "</td><td class='header'>" & LDB.GiveLine(8) & "</td><td class='header'>" & LDB.GiveLine(9) & "</td><td class='header'>" & LDB.GiveLine(10) & "</td>")
                     oWriter.WriteLine("</tr>")
-                    ' RotationAngle is printed as stored. The summary table converts it from
-                    ' radians to degrees.
-                    oWriter.WriteLine("<td>" & clsTextConversion.NameToHtml(oMember.Name) & "</td><td>" & clsTextConversion.NameToHtml(oMember.StartNode.Name) & "</td><td>" & clsTextConversion.NameToHtml(oMember.EndNode.Name) & "</td><td>" & oMember.Material.Name & "</td><td>" & oMember.RotationAngle & "</td>")
+                    oWriter.WriteLine("<td>" & clsTextConversion.NameToHtml(oMember.Name) & "</td><td>" & clsTextConversion.NameToHtml(oMember.StartNode.Name) & "</td><td>" & clsTextConversion.NameToHtml(oMember.EndNode.Name) & "</td><td>" & oMember.Material.Name & "</td><td>" & clsMath.RadiansToDegrees(oMember.RotationAngle) & "</td>")
                     If TypeOf oObject Is clsBeamSteel Or TypeOf oObject Is clsBeamTimber Or TypeOf oObject Is clsBeamConcrete Then
                         oWriter.WriteLine("<td>" & oMember.Section.Name & "</td>")
                     End If
@@ -1269,7 +1268,7 @@ Public Class frmReportTool
                     ' ReportFolder beside its images. iCounter counts only beams; footings do not
                     ' advance it.
                     Dim STGraph As String = _GUID & "_member" & iCounter & "_0.png"
-                    oUIControl.CreateGraph(oSelectedMember, 0, "kN", "Position [m]", _sReportFolder & "\" & STGraph)
+                    oUIControl.CreateGraph(oSelectedMember, 0, "kN", "Position [m]", IO.Path.Combine(_sReportFolder, STGraph))
                     oWriter.WriteLine("<img src='" & STGraph & "'")
                     oWriter.WriteLine("</td>")
                     oWriter.WriteLine("</tr>")
@@ -1280,7 +1279,7 @@ Public Class frmReportTool
                     oWriter.WriteLine("<tr>")
                     oWriter.WriteLine("<td>")
                     STGraph = _GUID & "_member" & iCounter & "_1.png"
-                    oUIControl.CreateGraph(oSelectedMember, 1, "kN", "Position [m]", _sReportFolder & "\" & STGraph)
+                    oUIControl.CreateGraph(oSelectedMember, 1, "kN", "Position [m]", IO.Path.Combine(_sReportFolder, STGraph))
                     oWriter.WriteLine("<img src='" & STGraph & "'")
                     oWriter.WriteLine("</td>")
                     oWriter.WriteLine("</tr>")
@@ -1291,7 +1290,7 @@ Public Class frmReportTool
                     oWriter.WriteLine("<tr>")
                     oWriter.WriteLine("<td>")
                     STGraph = _GUID & "_member" & iCounter & "_2.png"
-                    oUIControl.CreateGraph(oSelectedMember, 2, "kN", "Position [m]", _sReportFolder & "\" & STGraph)
+                    oUIControl.CreateGraph(oSelectedMember, 2, "kN", "Position [m]", IO.Path.Combine(_sReportFolder, STGraph))
                     oWriter.WriteLine("<img src='" & STGraph & "'")
                     oWriter.WriteLine("</td>")
                     oWriter.WriteLine("</tr>")
@@ -1302,7 +1301,7 @@ Public Class frmReportTool
                     oWriter.WriteLine("<tr>")
                     oWriter.WriteLine("<td>")
                     STGraph = _GUID & "_member" & iCounter & "_3.png"
-                    oUIControl.CreateGraph(oSelectedMember, 3, "kNm", "Position [m]", _sReportFolder & "\" & STGraph)
+                    oUIControl.CreateGraph(oSelectedMember, 3, "kNm", "Position [m]", IO.Path.Combine(_sReportFolder, STGraph))
                     oWriter.WriteLine("<img src='" & STGraph & "'")
                     oWriter.WriteLine("</td>")
                     oWriter.WriteLine("</tr>")
@@ -1313,7 +1312,7 @@ Public Class frmReportTool
                     oWriter.WriteLine("<tr>")
                     oWriter.WriteLine("<td>")
                     STGraph = _GUID & "_member" & iCounter & "_4.png"
-                    oUIControl.CreateGraph(oSelectedMember, 4, "kNm", "Position [m]", _sReportFolder & "\" & STGraph)
+                    oUIControl.CreateGraph(oSelectedMember, 4, "kNm", "Position [m]", IO.Path.Combine(_sReportFolder, STGraph))
                     oWriter.WriteLine("<img src='" & STGraph & "'")
                     oWriter.WriteLine("</td>")
                     oWriter.WriteLine("</tr>")
@@ -1324,7 +1323,7 @@ Public Class frmReportTool
                     oWriter.WriteLine("<tr>")
                     oWriter.WriteLine("<td>")
                     STGraph = _GUID & "_member" & iCounter & "_5.png"
-                    oUIControl.CreateGraph(oSelectedMember, 5, "kNm", "Position [m]", _sReportFolder & "\" & STGraph)
+                    oUIControl.CreateGraph(oSelectedMember, 5, "kNm", "Position [m]", IO.Path.Combine(_sReportFolder, STGraph))
                     oWriter.WriteLine("<img src='" & STGraph & "'")
                     oWriter.WriteLine("</td>")
                     oWriter.WriteLine("</tr>")
@@ -1376,7 +1375,7 @@ Public Class frmReportTool
     End Sub
 
     Private Sub CreateStaticsAllReport()
-        Me._StaticsAllFile = _sReportFolder & "\" & System.Guid.NewGuid.ToString & ".html"
+        Me._StaticsAllFile = IO.Path.Combine(_sReportFolder, System.Guid.NewGuid.ToString & ".html")
 
         'Get the resources path
         Dim sRelPath As String = BrimevioFileIO.clsPaths.GetResourcesPath
@@ -1428,7 +1427,7 @@ Public Class frmReportTool
             Dim oRep As ReportsToShow = DirectCast(oObject, ReportsToShow)
 
 
-            Dim sReportFile As String = _sReportFolder & "\" & System.Guid.NewGuid.ToString & ".html"
+            Dim sReportFile As String = IO.Path.Combine(_sReportFolder, System.Guid.NewGuid.ToString & ".html")
             Dim sTotalText As String = ""
             ' General reports are joined in the order given. Statics, simple and full member
             ' reports follow in three separate passes, so pages are grouped by kind rather than by
