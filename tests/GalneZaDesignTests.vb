@@ -6,9 +6,11 @@ Imports ZenneVan
 Public Class GalneZaDesignTests
     ' A steel column (0,0,0)-(0,0,3) on a fixed support with a column footing, a timber beam
     ' (0,0,3)-(3,0,3) and a concrete beam (0,0,3)-(0,3,3), 10 kN in X at the column top; analysed.
-    Private Shared Function AnalysedFrame() As StaticsUI
+    ' oColumnSection, when given, is the column's section as the dialog's Select button sets it.
+    Private Shared Function AnalysedFrame(Optional ByVal oColumnSection As clsSection = Nothing) As StaticsUI
         Dim oUI = NewStatics()
         Dim oAddMember = Dialog(oUI, "ofrmAddMember")
+        If oColumnSection IsNot Nothing Then CType(oAddMember, frmAddMember).SelectedSection = oColumnSection
         Dim oType As ComboBox = Member(oAddMember, "ComboBox_MemberType")
         Dim aEnds As clsPoint3D() = {New clsPoint3D(0, 0, 0), New clsPoint3D(3, 0, 3), New clsPoint3D(0, 3, 3)}
         For iType As Integer = 0 To 2
@@ -142,6 +144,40 @@ Public Class GalneZaDesignTests
         Assert.Empty(aMisplaced)
         ' The footing, 3 x 2 x 0.4 m with a 0.6 x 0.6 x 0.6 m pier of C25/30 (2500 kg/m3): 2.616 m3, 6540 kg.
         Assert.Contains("<td>6540</td>", sMaterials)
+    End Sub
+
+    <Fact>
+    Public Sub RhsColumnDesignsAndTheReportToolOpens()
+        ' The checks that know no hollow section still warn in message boxes: answer them as a user would.
+        Dim oAnswer As New Timer With {.Interval = 10}
+        AddHandler oAnswer.Tick, Sub()
+                                     For Each oBox In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+                                         oBox.Close()
+                                     Next
+                                 End Sub
+        oAnswer.Start()
+        Try
+            Dim oUI = AnalysedFrame(New clsSection(frmSectionDatabase.MaterialTypes.Steel, "Ruukki Rectangular Hollow Sections", "RHS 150x100x5", ""))
+            Dim oColumn As clsUIMember = oUI.DataModel.MemberList(0)
+            Assert.Equal("RHS 150x100x5", oColumn.Section.Name)
+            ' The design tab designs the selected column.
+            oUI.SelectObject(oColumn.TreeNode, False)
+
+            ' The report tool opens with the column's report, which classifies the RHS walls.
+            Dim sReport As String = Nothing
+            Dim oTimer = WhenShown(Of frmReportTool)(Sub(oTool)
+                                                        sReport = IO.File.ReadAllText(CType(Member(oTool, "ReportFiles"), IDictionary)(oColumn.Name).ReportPath)
+                                                        oTool.Close()
+                                                    End Sub)
+            Try
+                Click(oUI, "ToolStripButton_Report")
+            Finally
+                oTimer.Dispose()
+            End Try
+            Assert.Contains(oUI.oLDBSteel.GiveLine(256), sReport)
+        Finally
+            oAnswer.Dispose()
+        End Try
     End Sub
 
     <Fact>

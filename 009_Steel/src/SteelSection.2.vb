@@ -198,7 +198,7 @@ Partial Public Class SteelSection
                 BotRightCorner.z = -Section.h / 2
                 SectionCorners.Add(BotRightCorner)
 
-            Case clsSection.SectionTypes.rectangular_hollow_section, clsSection.SectionTypes.rectangular_hss, clsSection.SectionTypes.square_hollow_section, clsSection.SectionTypes.square_hss
+            Case clsSection.SectionTypes.rectangular_hollow_section, clsSection.SectionTypes.rectangular_hss, clsSection.SectionTypes.square_hollow_section, clsSection.SectionTypes.square_hss, clsSection.SectionTypes.RHSCold, clsSection.SectionTypes.SHSCold
                 Dim RightFlangeTop As New SectionElement
                 RightFlangeTop.StartPoint = New clsPoint3D(0.0, -(Section.w / 2 - Section.tw - Section.ri), Section.h / 2 - Section.tf / 2)
                 RightFlangeTop.EndPoint = New clsPoint3D(0.0, Section.w / 2 - Section.tw - Section.ri, Section.h / 2 - Section.tf / 2)
