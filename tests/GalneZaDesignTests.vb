@@ -148,10 +148,12 @@ Public Class GalneZaDesignTests
 
     <Fact>
     Public Sub RhsColumnDesignsAndTheReportToolOpens()
-        ' The checks that know no hollow section still warn in message boxes: answer them as a user would.
+        ' A check that knows no cold-formed hollow section warns in a message box: count and answer them.
+        Dim nBoxes As Integer = 0
         Dim oAnswer As New Timer With {.Interval = 10}
         AddHandler oAnswer.Tick, Sub()
                                      For Each oBox In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+                                         nBoxes += 1
                                          oBox.Close()
                                      Next
                                  End Sub
@@ -175,6 +177,7 @@ Public Class GalneZaDesignTests
                 oTimer.Dispose()
             End Try
             Assert.Contains(oUI.oLDBSteel.GiveLine(256), sReport)
+            Assert.Equal(0, nBoxes)
         Finally
             oAnswer.Dispose()
         End Try

@@ -50,7 +50,7 @@ Partial Public Class SteelSection
                 ' The same area is used for either axis, and axis is not checked. Example: A =
                 ' 1000 mm² gives 636.6 mm².
                 Av = 2 * Section.Area / Math.PI
-            Case JalmeTra.clsSection.SectionTypes.Box
+            Case JalmeTra.clsSection.SectionTypes.Box, JalmeTra.clsSection.SectionTypes.RHSCold, JalmeTra.clsSection.SectionTypes.SHSCold
                 If axis = "Z" Then Av = Section.Area - Section.w * Section.tf + Section.tw * Section.tf 'Parallel to the web
                 If axis = "Y" Then Av = Section.Area - Section.h * Section.tw + Section.tw * Section.tf 'Perpendicular to the web
             Case JalmeTra.clsSection.SectionTypes.solid_rectangle, JalmeTra.clsSection.SectionTypes.solid_square
@@ -209,7 +209,7 @@ Partial Public Class SteelSection
                 'Conservative and simplified since the actual section is not rectangular
                 If axis = "Z" Then tauEd = ShearZ * Sy_flange_mid / (Section.Iy * 2 * Section.tw)
                 If axis = "Y" Then tauEd = ShearY * Sy_flange_mid / (Section.Iz * 2 * Section.tw)
-            Case JalmeTra.clsSection.SectionTypes.Box
+            Case JalmeTra.clsSection.SectionTypes.Box, JalmeTra.clsSection.SectionTypes.RHSCold, JalmeTra.clsSection.SectionTypes.SHSCold
                 If axis = "Z" Then
                     ' A single web strip above the neutral axis, with lever epZ/2, over a single
                     ' tw.
@@ -388,7 +388,7 @@ Partial Public Class SteelSection
                         If axis = "Y" Then WriteToReport("<tr><td height='" & LineHeight & "'>A<sub>v</sub> = A<sub>x</sub> w / (w + h) = " & String.Format("{0:0.0}", Av * 10 ^ 6) & " mm<sup>2</sup><td align='right'>" & LDB.GiveLine(89) & "</td></tr>") 'EN1993-1-1
                     Case JalmeTra.clsSection.SectionTypes.O_section, JalmeTra.clsSection.SectionTypes.tube
                         WriteToReport("<tr><td height='" & LineHeight & "'>A<sub>v</sub> = 2A<sub>x</sub> / &pi; = " & String.Format("{0:0.0}", Av * 10 ^ 6) & " mm<sup>2</sup><td align='right'>" & LDB.GiveLine(89) & "</td></tr>") 'EN1993-1-1
-                    Case JalmeTra.clsSection.SectionTypes.Box
+                    Case JalmeTra.clsSection.SectionTypes.Box, JalmeTra.clsSection.SectionTypes.RHSCold, JalmeTra.clsSection.SectionTypes.SHSCold
                         If axis = "Z" Then WriteToReport("<tr><td height='" & LineHeight & "'>A<sub>v</sub> = A<sub>x</sub> - (w t<sub>f</sub>) + (t<sub>w</sub> t<sub>f</sub>) = " & String.Format("{0:0.0}", Av * 10 ^ 6) & " mm<sup>2</sup><td align='right'>" & LDB.GiveLine(89) & "</td></tr>") 'EN1993-1-1
                         If axis = "Y" Then WriteToReport("<tr><td height='" & LineHeight & "'>A<sub>v</sub> = A<sub>x</sub> - (h t<sub>w</sub>) + (t<sub>w</sub> t<sub>f</sub>) = " & String.Format("{0:0.0}", Av * 10 ^ 6) & " mm<sup>2</sup><td align='right'>" & LDB.GiveLine(89) & "</td></tr>") 'EN1993-1-1
                     Case JalmeTra.clsSection.SectionTypes.I_Plastique
@@ -448,7 +448,7 @@ Partial Public Class SteelSection
                         WriteToReport("<tr><td height='" & LineHeight & "'>S = 2 t<sub>w</sub> (w / 2) <sup>2</sup> = " & String.Format("{0:0.0000000}", Sy_flange_mid) & " m<sup>3</sup><td align='right'>" & LDB.GiveLine(154) & "</td></tr>") 'EN1993-1-1
                         If axis = "Z" Then WriteToReport("<tr><td height='" & LineHeight & "'>&tau;<sub>Ed</sub> = V<sub>Ed</sub> S / (2 I<sub>y</sub> t<sub>w</sub>) = " & String.Format("{0:0.0}", tauEd / 10 ^ 6) & " MPa<td align='right'>EN 1993-1-1 / (6.20)</td></tr>") 'EN1993-1-1
                         If axis = "Y" Then WriteToReport("<tr><td height='" & LineHeight & "'>&tau;<sub>Ed</sub> = V<sub>Ed</sub> S / (2 I<sub>z</sub> t<sub>f</sub>) = " & String.Format("{0:0.0}", tauEd / 10 ^ 6) & " MPa<td align='right'>EN 1993-1-1 / (6.20)</td></tr>") 'EN1993-1-1
-                    Case JalmeTra.clsSection.SectionTypes.Box
+                    Case JalmeTra.clsSection.SectionTypes.Box, JalmeTra.clsSection.SectionTypes.RHSCold, JalmeTra.clsSection.SectionTypes.SHSCold
                         If axis = "Z" Then WriteToReport("<tr><td height='" & LineHeight & "'>S = t<sub>w</sub> e<sub>z+</sub> (e<sub>z+</sub> / 2) = " & String.Format("{0:0.0000000}", Sy_flange_mid) & " m<sup>3</sup><td align='right'>" & LDB.GiveLine(154) & "</td></tr>") 'EN1993-1-1
                         If axis = "Y" Then WriteToReport("<tr><td height='" & LineHeight & "'>S = t<sub>f</sub> e<sub>y+</sub> (e<sub>y+</sub> / 2) = " & String.Format("{0:0.0000000}", Sy_flange_mid) & " m<sup>3</sup><td align='right'>" & LDB.GiveLine(154) & "</td></tr>") 'EN1993-1-1
                         If axis = "Z" Then WriteToReport("<tr><td height='" & LineHeight & "'>&tau;<sub>Ed</sub> = V<sub>Ed</sub> S / (I<sub>y</sub> t<sub>w</sub>) = " & String.Format("{0:0.0}", tauEd / 10 ^ 6) & " MPa<td align='right'>EN 1993-1-1 / (6.20)</td></tr>") 'EN1993-1-1

@@ -43,7 +43,7 @@ Partial Public Class SteelSection
                 ' 2.04e-7 m^4.
                 It1 = E_w * (2 * Section.w * Section.tf ^ 3 + (Section.h - 2 * Section.tf) * Section.tw ^ 3) / 3
                 Iw = (Section.h - Section.tf) ^ 2 * Section.w ^ 3 * Section.tf / 24
-            Case clsSection.SectionTypes.TubularRect, clsSection.SectionTypes.TubularRound, _
+            Case clsSection.SectionTypes.TubularRect, clsSection.SectionTypes.RHSCold, clsSection.SectionTypes.SHSCold, clsSection.SectionTypes.TubularRound, _
                  clsSection.SectionTypes.L_PROFIEL, clsSection.SectionTypes.L_PROFIEL_ALVE
                 ' b1 is the mean of the outer and inner corner radii. Ap is the area inside the
                 ' wall centre line, with the four square corners replaced by rounded ones, which
@@ -291,7 +291,7 @@ Partial Public Class SteelSection
                 If VplyRd_T < 0 Then VplyRd_T = 0
                 If VplzRd_T < 0 Then VplzRd_T = 0
 
-            Case clsSection.SectionTypes.TubularRect, clsSection.SectionTypes.TubularRound, _
+            Case clsSection.SectionTypes.TubularRect, clsSection.SectionTypes.RHSCold, clsSection.SectionTypes.SHSCold, clsSection.SectionTypes.TubularRound, _
                  clsSection.SectionTypes.L_PROFIEL, clsSection.SectionTypes.L_PROFIEL_ALVE
                 ' Shear flow T / (2 Ap) is the same all round the wall, so the thinner wall
                 ' governs: tw when tf >= tw, otherwise tf. Ap comes from the first Select Case, so
@@ -456,7 +456,7 @@ Partial Public Class SteelSection
                     WriteToReport("<tr><td height='" & LineHeight & "'> - &tau;<sub>w,y,Ed</sub> / (f<sub>y</sub> / (&gamma;<sub>M0</sub> &radic;3))] = " & String.Format("{0:0.0}", VplyRd_T / 1000) & " kN</td><td align='right'> " & LDB.GiveLine(241) & " </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'>V<sub>pl,T,Rd,Z</sub> = V<sub>pl,z,Rd</sub> [&radic;(1-&tau;<sub>v,z,Ed</sub> / (1,25 f<sub>y</sub> / (&gamma;<sub>M0</sub> &radic;3))) </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'> - &tau;<sub>w,z,Ed</sub> / (f<sub>y</sub> / (&gamma;<sub>M0</sub> &radic;3))] = " & String.Format("{0:0.0}", VplzRd_T / 1000) & " kN</td><td align='right'> " & LDB.GiveLine(241) & " </td></tr>")
-                Case clsSection.SectionTypes.TubularRect, clsSection.SectionTypes.TubularRound, _
+                Case clsSection.SectionTypes.TubularRect, clsSection.SectionTypes.RHSCold, clsSection.SectionTypes.SHSCold, clsSection.SectionTypes.TubularRound, _
                      clsSection.SectionTypes.L_PROFIEL, clsSection.SectionTypes.L_PROFIEL_ALVE
                     WriteToReport("<tr><td height='" & LineHeight & "'>T<sub>Rd</sub> = 2 A<sub>P</sub> &tau;<sub>Rd</sub> t<sub>min</sub> = " & String.Format("{0:0.00}", TTrd / 1000) & " kNm</td><td align='right'> " & LDB.GiveLine(232) & " </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'>R<sub>C</sub> = (r<sub>o</sub>-r<sub>i</sub>) / 2 = " & b1 & " m</td><td align='right'></td></tr>")
