@@ -43,6 +43,19 @@ Public Class GalneZaDesignTests
         Return String.Format("{0:0}", 100 * dUR) & " %"
     End Function
 
+    ' The Reports button opens the modal report tool: oRead reads it once it is up, then it is closed.
+    Private Shared Sub OpenReportTool(ByVal oUI As StaticsUI, ByVal oRead As Action(Of frmReportTool))
+        Dim oTimer = WhenShown(Of frmReportTool)(Sub(oTool)
+                                                    oRead(oTool)
+                                                    oTool.Close()
+                                                End Sub)
+        Try
+            Click(oUI, "ToolStripButton_Report")
+        Finally
+            oTimer.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub DesignTabsOfSelectedElementsShowTheirRatios()
         Dim oUI = AnalysedFrame()
@@ -109,29 +122,22 @@ Public Class GalneZaDesignTests
         Dim oUI = AnalysedFrame()
         Dim sSummary As String = Nothing, sMaterials As String = Nothing, aRatios As New Dictionary(Of String, Double)
         Dim aPages As New List(Of String), aMisplaced As New List(Of String)
-        ' The report tool is modal: read its pages once it is up, then close it.
-        Dim oTimer = WhenShown(Of frmReportTool)(Sub(oTool)
-                                                    sSummary = IO.File.ReadAllText(oTool.SummaryReportFile)
-                                                    sMaterials = IO.File.ReadAllText(oTool.MaterialListFile)
-                                                    For Each oPair In CType(Member(oTool, "ReportFiles"), IDictionary)
-                                                        aRatios.Add(oPair.Key, oPair.Value.Ratio)
-                                                    Next
-                                                    ' Each page should lie in the report folder and find the graphs it links beside it.
-                                                    aPages.AddRange({oTool.SummaryReportFile, oTool.MaterialListFile, oTool.DetailedReportFile, oTool.SimpleReportFile})
-                                                    aPages.AddRange(oTool.StaticsReportFiles.Values)
-                                                    For Each sPage In aPages
-                                                        If IO.Path.GetDirectoryName(sPage) <> oTool.ReportFolder Then aMisplaced.Add(sPage)
-                                                        For Each oLink As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(sPage), "<img src='([^'/]+)'")
-                                                            If Not IO.File.Exists(IO.Path.Combine(IO.Path.GetDirectoryName(sPage), oLink.Groups(1).Value)) Then aMisplaced.Add(oLink.Value)
-                                                        Next
-                                                    Next
-                                                    oTool.Close()
-                                                End Sub)
-        Try
-            Click(oUI, "ToolStripButton_Report")
-        Finally
-            oTimer.Dispose()
-        End Try
+        OpenReportTool(oUI, Sub(oTool)
+                                sSummary = IO.File.ReadAllText(oTool.SummaryReportFile)
+                                sMaterials = IO.File.ReadAllText(oTool.MaterialListFile)
+                                For Each oPair In CType(Member(oTool, "ReportFiles"), IDictionary)
+                                    aRatios.Add(oPair.Key, oPair.Value.Ratio)
+                                Next
+                                ' Each page should lie in the report folder and find the graphs it links beside it.
+                                aPages.AddRange({oTool.SummaryReportFile, oTool.MaterialListFile, oTool.DetailedReportFile, oTool.SimpleReportFile})
+                                aPages.AddRange(oTool.StaticsReportFiles.Values)
+                                For Each sPage In aPages
+                                    If IO.Path.GetDirectoryName(sPage) <> oTool.ReportFolder Then aMisplaced.Add(sPage)
+                                    For Each oLink As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(sPage), "<img src='([^'/]+)'")
+                                        If Not IO.File.Exists(IO.Path.Combine(IO.Path.GetDirectoryName(sPage), oLink.Groups(1).Value)) Then aMisplaced.Add(oLink.Value)
+                                    Next
+                                Next
+                            End Sub)
         Assert.NotNull(sSummary)
         For Each oUIMember As clsUIMember In oUI.DataModel.MemberList
             Assert.Contains(oUIMember.Name, sSummary)
@@ -148,39 +154,19 @@ Public Class GalneZaDesignTests
 
     <Fact>
     Public Sub RhsColumnDesignsAndTheReportToolOpens()
+        Dim oUI As StaticsUI = Nothing, oColumn As clsUIMember = Nothing, sReport As String = Nothing
         ' A check that knows no cold-formed hollow section warns in a message box: count and answer them.
-        Dim nBoxes As Integer = 0
-        Dim oAnswer As New Timer With {.Interval = 10}
-        AddHandler oAnswer.Tick, Sub()
-                                     For Each oBox In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
-                                         nBoxes += 1
-                                         oBox.Close()
-                                     Next
-                                 End Sub
-        oAnswer.Start()
-        Try
-            Dim oUI = AnalysedFrame(New clsSection(frmSectionDatabase.MaterialTypes.Steel, "Ruukki Rectangular Hollow Sections", "RHS 150x100x5", ""))
-            Dim oColumn As clsUIMember = oUI.DataModel.MemberList(0)
-            Assert.Equal("RHS 150x100x5", oColumn.Section.Name)
-            ' The design tab designs the selected column.
-            oUI.SelectObject(oColumn.TreeNode, False)
-
-            ' The report tool opens with the column's report, which classifies the RHS walls.
-            Dim sReport As String = Nothing
-            Dim oTimer = WhenShown(Of frmReportTool)(Sub(oTool)
-                                                        sReport = IO.File.ReadAllText(CType(Member(oTool, "ReportFiles"), IDictionary)(oColumn.Name).ReportPath)
-                                                        oTool.Close()
-                                                    End Sub)
-            Try
-                Click(oUI, "ToolStripButton_Report")
-            Finally
-                oTimer.Dispose()
-            End Try
-            Assert.Contains(oUI.oLDBSteel.GiveLine(256), sReport)
-            Assert.Equal(0, nBoxes)
-        Finally
-            oAnswer.Dispose()
-        End Try
+        Dim nBoxes As Integer = MessageBoxesDuring(Sub()
+                                                       oUI = AnalysedFrame(New clsSection(frmSectionDatabase.MaterialTypes.Steel, "Ruukki Rectangular Hollow Sections", "RHS 150x100x5", ""))
+                                                       oColumn = oUI.DataModel.MemberList(0)
+                                                       ' The design tab designs the selected column.
+                                                       oUI.SelectObject(oColumn.TreeNode, False)
+                                                       ' The report tool opens with the column's report, which classifies the RHS walls.
+                                                       OpenReportTool(oUI, Sub(oTool) sReport = IO.File.ReadAllText(CType(Member(oTool, "ReportFiles"), IDictionary)(oColumn.Name).ReportPath))
+                                                   End Sub)
+        Assert.Equal("RHS 150x100x5", oColumn.Section.Name)
+        Assert.Contains(oUI.oLDBSteel.GiveLine(256), sReport)
+        Assert.Equal(0, nBoxes)
     End Sub
 
     <Fact>

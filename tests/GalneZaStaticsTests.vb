@@ -243,19 +243,7 @@ Public Class GalneZaStaticsTests
                         Dim oColumn As clsUIMember = oUI.DataModel.MemberList(0)
                         oColumn.Section = New clsSection(frmSectionDatabase.MaterialTypes.Steel, "I, Welded", "WI 300x200")
                         oUI.SelectObject(oColumn.TreeNode, False)
-                        ' Counts and closes the message boxes that Calculate opens.
-                        Dim nMessages As Integer = 0
-                        Dim oTimer As New Timer With {.Interval = 50}
-                        AddHandler oTimer.Tick, Sub()
-                                                    For Each oForm In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "torsion").ToList()
-                                                        nMessages += 1
-                                                        oForm.Close()
-                                                    Next
-                                                End Sub
-                        oTimer.Start()
-                        Click(oUI, "ToolStripButton_RunAnalysis")
-                        oTimer.Dispose()
-                        Assert.Equal(0, nMessages)
+                        Assert.Equal(0, MessageBoxesDuring(Sub() Click(oUI, "ToolStripButton_RunAnalysis"), "torsion"))
                     End Sub)
     End Sub
 End Class

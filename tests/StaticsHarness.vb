@@ -74,6 +74,26 @@ Friend Module StaticsHarness
         Return oTimer
     End Function
 
+    ' Runs oAction, closing as a user would each message box it opens (only those captioned sCaption
+    ' when given), and returns how many there were.
+    Public Function MessageBoxesDuring(ByVal oAction As Action, Optional ByVal sCaption As String = Nothing) As Integer
+        Dim nBoxes As Integer = 0
+        Dim oTimer As New Timer With {.Interval = 10}
+        AddHandler oTimer.Tick, Sub()
+                                    For Each oBox In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso (sCaption Is Nothing OrElse f.Text = sCaption)).ToList()
+                                        nBoxes += 1
+                                        oBox.Close()
+                                    Next
+                                End Sub
+        oTimer.Start()
+        Try
+            oAction()
+        Finally
+            oTimer.Dispose()
+        End Try
+        Return nBoxes
+    End Function
+
     ' Answers the pending snap requests as clicks in the 3D view do, then runs the callback.
     Public Sub Snap(ByVal oUI As StaticsUI, ByVal ParamArray aPicks() As Object)
         With oUI.oGDIView
