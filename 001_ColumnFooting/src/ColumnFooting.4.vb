@@ -19,7 +19,7 @@ Partial Public Class ColumnFooting
 
         Dim FootingDrawingBitmap As New Bitmap(PicWidth, PicHeight)
         Dim FootingDrawingGraphics As Graphics = Graphics.FromImage(FootingDrawingBitmap)
-        FootingDrawingGraphics.DrawRectangle(New Pen(Color.White), New Rectangle(0, PicHeight, PicWidth, PicHeight))
+        FootingDrawingGraphics.DrawRectangle(Pens.White, New Rectangle(0, PicHeight, PicWidth, PicHeight))
 
         Dim FootingView As New View2D
         FootingView.PicHeight = PicHeight
@@ -92,6 +92,7 @@ Partial Public Class ColumnFooting
         FootingView.ZoomAll(PicWidth, PicHeight)
 
         FootingView.DrawGraphics(FootingDrawingGraphics)
+        FootingDrawingGraphics.Dispose()
 
         FootingDrawing = FootingDrawingBitmap
 
@@ -127,7 +128,7 @@ Partial Public Class ColumnFooting
 
         Dim PressureDrawingBitmap As New Bitmap(PicWidth, PicHeight)
         Dim PressureDrawingGraphics As Graphics = Graphics.FromImage(PressureDrawingBitmap)
-        PressureDrawingGraphics.DrawRectangle(New Pen(Color.White), New Rectangle(0, PicHeight, PicWidth, PicHeight))
+        PressureDrawingGraphics.DrawRectangle(Pens.White, New Rectangle(0, PicHeight, PicWidth, PicHeight))
 
         Dim PressureView As New View2D
         PressureView.PicHeight = PicHeight
@@ -320,6 +321,7 @@ Partial Public Class ColumnFooting
         PressureView.ZoomAll(PicWidth, PicHeight)
 
         PressureView.DrawGraphics(PressureDrawingGraphics)
+        PressureDrawingGraphics.Dispose()
 
         ' Each call replaces only the bitmap of its own axis.
         If Axis = "X" Then LoadingDrawingX = PressureDrawingBitmap
@@ -369,16 +371,18 @@ Partial Public Class ColumnFooting
                     CrossSectionSlabX.xCoordinate = xLocalMember
                     CrossSectionSlabX.Lenght = Uleft + Iup / 2
                     ' Half the pier width, in millimetres, becomes the support width at the pier
-                    ' end. StartSupportWidth keeps whatever value it already held.
+                    ' end. The start is a free edge, so StartSupportWidth is 0.
+                    CrossSectionSlabX.StartSupportWidth = 0
                     CrossSectionSlabX.EndSupportWidth = Iup / 2 * 1000
                     BearingCheck.XCoordinate = Footing.Lenght * 0.5 + Footing.X
                 End If
                 If xLocalMember > Uleft + Iup / 2 Then
                     CrossSectionSlabX.xCoordinate = xLocalMember - Uleft - Iup / 2
-                    CrossSectionSlabX.Lenght = Rleft + Iup / 2
-                    ' EndSupportWidth keeps whatever value it already held.
+                    CrossSectionSlabX.Lenght = Footing.Lenght - Uleft - Iup / 2
+                    ' The end is a free edge, so EndSupportWidth is 0.
+                    CrossSectionSlabX.EndSupportWidth = 0
                     CrossSectionSlabX.StartSupportWidth = Iup / 2 * 1000
-                    BearingCheck.XCoordinate = Footing.X
+                    BearingCheck.XCoordinate = 0
                 End If
 
                 ' CrossSection is left pointing at the section just configured, so later checks
@@ -401,6 +405,7 @@ Partial Public Class ColumnFooting
                     'Left
                     CrossSectionSlabY.xCoordinate = xLocalMember
                     CrossSectionSlabY.Lenght = Uleft + Iup / 2
+                    CrossSectionSlabY.StartSupportWidth = 0
                     CrossSectionSlabY.EndSupportWidth = Iup / 2 * 1000
                     BearingCheck.XCoordinate = Footing.Width * 0.5 + Footing.Y
 
@@ -408,9 +413,10 @@ Partial Public Class ColumnFooting
                 If xLocalMember > Uleft + Iup / 2 Then
                     'Right
                     CrossSectionSlabY.xCoordinate = xLocalMember - Uleft - Iup / 2
-                    CrossSectionSlabY.Lenght = Rleft + Iup / 2
+                    CrossSectionSlabY.Lenght = Footing.Width - Uleft - Iup / 2
+                    CrossSectionSlabY.EndSupportWidth = 0
                     CrossSectionSlabY.StartSupportWidth = Iup / 2 * 1000
-                    BearingCheck.XCoordinate = Footing.Y
+                    BearingCheck.XCoordinate = 0
                 End If
 
                 CrossSection = CrossSectionSlabY
