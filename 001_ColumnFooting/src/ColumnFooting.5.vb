@@ -160,19 +160,19 @@ Partial Public Class ColumnFooting
             End If
 
             ' When the factored weight is smaller than cFz, the moment check is skipped for this
-            ' axis and its ratio is set to 0, replacing any value kept from earlier combinations.
+            ' axis and its ratio is set to 0 unless a larger value is kept from earlier combinations.
             If Fxst < 0 Then
                 FalseStabilityY = True
-                If ABC = 0 Then
+                If ABC = 0 And URMomentXStabilityValue <= 0 Then
                     URMomentXStabilityValue = 0
                 End If
-                If ABC = 1 Then
+                If ABC = 1 And URMomentYStabilityValue <= 0 Then
                     URMomentYStabilityValue = 0
                 End If
-                If ABC = 0 Then
+                If ABC = 0 And URMomentXStabilityValue <= 0 Then
                     MomentXStabilityCombination = CombinationNumber
                 End If
-                If ABC = 1 Then
+                If ABC = 1 And URMomentYStabilityValue <= 0 Then
                     MomentYStabilityCombination = CombinationNumber
                 End If
             End If
@@ -198,9 +198,12 @@ Partial Public Class ColumnFooting
                     ' 10 kN gives 0.95 x 309 = 293.55 kNm, 462.3 kNm in total.
                     MomentX0 = e0 * (GEarth + GSlab + GGround) * GammaG + MomentEQ * (-cFz + GPier * GammaG)
 
-                    ' A zero MomentX0 gives an infinite or NaN ratio, and a negative one gives a
-                    ' negative ratio that never replaces a stored maximum.
+                    ' A zero MomentX0 gives an infinite or NaN ratio, and a negative one is taken
+                    ' as an infinite ratio.
                     Dim URM As Double = Mdst / MomentX0
+                    If MomentX0 < 0 Then
+                        URM = Double.PositiveInfinity
+                    End If
 
                     If ABC = 0 Then
                         ' Kept only if not below the stored value, so the field holds the largest
