@@ -88,18 +88,18 @@ Partial Public Class ColumnFooting
         ' Element 0 of the result holds the forces and element 1 the moments, in local axes.
         ResultAfterStep = CalculateLocalForces(Load, Moment)
         'Horizontal forces
-        Dim Hx As Integer
+        Dim Hx As Double
         Hx = ResultAfterStep(0).i
-        Dim Hy As Integer
+        Dim Hy As Double
         Hy = ResultAfterStep(0).j
-        Dim Hz As Integer
+        Dim Hz As Double
         Hz = ResultAfterStep(0).k
         'Moments
-        Dim Mx As Integer
+        Dim Mx As Double
         Mx = ResultAfterStep(1).i
-        Dim My As Integer
+        Dim My As Double
         My = ResultAfterStep(1).j
-        Dim Mz As Integer
+        Dim Mz As Double
         Mz = ResultAfterStep(1).k
 
         ' H_B is the local y force and H_L the local x force. The eccentricities, θ and the report
@@ -116,7 +116,7 @@ Partial Public Class ColumnFooting
         ' This block covers the EC7 resistance check. When UseAllowedPressure is set, only the
         ' allowed-pressure block further down runs. Both blocks write the same running maximum.
         If Not Footing.UseAllowedPressure Then
-            LieTemp = False
+            LieTemp = UpLiftFailure
             R = 0
 
             ' Cohesion is entered in MPa and converted to Pa. For example, 0.005 MPa becomes 5000
