@@ -493,16 +493,16 @@ Partial Public Class ColumnFooting
 		Dim Segment4P As New clsSegment
 		
 		
-		' The outline runs PierLenght along the horizontal axis and PierWidth along the vertical
+		' The outline runs PierWidth along the horizontal axis and PierLenght along the vertical
 		' one, in the same loop order as the slab outlines.
-		Segment1P.StartPoint = New clsPoint2D(-Footing.PierLenght / 2.0R, +Footing.PierWidth / 2.0R)
-		Segment1P.EndPoint = New clsPoint2D(+Footing.PierLenght / 2.0R, +Footing.PierWidth / 2.0R)
-		Segment2P.StartPoint = New clsPoint2D(+Footing.PierLenght / 2.0R, +Footing.PierWidth / 2.0R)
-		Segment2P.EndPoint = New clsPoint2D(+Footing.PierLenght / 2.0R, -Footing.PierWidth / 2.0R)
-		Segment3P.StartPoint = New clsPoint2D(+Footing.PierLenght / 2.0R, -Footing.PierWidth / 2.0R)
-		Segment3P.EndPoint = New clsPoint2D(-Footing.PierLenght / 2.0R, -Footing.PierWidth / 2.0R)
-		Segment4P.StartPoint = New clsPoint2D(-Footing.PierLenght / 2.0R, -Footing.PierWidth / 2.0R)
-		Segment4P.EndPoint = New clsPoint2D(-Footing.PierLenght / 2.0R, +Footing.PierWidth / 2.0R)
+		Segment1P.StartPoint = New clsPoint2D(-Footing.PierWidth / 2.0R, +Footing.PierLenght / 2.0R)
+		Segment1P.EndPoint = New clsPoint2D(+Footing.PierWidth / 2.0R, +Footing.PierLenght / 2.0R)
+		Segment2P.StartPoint = New clsPoint2D(+Footing.PierWidth / 2.0R, +Footing.PierLenght / 2.0R)
+		Segment2P.EndPoint = New clsPoint2D(+Footing.PierWidth / 2.0R, -Footing.PierLenght / 2.0R)
+		Segment3P.StartPoint = New clsPoint2D(+Footing.PierWidth / 2.0R, -Footing.PierLenght / 2.0R)
+		Segment3P.EndPoint = New clsPoint2D(-Footing.PierWidth / 2.0R, -Footing.PierLenght / 2.0R)
+		Segment4P.StartPoint = New clsPoint2D(-Footing.PierWidth / 2.0R, -Footing.PierLenght / 2.0R)
+		Segment4P.EndPoint = New clsPoint2D(-Footing.PierWidth / 2.0R, +Footing.PierLenght / 2.0R)
 		
 		ShapeP.Segments.Add(Segment1P, Nothing, Nothing, Nothing)
 		ShapeP.Segments.Add(Segment2P, Nothing, Nothing, Nothing)
