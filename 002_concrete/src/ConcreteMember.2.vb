@@ -198,9 +198,9 @@ Partial Public Class ConcreteMember
                         AntagonistZ = ActualMomentZ
                         dxA = dx
                     Else
-                        AntagonistY = ajs.MomentPoints(XPBP2).Vector.j / StiffnessY(XPoint)(EndPoints - XPBP2)
-                        AntagonistZ = ajs.MomentPoints(XPBP2).Vector.k / StiffnessZ(XPoint)(EndPoints - XPBP2)
-                        dxA = ajs.MomentPoints(XPBP2 + 1).Position - ajs.MomentPoints(EndPoints - XPBP2).Position
+                        AntagonistY = DesignMomentY(XPoint)(EndPoints - XPBP2) / StiffnessY(XPoint)(EndPoints - XPBP2)
+                        AntagonistZ = DesignMomentZ(XPoint)(EndPoints - XPBP2) / StiffnessZ(XPoint)(EndPoints - XPBP2)
+                        dxA = ajs.MomentPoints(EndPoints - XPBP2).Position - ajs.MomentPoints(EndPoints - XPBP2 - 1).Position
                     End If
                     ' The slope at the middle of the segment is the accumulated slope plus half
                     ' the segment's rotation, using the curvature at the segment's left point.
@@ -225,8 +225,8 @@ Partial Public Class ConcreteMember
 
                     ReturnListZ.Add(DeflectionZ)
                     ReturnListY.Add(DeflectionY)
-                    ReturnListZG.Add(DeflectionZ)
-                    ReturnListYG.Add(DeflectionY)
+                    ReturnListZG.Add(DeflectionStartZ)
+                    ReturnListYG.Add(DeflectionStartY)
                 Next
 
 
