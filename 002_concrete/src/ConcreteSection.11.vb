@@ -224,9 +224,9 @@ Partial Public Class ConcreteSection
 
             If UsageRatio > 1 Then
                 If IsColumn_UseCaseC = True Then
-                    PrintVerificationBar(True, LDB.GiveLine(89) & " " & LDB.GiveLine(90) & " EN 1992-1-1 / (9.1) & (9.12) " & DesignCode.NationalAnnex.ToString)
+                    PrintVerificationBar(False, LDB.GiveLine(89) & " " & LDB.GiveLine(90) & " EN 1992-1-1 / (9.1) & (9.12) " & DesignCode.NationalAnnex.ToString)
                 ElseIf IsColumn_UseCaseC = False Then
-                    PrintVerificationBar(True, LDB.GiveLine(89) & " " & LDB.GiveLine(90) & " EN 1992-1-1 / (9.1) & (9.12) " & DesignCode.NationalAnnex.ToString)
+                    PrintVerificationBar(False, LDB.GiveLine(89) & " " & LDB.GiveLine(90) & " EN 1992-1-1 / (9.1) & (9.12) " & DesignCode.NationalAnnex.ToString)
                 End If
             ElseIf UsageRatio <= 1 Then
                 If IsColumn_UseCaseC = True Then
