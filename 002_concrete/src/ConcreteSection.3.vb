@@ -123,14 +123,14 @@ Partial Public Class ConcreteSection
                         Iz = Iz + (1 / 12) * Br * (Hc2 ^ 3) + Ac2 * ((NAz - z2) ^ 2)
                     End If
 
-                    If StripsY(j).x + StripsZ(i).Width * 0.5 <= NAy And StripsY(j).x - StripsZ(i).Width * 0.5 < NAy Then
+                    If StripsY(j).x + StripsZ(i).Width * 0.5 > NAy And StripsY(j).x - StripsZ(i).Width * 0.5 >= NAy Then
                         Iy = Iy + (1 / 12) * Hr * (Br ^ 3) + Ac1 * ((NAy - y1) ^ 2)
 
                     ElseIf StripsY(j).x + StripsZ(i).Width * 0.5 > NAy And StripsY(j).x - StripsZ(i).Width * 0.5 < NAy Then
                         ' Br2 is the part of the cell width beyond NAy.
                         Dim Br2 As Double = Br - (NAy - (StripsY(j).x - StripsZ(i).Width * 0.5))
                         Dim Ac2 As Double = Br2 * Hr
-                        Dim y2 As Double = StripsY(j).x - (StripsZ(i).Width * 0.5) + (Br2 / 2)
+                        Dim y2 As Double = StripsY(j).x + (StripsZ(i).Width * 0.5) - (Br2 / 2)
                         Iy = Iy + (1 / 12) * Hr * (Br2 ^ 3) + Ac2 * ((NAy - y2) ^ 2)
                     End If
                 Next
