@@ -125,10 +125,10 @@ Partial Public Class ConcreteSection
 
             If Axis = 1 Then
 
-                ' Example: epZ = 0.3 and h = 0.6 give borders 0.1 and 0.7. Bars between them count
+                ' Example: epZ = 0.3 and h = 0.6 give borders -0.1 and 0.1. Bars between them count
                 ' as the approximation zone.
-                Dim zBorderBottom As Double = Section.epZ - 1 / 3 * Section.h
-                Dim zBorderTop As Double = Section.epZ + 2 / 3 * Section.h
+                Dim zBorderBottom As Double = Section.epZ - 2 / 3 * Section.h
+                Dim zBorderTop As Double = Section.epZ - 1 / 3 * Section.h
 
                 If MomentY >= 0 Then
 
