@@ -110,7 +110,7 @@ Partial Public Class ConcreteSection
 
         ' Concrete share of the axial stiffness, used to scale the initial axial strain. Example:
         ' 0.3 m² at 30e9 Pa against 0.003 m² at 200e9 Pa gives 9e9 / 9.6e9 ≈ 0.94.
-        Dim AsSigma As Double = (Ac - AsTotal) * E / (AsTotal * RebarMaterial.E + (Ac - AsTotal) * E)
+        Dim AsSigma As Double = Ac * E / (AsTotal * RebarMaterial.E + Ac * E)
         'We check the proportion between steel and concrete
 
         '  E1, E2This strain determines the starting alignment of the strain profile of the iteration process
@@ -744,7 +744,7 @@ Partial Public Class ConcreteSection
             NStrip.Stress = SigmaConcrete
             NStrip.Strain = StrainConcrete
 
-            NStrip.Force = SigmaConcrete / (NStrip.A / NStrip.Width)
+            NStrip.Force = SigmaConcrete * NStrip.A
 
 
             SigmaConcreteTotal += SigmaConcrete * NStrip.A
