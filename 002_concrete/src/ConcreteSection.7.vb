@@ -143,11 +143,11 @@ Partial Public Class ConcreteSection
             Vdmax = 0.5 * bwm * Depth * V1 * fcd * 1000 * 1000
 
 
-            If DistanceToSupport <= (2 * Depth) And ShearWithConcentratedLoad = True And DistanceToSupport <> 1 Then
+            If DistanceToSupport <= (2 * Depth) And ShearWithConcentratedLoad = True And DistanceToSupport <> -1 Then
                 ' 0.75*av/s is the number of stirrup sets counted within the loaded zone. Example:
                 ' av 0.6 m and s 0.2 m give 2.25 sets.
-                AverageConcretePressureTimesWeb = Asw * 2 * (0.75 * DistanceToSupport / s) * Fywd * Math.Sin(Math.PI * ShearReinforcementAngle / 180)
-                If AverageConcretePressureTimesWeb >= (Math.Abs(ShearZ) * Beta) Then 'If the verification is without load reduce factorand if V < AverageConcretePressueTimesWeb*Beta
+                AverageConcretePressureTimesWeb = Asw * 2 * (0.75 * DistanceToSupport / s) * Fywd * 1000 * 1000 * Math.Sin(Math.PI * ShearReinforcementAngle / 180)
+                If AverageConcretePressureTimesWeb >= (V * Beta) Then 'If the verification is without load reduce factorand if V < AverageConcretePressueTimesWeb*Beta
                     If Axis = 1 Then
                         URShearZ = (Math.Abs(ShearZ)) * Beta / Qst
                     End If
@@ -181,7 +181,7 @@ Partial Public Class ConcreteSection
                 End If
             Else
                 If Axis = 1 Then
-                    If (ShearWithConcentratedLoad = False) And ((DistanceToSupport > Depth) Or (DistanceToSupport = -1)) Then
+                    If (ShearWithConcentratedLoad = True) Or ((DistanceToSupport > Depth) Or (DistanceToSupport = -1)) Then
                         URShearZ = (Math.Abs(ShearZ)) / Qst
                     End If
                     ' With no concentrated load and the distance set but under d, the stirrup
@@ -192,7 +192,7 @@ Partial Public Class ConcreteSection
                     End If
                 End If
                 If Axis = 2 Then
-                    If (ShearWithConcentratedLoad = False) And ((DistanceToSupport > Depth) Or (DistanceToSupport = -1)) Then
+                    If (ShearWithConcentratedLoad = True) Or ((DistanceToSupport > Depth) Or (DistanceToSupport = -1)) Then
                         URShearY = (Math.Abs(ShearY)) / Qst
                     End If
                     If (ShearWithConcentratedLoad = False) And (DistanceToSupport < Depth) And (DistanceToSupport <> -1) Then
@@ -252,9 +252,9 @@ Partial Public Class ConcreteSection
                 End If
             End If
             Vdmax = 0.5 * bwm * Depth * V1 * fcd * 1000 * 1000
-            '' Important default value, when shear with concentrated load is not activated the distancetosupport=-1 and will always trigger the first compare: Av<2d
-            If DistanceToSupport <= (2 * Depth) Then
-                AverageConcretePressureTimesWeb = Asw * 2 * (0.75 * DistanceToSupport / s) * Fywd * Math.Sin(Math.PI * ShearReinforcementAngle / 180)
+            '' Important default value, when shear with concentrated load is not activated the distancetosupport=-1 and is checked without the reduce factor below
+            If DistanceToSupport <= (2 * Depth) And DistanceToSupport <> -1 Then
+                AverageConcretePressureTimesWeb = Asw * 2 * (0.75 * DistanceToSupport / s) * Fywd * 1000 * 1000 * Math.Sin(Math.PI * ShearReinforcementAngle / 180)
 
                 If Axis = 1 Then
                     If AverageConcretePressureTimesWeb >= (Math.Abs(ShearZ) * Beta) Then
@@ -288,7 +288,7 @@ Partial Public Class ConcreteSection
                 End If
             End If
             '' Reduce factor not taken into consideration above DistanceToSupport>2Depth beacuse of the high angle
-            If DistanceToSupport > (2 * Depth) Then
+            If DistanceToSupport > (2 * Depth) Or DistanceToSupport = -1 Then
                 If Axis = 1 Then
                     URShearZ = (Math.Abs(ShearZ)) / Qst
                 End If
@@ -468,7 +468,7 @@ Partial Public Class ConcreteSection
             WriteToReport("<tr><td height='" + CStr(LineHeight) + "'><h3>" + LDB.GiveLine(108) + "</h3></td><td></td></tr>")
             WriteToReport("<tr><td height='" + CStr(LineHeight) + "'></td><td></td></tr>")
 
-            If DistanceToSupport <= (2 * Depth) And ShearWithConcentratedLoad = True And (DistanceToSupport <> 1) Then
+            If DistanceToSupport <= (2 * Depth) And ShearWithConcentratedLoad = True And (DistanceToSupport <> -1) Then
                 WriteToReport("<tr><td height='" + CStr(LineHeight) + "'>V<sub>Ed,&beta;limit</sub> = A<sub>sw</sub> (0.75a<sub>v</sub>/s) f<sub>ywd</sub>&alpha; = " + String.Format("{0:0}", (AverageConcretePressureTimesWeb)) + " N</td><td align = 'right'>" + LDB.GiveLine(109) + "</td></tr>")
 
                 ' These tests repeat the calculation's comparisons to pick which lines to print.
@@ -516,11 +516,11 @@ Partial Public Class ConcreteSection
             If Axis = 2 Then
                 ' Sqrt of the square is the absolute shear, matching Math.Abs in the calculation.
                 WriteToReport("<tr><td height='" + CStr(LineHeight) + "'>V<sub>Ed</sub>/V<sub>Ed,limit</sub> = " + String.Format("{0:0.00}", (Math.Sqrt((ShearY) ^ 2) / Vdmax)) + "</td><td align = 'right'>EN 1992-1-1 (6.5)</td></tr>")
-                WriteToReport("<tr><td height='" + CStr(LineHeight) + "'>V<sub>Ed</sub>/V<sub>Rd,max</sub> = " + String.Format("{0:0.00}", (ShearY / tau)) + "</td><td align = 'right'>" + LDB.GiveLine(75) + "</td></tr>")
+                WriteToReport("<tr><td height='" + CStr(LineHeight) + "'>V<sub>Ed</sub>/V<sub>Rd,max</sub> = " + String.Format("{0:0.00}", (Math.Abs(ShearY) / tau)) + "</td><td align = 'right'>" + LDB.GiveLine(75) + "</td></tr>")
             End If
             If Axis = 1 Then
                 WriteToReport("<tr><td height='" + CStr(LineHeight) + "'>V<sub>Ed</sub>/V<sub>Ed,limit</sub> = " + String.Format("{0:0.00}", (Math.Sqrt((ShearZ) ^ 2) / Vdmax)) + "</td><td align = 'right'>EN 1992-1-1 (6.5)</td></tr>")
-                WriteToReport("<tr><td height='" + CStr(LineHeight) + "'>V<sub>Ed</sub>/V<sub>Rd,max</sub> = " + String.Format("{0:0.00}", (ShearZ / tau)) + "</td><td align = 'right'>" + LDB.GiveLine(75) + "</td></tr>")
+                WriteToReport("<tr><td height='" + CStr(LineHeight) + "'>V<sub>Ed</sub>/V<sub>Rd,max</sub> = " + String.Format("{0:0.00}", (Math.Abs(ShearZ) / tau)) + "</td><td align = 'right'>" + LDB.GiveLine(75) + "</td></tr>")
             End If
 
             WriteToReport("<tr><td height='" + CStr(LineHeight) + "'></td><td></td></tr>")
