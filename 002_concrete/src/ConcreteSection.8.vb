@@ -33,7 +33,7 @@ Partial Public Class ConcreteSection
         If NormalForce >= 0 Then NEd_Acc = 0
         ' Compression is ignored when the support is closer than 0.5·d·cot(theta), with theta in
         ' degrees. Example: d = 0.4 m and theta = 45° give a limit of 0.2 m.
-        If DistanceToSupport < (0.5 * d * (1 / Tan(Math.PI * ShearConcreteCompressionAngle / 180))) Then NEd_Acc = 0
+        If DistanceToSupport < (0.5 * d * (1 / Tan(Math.PI * ShearConcreteCompressionAngle / 180))) And Not DistanceToSupport = -1 Then NEd_Acc = 0
         Dim AlphaCw As Double
 
         If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.SS Or
@@ -168,7 +168,7 @@ Partial Public Class ConcreteSection
         If Section.SectionType = clsSection.SectionTypes.CIRCULAR Then
             Area = Section.Area
         Else
-            Area = Section.h * b_w
+            Area = Section.h * Section.tw
         End If
 
         Dim NEd_Acc As Double
@@ -240,7 +240,7 @@ Partial Public Class ConcreteSection
             If Axis = 1 Then URShearZwithoutShearReinforcement = Sqrt(Shear ^ 2) * Beta / v_Rd_c_01
             If Axis = 2 Then URShearYwithoutShearReinforcement = Sqrt(Shear ^ 2) * Beta / v_Rd_c_01
         End If
-        If (ShearDistance > d Or ShearDistance = -1) And ShearWithConcentratedLoad = False Then
+        If ((ShearDistance > d Or ShearDistance = -1) And ShearWithConcentratedLoad = False) Or (ShearWithConcentratedLoad = True And (ShearDistance > 2 * d Or ShearDistance = -1)) Then
             If Axis = 1 Then URShearZwithoutShearReinforcement = Sqrt(Shear ^ 2) / v_Rd_c_01
             If Axis = 2 Then URShearYwithoutShearReinforcement = Sqrt(Shear ^ 2) / v_Rd_c_01
         End If
@@ -323,7 +323,7 @@ Partial Public Class ConcreteSection
             WriteToReport("<tr><td height='" & LineHeight & "'></td><td></td></tr>")
             If ShearWithConcentratedLoad = True And Not ShearDistance = -1 Then
                 If ShearDistance > 2 * d Then
-                    WriteToReport("<tr><td height='" & LineHeight & "'>a<sub>v</sub> = " & Math.Round(ShearDistance, 2) & " mm</td><td align='right'>" & LDB.GiveLine(66) & " > 2d</td></tr>")
+                    WriteToReport("<tr><td height='" & LineHeight & "'>a<sub>v</sub> = " & String.Format("{0:0}", ShearDistance * 1000) & " mm</td><td align='right'>" & LDB.GiveLine(66) & " > 2d</td></tr>")
                 End If
                 If ShearDistance <= 2 * d Then
                     If MomentY >= 0 Then WriteToReport("<tr><td height='" & LineHeight & "'><img src='" & GetResourcesPath() & "Report\FZNRnegs.png' height='" & ImageHeight & "' alt='Image'></td><td></td></tr>")
@@ -339,11 +339,11 @@ Partial Public Class ConcreteSection
             If ShearWithConcentratedLoad = True And Not ShearDistance = -1 Then
                 If ShearDistance <= 2 * d Then
                     If ShearDistance <= 0.5 * d Then
-                        WriteToReport("<tr><td height='" & LineHeight & "'>a<sub>v</sub> = 0.5d = " & Math.Round(DistanceToSupportAfterModification, 2) & " mm</td><td align='right'>" & LDB.GiveLine(66) & " < 0.5d</td></tr>")
+                        WriteToReport("<tr><td height='" & LineHeight & "'>a<sub>v</sub> = 0.5d = " & String.Format("{0:0}", DistanceToSupportAfterModification * 1000) & " mm</td><td align='right'>" & LDB.GiveLine(66) & " < 0.5d</td></tr>")
                         WriteToReport("<tr><td height='" & LineHeight & "'>&beta; = a<sub>v</sub> / 2d = " & Math.Round(Beta, 2) & "</td><td align='right'>" & LDB.GiveLine(67) & "</td></tr>")
                     End If
                     If ShearDistance > 0.5 * d Then
-                        WriteToReport("<tr><td height='" & LineHeight & "'>a<sub>v</sub> = " & Math.Round(DistanceToSupportAfterModification, 2) & " mm</td><td align='right'>" & LDB.GiveLine(66) & " < 2d</td></tr>")
+                        WriteToReport("<tr><td height='" & LineHeight & "'>a<sub>v</sub> = " & String.Format("{0:0}", DistanceToSupportAfterModification * 1000) & " mm</td><td align='right'>" & LDB.GiveLine(66) & " < 2d</td></tr>")
                         WriteToReport("<tr><td height='" & LineHeight & "'>&beta; = a<sub>v</sub> / 2d = " & Math.Round(Beta, 2) & "</td><td align='right'>" & LDB.GiveLine(68) & "</td></tr>")
                     End If
                 End If
