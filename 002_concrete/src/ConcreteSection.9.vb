@@ -366,7 +366,7 @@ Partial Public Class ConcreteSection
                             Case JalmeTra.DesignCode.ExposureClasses.XD3, JalmeTra.DesignCode.ExposureClasses.XS3
                                 c_min_dur = 0.045
                         End Select
-                    Case 3
+                    Case 3, 2
 
                         Select Case ExposureClass
                             Case JalmeTra.DesignCode.ExposureClasses.X0
