@@ -275,7 +275,7 @@ Partial Public Class ConcreteSection
     Public Function GiveDesingYieldStrain() As Double
         Dim strainy As Double
 
-        strainy = RebarMaterial.Re / DesignCode.GammaReinforcement / RebarMaterial.E
+        strainy = RebarMaterial.Re * 10 ^ 6 / DesignCode.GammaReinforcement / RebarMaterial.E
 
         Return strainy
     End Function
