@@ -481,7 +481,7 @@ Partial Public Class ConcreteSection
                 ' entry, so an axis with no hit keeps its earlier value.
                 If Mysum > 0 AndAlso UseSecondOrderEffects = False Then URY = MyN / Mysum
 
-                URYFirst = URY
+                If Mysum > 0 Then URYFirst = MyN / Mysum
                 A2Y = NpointY
                 B2Y = NPointZ
                 UsePointY = False
@@ -594,7 +594,7 @@ Partial Public Class ConcreteSection
                     MyN = Sqrt((MzEd * 0.001) ^ 2 + (NormalForce * 0.001) ^ 2)
                     Mysum = Sqrt(NpointY ^ 2 + NPointZ ^ 2)
                     If Mysum > 0 AndAlso UseSecondOrderEffects = False Then URZ = MyN / Mysum
-                    URZFirst = URZ
+                    If Mysum > 0 Then URZFirst = MyN / Mysum
                     A2Z = NpointY
                     B2Z = NPointZ
                     UsePointY = False
@@ -648,7 +648,7 @@ Partial Public Class ConcreteSection
                     If URNormalForce >= 0.1 And URNormalForce < 0.7 Then
                         Alpha = 1 + (URNormalForce - 0.1) / 0.6 * 0.5
                     End If
-                    If URNormalForce > 0.7 Then
+                    If URNormalForce >= 0.7 Then
                         Alpha = 1.5 + (URNormalForce - 0.7) / 0.3 * 0.5
                     End If
                 End If
