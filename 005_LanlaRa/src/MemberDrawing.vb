@@ -17,8 +17,8 @@ Public Class MemberDrawing
         Try
             ' With no path nothing is drawn or saved.
             If FilePath = "" Then Exit Sub
-            Dim myBitmap As New Bitmap(Width, Height)
-            Dim myGraphics = Graphics.FromImage(myBitmap)
+            Using myBitmap As New Bitmap(Width, Height)
+            Using myGraphics = Graphics.FromImage(myBitmap)
             Dim myView As New View2D
             myView.PicHeight = Height
             myView.PicWidth = Width
@@ -250,6 +250,8 @@ Public Class MemberDrawing
             myView.ZoomAll(Width, Height)
             myView.DrawGraphics(myGraphics)
             myBitmap.Save(FilePath, System.Drawing.Imaging.ImageFormat.Png)
+            End Using
+            End Using
 
         Catch ex As Exception
 
