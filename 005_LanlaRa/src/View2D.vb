@@ -191,7 +191,7 @@ Public Class View2D
         Else
             oColor = oArc.Color
         End If
-        Dim nPenWidth As Integer
+        Dim nPenWidth As Single
         ' A LineWidth of 0 means the layer width is used.
         If oArc.LineWidth = 0 Then
             nPenWidth = oArc.Layer.LineWidth
@@ -200,7 +200,7 @@ Public Class View2D
         End If
         If oArc.ScaleWidth Then
             ' With ScaleWidth set, the width is in drawing units. For example, 0.1 at scale 55 is
-            ' 5.5, which is stored as 6 in the Integer.
+            ' 5.5 pixels.
             nPenWidth = nPenWidth * nXScaleFactor
         End If
         g.DrawArc(New Pen(oColor, nPenWidth), ArcFrame, Convert.ToSingle(oArc.StartAngle), Convert.ToSingle(oArc.SweepAngle))
@@ -312,8 +312,9 @@ Public Class View2D
             Dim rectDest As Rectangle = New Rectangle(0, 0, Me._nPicWidth - 1, Me._nPicHeight - 1)
             ' At 90 degrees the gradient runs from white at the top to the second colour at the
             ' bottom.
-            Dim LinearBrush As New System.Drawing.Drawing2D.LinearGradientBrush(rectDest, Color.White, Color.FromArgb(255, 230, 230, 220), 90.0F)
-            e.Graphics.FillRectangle(LinearBrush, rectDest)
+            Using LinearBrush As New System.Drawing.Drawing2D.LinearGradientBrush(rectDest, Color.White, Color.FromArgb(255, 230, 230, 220), 90.0F)
+                e.Graphics.FillRectangle(LinearBrush, rectDest)
+            End Using
         End If
         If _colElements.Count > 0 Then
             DrawGraphics(e.Graphics)
@@ -363,7 +364,7 @@ Public Class View2D
         End If
         Dim nPenWidth As Integer
         If oPolygon.LineWidth = 0 Then
-            nPenWidth = -oPolygon.Layer.LineWidth
+            nPenWidth = oPolygon.Layer.LineWidth
         Else
             nPenWidth = oPolygon.LineWidth
         End If
@@ -383,11 +384,14 @@ Public Class View2D
             If oPolygon.TextureFile = "" Then
                 oBrush = New SolidBrush(oColor)
             Else
-                oBrush = New TextureBrush(Image.FromFile(oPolygon.TextureFile))
+                Using oImage As Image = Image.FromFile(oPolygon.TextureFile)
+                    oBrush = New TextureBrush(oImage)
+                End Using
             End If
             g.FillPolygon(oBrush, PointArray)
+            oBrush.Dispose()
         Else
-            g.DrawPolygon(New Pen(oColor), PointArray)
+            g.DrawPolygon(New Pen(oColor, nPenWidth), PointArray)
         End If
     End Sub
     Private Sub DrawRectangle(ByVal g As System.Drawing.Graphics, ByVal oRectangle As clsRectangle)
@@ -433,13 +437,16 @@ Public Class View2D
             If oRectangle.TextureFile = "" Then
                 oBrush = New SolidBrush(oColor)
             Else
-                oBrush = New TextureBrush(Image.FromFile(oRectangle.TextureFile))
+                Using oImage As Image = Image.FromFile(oRectangle.TextureFile)
+                    oBrush = New TextureBrush(oImage)
+                End Using
             End If
             g.FillRectangle(oBrush, _
                             Convert.ToInt32(nXStart), _
                             Convert.ToInt32(nYStart), _
                             Convert.ToInt32(nWidth), _
                             Convert.ToInt32(nHeight))
+            oBrush.Dispose()
         Else
             g.DrawRectangle(New Pen(oColor, nPenWidth), _
                             Convert.ToInt32(nXStart), _
@@ -574,9 +581,9 @@ Public Class View2D
                                 ByVal x1 As Double, ByVal x1PixelOffset As Double, ByVal y1 As Double, ByVal y1PixelOffset As Double, _
                                 ByVal x2 As Double, ByVal x2PixelOffset As Double, ByVal y2 As Double, ByVal y2PixelOffset As Double, _
                                 ByVal oColor As Color, ByVal nLineWidth As Integer, ByVal oLineType As clsLineType)
-        ' The comparison is in drawing units, before mapping. A zero-length line draws nothing,
-        ' even when pixel offsets are given.
-        If x1 = x2 And y1 = y2 Then Exit Sub
+        ' The comparison is in drawing units, before mapping, together with the pixel offsets. A
+        ' zero-length line draws nothing.
+        If x1 = x2 And y1 = y2 And x1PixelOffset = x2PixelOffset And y1PixelOffset = y2PixelOffset Then Exit Sub
         ' Pixel offsets are added after scaling, so extensions and ticks keep the same screen
         ' length at any zoom. A positive y offset moves down on screen.
         x1 = x1 * nXScaleFactor + nXoffset + x1PixelOffset
@@ -760,11 +767,11 @@ Public Class View2D
 
     End Sub
     Private Sub DrawAlignedDimension(ByVal g As System.Drawing.Graphics, ByVal oAlignedDimension As clsAlignedDimension)
-        'Transfer coordinates of start and end points into integer variables
-        Dim nStartX As Integer = oAlignedDimension.StartPoint.x
-        Dim nStartY As Integer = oAlignedDimension.StartPoint.y
-        Dim nEndX As Integer = oAlignedDimension.EndPoint.x
-        Dim nEndY As Integer = oAlignedDimension.EndPoint.y
+        'Transfer coordinates of start and end points into variables
+        Dim nStartX As Double = oAlignedDimension.StartPoint.x
+        Dim nStartY As Double = oAlignedDimension.StartPoint.y
+        Dim nEndX As Double = oAlignedDimension.EndPoint.x
+        Dim nEndY As Double = oAlignedDimension.EndPoint.y
 
         'Determine medium point (halfway between two given points)
         Dim nMedX As Integer = (nStartX + nEndX) / 2
@@ -777,9 +784,9 @@ Public Class View2D
         'Determine rotation angle of paragraph (angle between OX plane and direction of dimension line)
         oVector.Normalize()
 
-        ' Acos gives only 0 to 180 degrees. The sign is flipped because screen y points down, so a
+        ' Atan2 gives the full -180 to 180 degrees. The sign is flipped because screen y points down, so a
         ' counterclockwise drawing angle becomes a negative screen rotation.
-        Dim nRotationAngle As Double = System.Math.Acos(oVector.i)
+        Dim nRotationAngle As Double = System.Math.Atan2(oVector.j, oVector.i)
         nRotationAngle = -nRotationAngle * (180 / Math.PI)
 
         'Unit vector perpendicular to the dimension line
@@ -797,9 +804,9 @@ Public Class View2D
 
 
         'Get view coordinates for text insertion point
-        Dim nTxtX As Integer = (nX2 + nX1) / 2
-        Dim nTxtY As Integer = (nY2 + nY1) / 2
-        Dim TxtPoint As Double() = GetViewPoint(nTxtX, nTxtY)
+        Dim nTxtX As Double = (nX2 + nX1) / 2
+        Dim nTxtY As Double = (nY2 + nY1) / 2
+        Dim TxtPoint As Double() = GetViewPoint(New clsPoint2D(nTxtX, nTxtY))
 
         'Set oDimensionText paragraph alignment
         Dim oDimensionText As New StringFormat()
@@ -822,6 +829,8 @@ Public Class View2D
         Dim oFont As New Font(szFontName, nFontSize, System.Drawing.FontStyle.Regular)
         Dim oBrush As New SolidBrush(oColor)
         g.DrawString(szText, oFont, oBrush, 0, 0, oStringFormat)
+        oFont.Dispose()
+        oBrush.Dispose()
         g.ResetTransform()
     End Sub
     Private Sub DrawEllipse(ByVal g As Graphics, ByVal oEllipse As clsEllipse)
@@ -912,6 +921,7 @@ Public Class View2D
                 If nValue < nMinY Then nMinY = nValue
             End If
         Next
+        If nMaxX < nMinX Or nMaxY < nMinY Then Exit Sub
         'Make the whole graphics visible by scaling and displacement
         Dim nScaleX As Double = nWidth / (nMaxX - nMinX)
         Dim nScaleY As Double = nHeight / (nMaxY - nMinY)
