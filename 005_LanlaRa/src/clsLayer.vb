@@ -31,11 +31,11 @@ Public Class clsLayer
             Me._bVisible = Value
         End Set
     End Property
-    Property LineWidth() As Boolean
+    Property LineWidth() As Integer
         Get
             Return Me._nLineWidth
         End Get
-        Set(ByVal Value As Boolean)
+        Set(ByVal Value As Integer)
             Me._nLineWidth = Value
         End Set
     End Property
