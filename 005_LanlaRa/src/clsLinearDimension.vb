@@ -181,7 +181,7 @@ Public Class clsLinearDimension
 
         If Me.DimensionDirection = DimensionDirections.Vertical Then
             If ((Me.StartPoint.x + Me.EndPoint.x) / 2) - (Me.TextOffset) - (Me.TextHeight) < nMinX Then
-                nMinX = ((Me.StartPoint.x + Me.EndPoint.x) / 2) - Me.TextOffset
+                nMinX = ((Me.StartPoint.x + Me.EndPoint.x) / 2) - (Me.TextOffset) - (Me.TextHeight)
             End If
         End If
 
