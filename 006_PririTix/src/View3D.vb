@@ -196,8 +196,8 @@ Partial Public Class View3D
     Private SelectionRectangle As New Drawing.Rectangle
     ''' <summary>
     ''' Supports covered by a footing. Their own polygons are hidden so that only the footing is
-    ''' drawn. Entries are compared by reference only, so an entry repeated by a later
-    ''' RefreshItems does not change which supports are hidden.
+    ''' drawn. Entries are compared by reference only, and each RefreshItems rebuilds the
+    ''' list from the model.
     ''' </summary>
     Private SupportsHaveFooting As New List(Of clsSupport)
     ''' <summary>
@@ -528,6 +528,7 @@ Partial Public Class View3D
         ' Each element's Add method receives the array and the next id, and returns the id
         ' that follows its own objects.
         ReDim aObjects(0)
+        SupportsHaveFooting.Clear()
         nId = 0
         For Each eElement In Model.Elements
             ' Cases are tested in order and only the first match runs. A more specific type
@@ -953,7 +954,9 @@ Partial Public Class View3D
         Me.oSelectedModelMembers.Clear()
         SelectionRectangle = New Drawing.Rectangle
         'Upon ending event, rotation matrix needs to be updated
-        aRotMat = aAbsoluteMatrix
+        If aAbsoluteMatrix IsNot Nothing Then
+            aRotMat = aAbsoluteMatrix
+        End If
         ' aRotMat has just taken over the drag, so zeroing the spins now keeps the view where
         ' it was. Zeroing them before the copy would make the view jump back. With a workplane
         ' set, aRotMat has received the plane's matrix.
@@ -1446,6 +1449,7 @@ Partial Public Class View3D
                     Dim oMainBrush As Drawing.SolidBrush = _
                     New Drawing.SolidBrush(oShadedColor)
                     g.FillPolygon(oMainBrush, aViewPoints)
+                    oMainBrush.Dispose()
                 Case TypeOf oBaseObject Is clsAxisSystem
                     Dim oDispObject As clsAxisSystem = CType(oBaseObject, clsAxisSystem)
                     Dim oVertex1 As New clsPoint3D
@@ -1476,6 +1480,7 @@ Partial Public Class View3D
                     oPoint3.X, oPoint3.Y, oLabelsFormat)
                     g.DrawString("Z", oLabelsFont, New Drawing.SolidBrush(Drawing.Color.Blue), _
                      oPoint4.X, oPoint4.Y, oLabelsFormat)
+                    oLabelsFont.Dispose()
                 Case TypeOf oBaseObject Is clsMemberLine
                     Dim oMemberColor As System.Drawing.Color = Drawing.Color.Black
                     Dim oDispObj As clsMemberLine = CType(oBaseObject, clsMemberLine)
@@ -1784,6 +1789,7 @@ Partial Public Class View3D
                     oPen.StartCap = Drawing2D.LineCap.Round
                     g.DrawLine(oPen, oStartViewPoint.X, oStartViewPoint.Y, _
                     oEndViewPoint.X, oEndViewPoint.Y)
+                    oPen.Dispose()
 
                 Case TypeOf oBaseObject Is clsDrawNode
                     Dim oDispNode As clsDrawNode = CType(oBaseObject, clsDrawNode)
@@ -1849,6 +1855,7 @@ Partial Public Class View3D
 
                         ' The name sits 20 px above the node.
                         g.DrawString(oDispNode.ModelElementReference.Name, oFont, New Drawing.SolidBrush(oNodeTextColor), oViewPoint.X, oViewPoint.Y - 20, oStringFormat)
+                        oFont.Dispose()
 
                     End If
 
@@ -1910,6 +1917,7 @@ Partial Public Class View3D
                             CInt(oViewPoint.X + nLen), CInt(oViewPoint.Y))
                             g.DrawLine(pn, CInt(oViewPoint.X), CInt(oViewPoint.Y - nLen), _
                             CInt(oViewPoint.X), CInt(oViewPoint.Y + nLen))
+                            pn.Dispose()
                     End Select
                     ' Grid points snap only while a snap request is being answered, not in
                     ' always-select mode.
@@ -1990,6 +1998,7 @@ Partial Public Class View3D
                         ' support.
                         g.DrawString(oDispObj.ModelElementReference.Name, oFont, New Drawing.SolidBrush(oSupportColor), oViewPoint.X, oViewPoint.Y + 30 + 30, oStringFormat)
                     End If
+                    oFont.Dispose()
 
                     'Draw snap points
                     If _bAlwaysAllowSelectObject AndAlso (Me._eSnapMode And SnapModes.Support) > 0 Then
@@ -2083,6 +2092,10 @@ Partial Public Class View3D
                         oDrawingPoint, oDirection3, oDirection1, "")
                     End If
 
+                    ' Moments start again from the unflipped axes.
+                    oDirection1 = New clsVector3D(aAbsoluteMatrix(0, 0), aAbsoluteMatrix(1, 0), aAbsoluteMatrix(2, 0), False)
+                    oDirection2 = New clsVector3D(aAbsoluteMatrix(0, 1), aAbsoluteMatrix(1, 1), aAbsoluteMatrix(2, 1), False)
+                    oDirection3 = New clsVector3D(aAbsoluteMatrix(0, 2), aAbsoluteMatrix(1, 2), aAbsoluteMatrix(2, 2), False)
                     If oDispObj.Forces(3) <> 0.0 Then
                         If nLineThickness = 1 Then
                             oForceColor = System.Drawing.Color.Red
@@ -2236,6 +2249,9 @@ Partial Public Class View3D
                         nLineThickness = 2
                     End If
                     'Here come the code to draw forces
+                    Dim oMomentDirection1 As clsVector3D = oRotatedDirection1
+                    Dim oMomentDirection2 As clsVector3D = oRotatedDirection2
+                    Dim oMomentDirection3 As clsVector3D = oRotatedDirection3
 
                     Dim aLineBounds(5) As System.Collections.Generic.List(Of Drawing.Point)
                     If oDispObj.Forces(0) <> 0.0 Then
@@ -2269,6 +2285,10 @@ Partial Public Class View3D
                         aLineBounds(2) = DrawForceVector(g, 65.0, oForceColor, nLineThickness, False, _
                         oDrawingPoint, oRotatedDirection3, oRotatedDirection1, "")
                     End If
+                    ' Moments start again from the unflipped axes.
+                    oRotatedDirection1 = oMomentDirection1
+                    oRotatedDirection2 = oMomentDirection2
+                    oRotatedDirection3 = oMomentDirection3
                     If oDispObj.Forces(3) <> 0.0 Then
                         If nLineThickness = 1 Then
                             oForceColor = System.Drawing.Color.Red
@@ -3237,7 +3257,7 @@ Partial Public Class View3D
         If nDecimals >= szNumber.Length() Then
             Dim nZeros As Integer = nDecimals - szNumber.Length()
             Dim szZeros As String = ReturnZeros(nZeros)
-            Return "0" & szDecimalSeparator & szZeros & szNumber
+            Return If(bIsNegative, "-", "") & "0" & szDecimalSeparator & szZeros & szNumber
 
         Else
             ' Walks from the last digit leftward. The separator goes in front of the digit
@@ -3919,6 +3939,9 @@ ByVal oOriginalPoint As Drawing.Point) As Drawing.Point
                 roGridPoint.Filled = True
                 roGridPoint.PointShape = clsGridPoint.PointShapes.Circle
                 nPol += 1
+                If nPol + aObjects.Length > aDispObjects.GetUpperBound(0) Then
+                    ReDim Preserve aDispObjects(2 * nPol + aObjects.Length)
+                End If
                 aDispObjects(nPol) = roGridPoint
             Next
         Next
@@ -4175,8 +4198,9 @@ ByVal oOriginalPoint As Drawing.Point) As Drawing.Point
         Dim nMinZ As Double = 10000000000
         Dim nMaxZ As Double = -10000000000
         Dim nIndex As Integer
-        ' Entries are not checked for Nothing here, so every slot must hold an object.
+        ' Empty slots are skipped.
         For nIndex = 0 To Me.aObjects.GetUpperBound(0)
+            If Me.aObjects(nIndex) Is Nothing Then Continue For
             For Each oVertex As clsPoint3D In Me.aObjects(nIndex).Points
                 If oVertex.x < nMinX Then nMinX = oVertex.x
                 If oVertex.y < nMinY Then nMinY = oVertex.y
