@@ -128,7 +128,7 @@ Public Class BarDiagram
         Else
             ypos100perc = TopMargin
             g.DrawLine(Pens.Black, Width - RightMargin - HorizontalOffsetForHatch, ypos100perc, Width - RightMargin - HorizontalOffsetForHatch + 4, ypos100perc)
-            g.DrawString(String.Format("{0:0}", ypercLab * 100) + "%", Font, Brushes.Black, Width + 1, ypos100perc, hNormal)
+            g.DrawString(String.Format("{0:0}", dCorrectedMaxy * 100) + "%", Font, Brushes.Black, Width + 1, ypos100perc, hNormal)
         End If
 
         ' initialize loop
@@ -201,6 +201,9 @@ Public Class BarDiagram
 
             ccounter += 1
         Next
+
+        vRotated.Dispose()
+        hNormal.Dispose()
 
 
     End Sub
