@@ -147,7 +147,7 @@ Public Class clsBar
         ' Adds this bar's end forces to the fixed translational DOFs of supports on its nodes.
         ' Sums build up over all bars, so reactions must be cleared before a solve.
         iEndSupports = Supports.Count
-        For iSupportCounter = 1 To iEndSupports
+        For iSupportCounter = 0 To iEndSupports - 1
             ' Nodes are matched by reference, not by coordinates.
             If Supports.Item(iSupportCounter).TargetNode Is Me.StartNode Then
                 For i1 = 0 To 2
