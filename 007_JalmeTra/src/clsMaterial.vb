@@ -429,7 +429,7 @@ Public Class clsMaterial
                     Dim nMaximumValueIndex As Integer = arrValues.GetUpperBound(0)
                     If arrDescriptions.GetUpperBound(0) = arrValues.GetUpperBound(0) Then
 
-                        For dbIndex As Integer = 0 To arrParameters.GetUpperBound(0)
+                        For dbIndex As Integer = 0 To Math.Min(dbMaximumParameterIndex, nMaximumValueIndex)
                             ' Names are lowercased and trimmed, so "Fck" and " fck" in the file
                             ' both reach the fck field.
                             Dim szParameter As String = arrParameters(dbIndex).ToLower.Trim
@@ -542,6 +542,7 @@ Public Class clsMaterial
             _colParameters.Item(szParameterName).Description = nParameterDecription
         Else
             Dim oParameter As New clsParameter(szParameterName, nParameterValue)
+            oParameter.Description = nParameterDecription
             _colParameters.Add(oParameter, szParameterName)
         End If
     End Sub
@@ -561,10 +562,10 @@ Public Class clsMaterial
         Using oStreamReader As New System.IO.StreamReader(szMaterialsFile)
             Dim szLine As String
             Do
-                szLine = oStreamReader.ReadLine.Trim
+                szLine = If(oStreamReader.ReadLine, "").Trim
             Loop Until szLine = "[" & szMaterialType & "]" Or oStreamReader.EndOfStream = True
             Do
-                szLine = oStreamReader.ReadLine.Trim
+                szLine = If(oStreamReader.ReadLine, "").Trim
 
                 ' The Parameters and Descriptions lines share the section with the materials but
                 ' are not material names.
