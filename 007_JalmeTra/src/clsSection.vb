@@ -374,6 +374,7 @@ Public Class clsSection
 
         Dim szParameters As String = ""
         szParameters = oIniFile.GetString(szGroup, "Parameters", "")
+        Dim szDataGroup As String = szGroup
 
         Dim aszData() As String
         ' A missing entry falls back to the group and name given under "Default section" in the
@@ -386,6 +387,7 @@ Public Class clsSection
             szReplacementSection = oIniFile.GetString("Default section", "Name", "")
             szSectionData = oIniFile.GetString(szReplacementGroup, szReplacementSection, "")
             szParameters = oIniFile.GetString(szReplacementGroup, "Parameters", "")
+            szDataGroup = szReplacementGroup
             szReplacedBy = szReplacementGroup & "; " & szReplacementSection
         End If
         ' If the default section is also missing, szParameters is empty as well, so nothing below
@@ -480,11 +482,11 @@ Public Class clsSection
             ' calls show through the shape's Parameters.
             oSectionProfile.Parameters = Parameters
             ' A group without a ShapeFile key passes an empty string.
-            oSectionProfile.ReadShapeFromFile(oIniFile.GetString(szGroup, "ShapeFile", ""))
+            oSectionProfile.ReadShapeFromFile(oIniFile.GetString(szDataGroup, "ShapeFile", ""))
 
 
             ''Steel section types
-            Dim sszSectionType As String = oIniFile.GetString(szGroup, "SectionType", "")
+            Dim sszSectionType As String = oIniFile.GetString(szDataGroup, "SectionType", "")
 
             ''Convert string description to section type
             If sszSectionType <> "" Then SectionType = CType(System.Enum.Parse(GetType(SectionTypes), sszSectionType), SectionTypes)
