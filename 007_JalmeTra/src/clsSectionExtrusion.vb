@@ -334,6 +334,7 @@ Public Class clsSectionExtrusion
             aPolygons(nNextIndex) = oMemberLine
         End If
 
+        If Not _oSection.FillEnds AndAlso Not _bDrawXaxisLine Then Return nNextIndex
         Return nNextIndex + 1
     End Function
 
