@@ -454,7 +454,7 @@ Public Class clsShape
 
         ' decimal character is different depending on system
         Dim szDec As String
-        Dim tmpStr As String = FormatCurrency("10")
+        Dim tmpStr As String = Convert.ToString(1.1)
         If tmpStr.Contains(",") = True Then
             szDec = ","
         Else
