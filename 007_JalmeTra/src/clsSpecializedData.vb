@@ -534,8 +534,8 @@ Partial Public Class clsUIConcreteMember
 
     ''' <summary>
     ''' The copy gets its own tree node pointing back at it and an empty IntermediateNodes list.
-    ''' MemberwiseClone copies references only, so the rebar lists, Section and RebarMaterial stay
-    ''' shared with the original: calling UpdateRebarTable on one rewrites the other's lists.
+    ''' MemberwiseClone copies references only, so Section and RebarMaterial stay shared with the
+    ''' original; the four rebar lists are copied, so UpdateRebarTable on one leaves the other's lists.
     ''' </summary>
     Public Overrides Function Clone() As clsUIObject
         Dim objReturn = DirectCast(MyBase.MemberwiseClone, clsUIConcreteMember)
@@ -544,6 +544,10 @@ Partial Public Class clsUIConcreteMember
         oTreeNodeNew.UIObject = objReturn
         objReturn.TreeNode = oTreeNodeNew
         objReturn.IntermediateNodes = New SortedList(Of Double, clsNode)
+        objReturn.MainRebarDiameters = New List(Of Double)(Me.MainRebarDiameters)
+        objReturn.MainRebarY = New List(Of Double)(Me.MainRebarY)
+        objReturn.MainRebarZ = New List(Of Double)(Me.MainRebarZ)
+        objReturn.MainBarTypes = New List(Of RebarType)(Me.MainBarTypes)
         Return objReturn
     End Function
 
