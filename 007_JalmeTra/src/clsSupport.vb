@@ -38,6 +38,7 @@ Public Class clsSupport
     ''' </summary>
     Public Sub New(ByVal oTargetNode As clsNode, ByVal szName As String, ByVal oRelease As clsRelease)
         _oTargetNode = oTargetNode
+        _oRelease = oRelease
         Name = szName
         '
         Dim nCurrentDof As Integer
@@ -142,12 +143,11 @@ Public Class clsSupport
     End Sub
     Function GetReactionForce(ByVal DofNum As Integer, ByVal nCombinationNumber As Integer) As Double
         ' Reading can grow Reactions: with 0 rows, combination 0 adds a zero row and returns 0.
-        ' With 0 rows, combination 2 adds a row at index 0 and then Item(2) throws
-        ' ArgumentOutOfRangeException.
-        If nCombinationNumber > _colReactions.Count - 1 Then
+        ' With 0 rows, combination 2 adds zero rows at indexes 0 to 2 and returns 0.
+        While nCombinationNumber > _colReactions.Count - 1
             Dim aReaction(5) As Double
             _colReactions.Add(aReaction)
-        End If
+        End While
         GetReactionForce = (CType(_colReactions.Item(nCombinationNumber), Double()))(DofNum)
     End Function
     Public Sub ClearReactions()
