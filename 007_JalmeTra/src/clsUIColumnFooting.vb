@@ -288,10 +288,23 @@ Partial Public Class clsUIColumnFooting
 
         ' MemberwiseClone copies fields shallowly, so the copy still points at this footing's tree
         ' node and shares its lists, Support and materials. The node is cloned and both links are
-        ' reset so the copy has its own node.
+        ' reset so the copy has its own node, and the rebar lists are copied into new lists.
         Dim oNewTreeNode As clsUITreeNodeColumnFooting = TreeNode.Clone
         oNewTreeNode.UIObject = oNewColumnFooting
         oNewColumnFooting.TreeNode = oNewTreeNode
+
+        oNewColumnFooting.SlabXRebarDiameters = New List(Of Double)(SlabXRebarDiameters)
+        oNewColumnFooting.SlabXRebarY = New List(Of Double)(SlabXRebarY)
+        oNewColumnFooting.SlabXRebarZ = New List(Of Double)(SlabXRebarZ)
+        oNewColumnFooting.SlabXBarTypes = New List(Of clsUIConcreteMember.RebarType)(SlabXBarTypes)
+        oNewColumnFooting.SlabYRebarDiameters = New List(Of Double)(SlabYRebarDiameters)
+        oNewColumnFooting.SlabYRebarY = New List(Of Double)(SlabYRebarY)
+        oNewColumnFooting.SlabYRebarZ = New List(Of Double)(SlabYRebarZ)
+        oNewColumnFooting.SlabYBarTypes = New List(Of clsUIConcreteMember.RebarType)(SlabYBarTypes)
+        oNewColumnFooting.PierRebarDiameters = New List(Of Double)(PierRebarDiameters)
+        oNewColumnFooting.PierRebarY = New List(Of Double)(PierRebarY)
+        oNewColumnFooting.PierRebarZ = New List(Of Double)(PierRebarZ)
+        oNewColumnFooting.PierBarTypes = New List(Of clsUIConcreteMember.RebarType)(PierBarTypes)
 
 
         Return oNewColumnFooting
