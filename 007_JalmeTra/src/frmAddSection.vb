@@ -78,12 +78,12 @@ Public Class frmAddSection
         If SectionType = frmSectionDatabase.MaterialTypes.Concrete Then
             PictureBox_Section.Image = ImageList_SectionImages.Images("ConcreteSection.png")
         End If
-        ' MaterialTypes values must run 0 to 2 in the order of SectionTypeNames.
-        ComboBox_TypeOfMembers.SelectedIndex = SectionType
         TextBox_SectionName.Text = "User Profile"
 
 
         UpdateLanguage()
+        ' MaterialTypes values must run 0 to 2 in the order of SectionTypeNames.
+        ComboBox_TypeOfMembers.SelectedIndex = SectionType
 
 
         allowUpdate = True
@@ -102,6 +102,7 @@ Public Class frmAddSection
         GroupBox_SteelIBeamDimensions.Visible = False
         GroupBox_DimensionsColdU.Visible = False
         GroupBox_DimensionsColdRHS.Visible = False
+        GroupBox_SteelCircularDimension.Visible = False
         ' All dimension boxes are moved to this one point, so only visibility and z-order decide
         ' which one the user sees.
         Dim SimpleBoxLocation As New Point(12, 126)
@@ -166,7 +167,7 @@ Public Class frmAddSection
         Label_SectionName.Text = oLanguage.GiveLine(1321) ' "Section Name"
         GroupBox_RectangularDimensions.Text = oLanguage.GiveLine(1322) ' "Dimensions:"
         GroupBox_DimensionsColdU.Text = oLanguage.GiveLine(1322) 'Dimensions
-        GroupBox_RectangularDimensions.Text = oLanguage.GiveLine(1322) 'Dimensions
+        GroupBox_DimensionsColdRHS.Text = oLanguage.GiveLine(1322) 'Dimensions
         GroupBox_SteelBoxDimensions.Text = oLanguage.GiveLine(1322) 'Dimensions
         GroupBox_SteelCircularDimension.Text = oLanguage.GiveLine(1322) 'Dimensions
         GroupBox_SteelIBeamDimensions.Text = oLanguage.GiveLine(1322) 'Dimensions
@@ -578,8 +579,8 @@ Public Class frmAddSection
                 Mass = (Area) * 7900
                 height = 0
                 OuterRadius = r + tw
-                Qyz = LengthOfBeam2 * tw * (Ih / 2 - tw * 0.5) + (Ih / 2 - tw) * tw * 2 * ((Ih / 2 - tw) / 2)
-                QzZ = Ih * tw * (LengthOfBeam2 / 2 - tw * 0.5) + (LengthOfBeam2 / 2 - tw) * tw * 2 * ((LengthOfBeam2 / 2 - tw) / 2)
+                Qyz = (LengthOfBeam2 * tw * (Ih / 2 - tw * 0.5) + (Ih / 2 - tw) * tw * 2 * ((Ih / 2 - tw) / 2)) * 2
+                QzZ = (Ih * tw * (LengthOfBeam2 / 2 - tw * 0.5) + (LengthOfBeam2 / 2 - tw) * tw * 2 * ((LengthOfBeam2 / 2 - tw) / 2)) * 2
 
                 ' The RHS record holds 20 values, with tf, r and the outer radius after tw.
                 Line = SectionName & " = " & Mass.ToString.Replace(",", ".") & "," & LengthOfBeam.ToString.Replace(",", ".") & "," &
@@ -740,16 +741,17 @@ Public Class frmAddSection
                 If "[" & SectionGroupName & "]" = oLines(i) Then
                     Do
                         i += 1
+                        If i >= oLines.Length Then Exit Do
                         If IsSectionLine(oLines(i)) Then
                             If LineNumberToInsertAt = 0 Then
                                 LineNumberToInsertAt = i
                             End If
 
 
-                            ' The match is by prefix, so an existing "Beam20" also counts as the
-                            ' name "Beam2". When any match is found the file is left untouched,
-                            ' the dialog stays open and True is returned.
-                            If oLines(i).StartsWith(Name) Then
+                            ' The match is on the whole name before "=". When any match is found
+                            ' the file is left untouched, the dialog stays open and True is
+                            ' returned.
+                            If oLines(i).Split("="c)(0).Trim() = Name.Trim() Then
                                 Existing = True
 
                             End If
@@ -768,7 +770,7 @@ Public Class frmAddSection
 
                     Do
                         i += 1
-                    Loop Until oLines(i).StartsWith("[") Or oLines.Length - 1
+                    Loop Until i >= oLines.Length OrElse oLines(i).StartsWith("[")
 
 
                 End If
