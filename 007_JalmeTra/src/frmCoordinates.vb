@@ -83,6 +83,7 @@ Public Class frmCoordinates
     End Sub
 
     Private Sub frmSnapCoordinates_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+        Me.KeyPreview = True
         Dim p As Point
         p = Windows.Forms.Cursor.Position
         ' Only the primary screen's size is checked. With a width of 1920 and the cursor at X
