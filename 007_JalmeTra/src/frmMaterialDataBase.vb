@@ -22,11 +22,11 @@ Partial Public Class frmMaterialDataBase
     ''' in the list.
     ''' </summary>
     Private Sub frmMaterialDataBase_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        UpdateLanguage()
-
         ' While AllowUpdate is False, ComboBox_Type_SelectedIndexChanged does nothing, so setting
         ' the combo index below neither clears SelectedMaterial nor reloads the list.
         AllowUpdate = False
+        UpdateLanguage()
+
         Readmaterials()
         ' The current-material box, its label and the change button appear only when the caller
         ' supplied CurrentMaterial; otherwise a double-click on the list is the way to close with
@@ -219,6 +219,7 @@ Partial Public Class frmMaterialDataBase
     Private Sub ListBox_Materials_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ListBox_Materials.SelectedIndexChanged
         Dim oListBox As System.Windows.Forms.ListBox
         oListBox = CType(sender, System.Windows.Forms.ListBox)
+        If oListBox.SelectedItem Is Nothing Then Return
         ' SelectedMaterial is read again by the plot's Paint handler and by closeform.
         _szSelectedMaterial = oListBox.SelectedItem.ToString
         DisplayProperties(SelectedMaterial)
@@ -571,7 +572,14 @@ Partial Public Class frmMaterialDataBase
         pnts(2) = New Point(nCenterPointX + nArrowLength * 0.3, nMinusYPointX + nArrowLength)
         g.FillPolygon(Brushes.Gray, pnts)
 
-        g.DrawImage(My.Resources.Node_32, New Point(nCenterPointX - 10, nCenterPointY - 10))
+        Using oNodeImage As Drawing.Image = My.Resources.Node_32
+            g.DrawImage(oNodeImage, New Point(nCenterPointX - 10, nCenterPointY - 10))
+        End Using
         g.DrawString("0", SFBase, Brushes.Black, nCenterPointX + 10, nCenterPointY + 10, drawFormatH)
+        HPen.Dispose()
+        drawFormatH.Dispose()
+        SFBase.Dispose()
+        EnegativeGraphPen.Dispose()
+        EpositiveGraphPen.Dispose()
     End Sub
 End Class
