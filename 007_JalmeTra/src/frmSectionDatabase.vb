@@ -688,6 +688,7 @@ Public Class frmSectionDatabase
             y_end = CInt(-1 * oSegment.EndPoint.y * sFakt + dy)
             g.DrawLine(pn, x_start, y_start, x_end, y_end)
         Next
+        pn.Dispose()
 
         'draw coordinate system
         Dim CoordFont As New Font("Microsoft Sans Serif", 8.25, System.Drawing.FontStyle.Regular)
@@ -723,6 +724,9 @@ Public Class frmSectionDatabase
 
         g.DrawImage(My.Resources.Node_32, New Point(z0 - 10, y0 - 10))
         g.DrawString("C.G.", CoordFont, Brushes.Black, CSng(z0 + 10), CSng(y0 + 10), sfx)
+        gr.Dispose()
+        sfx.Dispose()
+        CoordFont.Dispose()
     End Sub
 
     Private Sub ComboBox_Type_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox_Type.SelectedIndexChanged
@@ -746,6 +750,9 @@ Public Class frmSectionDatabase
         ' The add dialog may return a different material; the tree is reloaded for it, and the
         ' group the dialog reports is expanded.
         Me.MaterialType = oForm.SectionType
+        Me.AllowUpdate = False
+        ComboBox_Type.SelectedIndex = Me.MaterialType
+        Me.AllowUpdate = True
 
         ReadSections()
         For Each nd As System.Windows.Forms.TreeNode In Me.TreeView_Sections.Nodes
@@ -753,6 +760,7 @@ Public Class frmSectionDatabase
                 nd.Expand()
             End If
         Next
+        oForm.Dispose()
         oForm = Nothing
     End Sub
 
@@ -796,6 +804,7 @@ Public Class frmSectionDatabase
                 If ("[" & SelectedGroup & "]") = lines(Index) Then
                     Do
                         Index += 1
+                        If Index >= lines.Length Then Exit Do
                         If IsSectionLine(lines(Index)) = True Then
                             If lines(Index).Split("=")(0).Trim = SelectedSection Then
                                 ' Only the first matching line is recorded, so one call removes
@@ -808,7 +817,7 @@ Public Class frmSectionDatabase
                 Else
                     Do
                         Index += 1
-                    Loop Until lines(Index).StartsWith("[") Or lines.Length - 1
+                    Loop Until Index >= lines.Length - 1 OrElse lines(Index).StartsWith("[")
                 End If
             Else
                 Index += 1
