@@ -48,9 +48,9 @@ Public Class clsPolygon
 ' methods:
 ' ********************************************************************
     Public Sub SetNormalVector(ByVal bNormalize As Boolean)
-        Dim oPoint1 As clsPoint3D = Me.Points(1)
-        Dim oPoint2 As clsPoint3D = Me.Points(2)
-        Dim oPoint3 As clsPoint3D = Me.Points(3)
+        Dim oPoint1 As clsPoint3D = Me.Points(0)
+        Dim oPoint2 As clsPoint3D = Me.Points(1)
+        Dim oPoint3 As clsPoint3D = Me.Points(2)
         Dim dP1_P2_x, dP1_P2_y, dP1_P2_z As Double
         Dim dP1_P3_x, dP1_P3_y, dP1_P3_z As Double
 
