@@ -125,6 +125,7 @@ Public Class ConcreteMemberDesignParametersControl
         Dim oMaterialNames() As String
         oMaterialNames = clsMaterial.GetAvailableMaterials(clsMaterial.MaterialTypes.Rebar)
 
+        ComboBox_RebarMaterial.Items.Clear()
         For Each oMaterialName In oMaterialNames
             ComboBox_RebarMaterial.Items.Add(oMaterialName)
         Next
