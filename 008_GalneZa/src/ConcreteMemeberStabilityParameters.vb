@@ -14,7 +14,7 @@ Public Class ConcreteMemeberStabilityParameters
 
         ' Add any initialization after the InitializeComponent() call.
         UIObject = oUIObject
-        UpdateLanguage()
+        If UIControl IsNot Nothing Then UpdateLanguage()
 
     End Sub
 
@@ -364,7 +364,7 @@ Public Class ConcreteMemeberStabilityParameters
         ' it was never edited. Switching off keeps the stored length and clears only the use flag.
         If CheckBox_ManY.Checked = True Then
             TextBox_ManLenghtY.Enabled = True
-            UIObject.ManualBucklingLenghtY = TextBox_ManLenghtY.Text
+            UIObject.ManualBucklingLenghtY = ZenneVan.clsTextConversion.StringToDouble(TextBox_ManLenghtY.Text)
             UIObject.UseManualBucklingLenghtY = True
         End If
         If CheckBox_ManY.Checked = False Then
