@@ -258,6 +258,13 @@ Public Class DataModel
             _Members.Add(Id, member)
             member.Id = Id
             _MemberList.Add(member)
+            If TypeOf member Is clsUIConcreteMember Then
+                _ConcreteMembers.Add(member)
+            ElseIf TypeOf member Is clsUITimberMember Then
+                _TimberMembers.Add(member)
+            ElseIf TypeOf member Is clsUISteelMember Then
+                _SteelMembers.Add(member)
+            End If
             If _NextId <= Id Then
                 _NextId = Id + 1
             End If
