@@ -107,37 +107,44 @@ Public Class MomentFinder
             Dim MidMoment As Double = ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2)).Vector.j
             Dim MidMomentZ As Double = ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2)).Vector.k
 
-            ' Each test compares against the middle point, not the point chosen so far. The last
-            ' closer neighbour in the order +1, +2, +3, -1, -2, -3 wins.
-            If Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2)).Position) > _
+            ' Each test compares against the closest point chosen so far. On equal distance the
+            ' earlier point in the order middle, +1, +2, +3, -1, -2, -3 stays.
+            Dim MidDistance As Double = Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2)).Position)
+            If MidDistance > _
               Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) + 1).Position) Then
+                MidDistance = Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) + 1).Position)
                 MidMoment = ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) + 1).Vector.j
                 MidMomentZ = ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) + 1).Vector.k
             End If
 
-            If Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2)).Position) > _
+            If MidDistance > _
              Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) + 2).Position) Then
+                MidDistance = Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) + 2).Position)
                 MidMoment = ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) + 2).Vector.j
                 MidMomentZ = ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) + 2).Vector.k
             End If
 
-            If Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2)).Position) > _
+            If MidDistance > _
             Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) + 3).Position) Then
+                MidDistance = Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) + 3).Position)
                 MidMoment = ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) + 3).Vector.j
                 MidMomentZ = ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) + 3).Vector.k
             End If
-            If Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2)).Position) > _
+            If MidDistance > _
             Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) - 1).Position) Then
+                MidDistance = Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) - 1).Position)
                 MidMoment = ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) - 1).Vector.j
                 MidMomentZ = ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) - 1).Vector.k
             End If
-            If Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2)).Position) > _
+            If MidDistance > _
           Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) - 2).Position) Then
+                MidDistance = Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) - 2).Position)
                 MidMoment = ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) - 2).Vector.j
                 MidMomentZ = ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) - 2).Vector.k
             End If
-            If Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2)).Position) > _
+            If MidDistance > _
         Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) - 3).Position) Then
+                MidDistance = Math.Abs(Beam.Length * 0.5 - ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) - 3).Position)
                 MidMoment = ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) - 3).Vector.j
                 MidMomentZ = ThisResult.MomentPoints(((ThisResult.MomentPoints.Count - 1) / 2) - 3).Vector.k
             End If
