@@ -53,7 +53,7 @@ Public Class PropertiesColumnFooting
         If MultipleSelected = False Then
 
             ' Check for wrong input:
-            If _oSelectedUIObjects(0) Is Nothing Then Exit Sub
+            If _oSelectedUIObjects(0) Is Nothing Then AllowUpdate = True : Exit Sub
 
             Dim oSelectedElement As clsUIColumnFooting = Me._oSelectedUIObjects(0)
 
@@ -124,6 +124,7 @@ Public Class PropertiesColumnFooting
         oSelectedElement = Me.SelectedUIObjects(0)
 
         Dim i As Integer = 0
+        SupportIndex = -1
         For Each objSup As clsUISupport In UIControl.DataModel.SupportList
             ItemList(i) = objSup.Name
             ' ItemList is filled in SupportList order, so a combo index is also a SupportList
@@ -190,13 +191,13 @@ Public Class PropertiesColumnFooting
 
     Private Sub TextBox_Rotation_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TextBox_Rotation.Leave
         Dim dValue As Double
-        If Me.AllowUpdate = False Then Exit Sub
+        If Me.AllowUpdate = False Or (MultipleSelected And Me.TextBox_Rotation.Text = "") Then Exit Sub
 
         For Each oSelObj As clsUIColumnFooting In Me.SelectedUIObjects
 
             If oSelObj Is Nothing Then
 
-            ElseIf Not CDbl(Me.TextBox_Rotation.Text) = oSelObj.Rotation Then
+            ElseIf Not clsTextConversion.StringToDouble(Me.TextBox_Rotation.Text) = oSelObj.Rotation Then
                 dValue = clsTextConversion.StringToDouble(Me.TextBox_Rotation.Text)
                 ' Only values strictly between -360 and 360 are accepted; anything else puts the
                 ' stored rotation back into the box.
@@ -591,6 +592,7 @@ Public Class PropertiesColumnFooting
         oMaterialList.CurrentMaterial = oUISteppedFooting.Material
         UIControl.oMainForm.AddOwnedForm(oMaterialList)
         oMaterialList.ShowDialog()
+        UIControl.oMainForm.RemoveOwnedForm(oMaterialList)
 
         If oMaterialList.Cancelled = False Then
             ' The selection is applied only if the dialog was not cancelled, returned a material
@@ -605,6 +607,7 @@ Public Class PropertiesColumnFooting
                 UIControl.UpdateModel(False)
             End If
         End If
+        oMaterialList.Dispose()
 
     End Sub
 End Class
