@@ -238,7 +238,7 @@ Public Class PropertiesForceOnMember
     End Sub
 
     Private Sub TextBox_Name_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_Name.Leave
-        If Me.AllowUpdate = True Then
+        If Me.AllowUpdate = True AndAlso Not (Me.MultipleSelected AndAlso Me.TextBox_Name.Text = "") Then
             Dim oLoad As clsUIForceOnMember
             For Each oObject As clsUIObject In Me.SelectedUIObjects
                 ' Each selected object must be a clsUIForceOnMember. This assignment is a cast
@@ -272,7 +272,7 @@ Public Class PropertiesForceOnMember
     End Sub
 
     Private Sub TextBox_Fx_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_Fx.Leave
-        If Me.AllowUpdate = True Then
+        If Me.AllowUpdate = True AndAlso Not (Me.MultipleSelected AndAlso Me.TextBox_Fx.Text = "") Then
             Dim oLoad As clsUIForceOnMember
             For Each oObject As clsUIObject In Me.SelectedUIObjects
                 oLoad = oObject
@@ -475,6 +475,7 @@ Public Class PropertiesForceOnMember
                     oLoad.CoordinateSystem = Me.ComboBox_CoordinateSystem.SelectedIndex
                 End If
             Next
+            Me.UIControl.UpdateModel(False)
         End If
 
         ' Index 0 gets the same upper-case labels that UpdateForm uses for the global system. The
