@@ -274,7 +274,7 @@ Public Class PropertiesMember
     ''' </summary>
     Private Sub TextBoxName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxName.Leave
         'Apply Changes.
-        If AllowUpdate = True Then
+        If AllowUpdate = True And Not (MultipleSelected And TextBoxName.Text = "") Then
             If Not (_oSelectedUIObjects.Count = 0) Then
                 If Not (_oSelectedUIObjects(0) Is Nothing) Then
                     Dim uiMember As clsUIMember = _oSelectedUIObjects(0)
@@ -321,7 +321,7 @@ Public Class PropertiesMember
     End Sub
 
     Private Sub TextBox_Rotation_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Rotation.Leave
-        If AllowUpdate = True Then
+        If AllowUpdate = True And Not (MultipleSelected And TextBox_Rotation.Text = "") Then
             For Each uiMember As clsUIMember In _oSelectedUIObjects
                 If Not (uiMember Is Nothing) Then
                     ' Members whose angle already matches are skipped and get no undo step.
@@ -466,6 +466,8 @@ Public Class PropertiesMember
             UIControl.UpdateSelfWeights()
             UIControl.UpdateModel(False)
         End If
+        UIControl.oMainForm.RemoveOwnedForm(oSectionDatabase)
+        oSectionDatabase.Dispose()
     End Sub
 
     Private Sub Button_SelectMaterial_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button_SelectMaterial.Click
@@ -507,6 +509,8 @@ Public Class PropertiesMember
             UIControl.UpdateSelfWeights()
             UIControl.UpdateModel(False)
         End If
+        UIControl.oMainForm.RemoveOwnedForm(oMaterialDatabase)
+        oMaterialDatabase.Dispose()
     End Sub
 
     ''' <summary>
