@@ -41,7 +41,7 @@ Public Class PropertiesNode
             ' treated as a user edit.
             AllowUpdate = False
             MultipleSelected = False
-            If _oSelectedUIObjects.Count > 1 Then MultipleSelected = True
+            If _oSelectedUIObjects.Count <> 1 Then MultipleSelected = True
             If MultipleSelected = False Then
                 ' Expects at least one selected object, and the first to be a clsUINode; the cast
                 ' fails otherwise.
@@ -51,7 +51,7 @@ Public Class PropertiesNode
                 TextBox_y.Text = CType(oUINode.y, String)
                 TextBox_z.Text = CType(oUINode.z, String)
             Else
-                ' With more than one selected object, the fields are blanked rather than showing
+                ' With no selected object or more than one, the fields are blanked rather than showing
                 ' the first node.
                 TextBox_Name.Text = ""
                 TextBox_x.Text = ""
@@ -121,6 +121,7 @@ Public Class PropertiesNode
 
     Private Sub TextBox_x_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_x.Leave, TextBox_y.Leave, TextBox_z.Leave
         If AllowUpdate = False Then Exit Sub
+        If MultipleSelected Then Exit Sub
         If SelectedUIObjects.Count = 0 Then Exit Sub
         If Not SelectedUIObjects(0) Is Nothing Then
             ' An undo snapshot is saved on every commit, even when the coordinates turn out
@@ -133,7 +134,7 @@ Public Class PropertiesNode
 
     Private Sub OnKeyDownX(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_x.KeyDown, TextBox_y.KeyDown, TextBox_z.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
-            If Not AllowUpdate = False Then
+            If Not AllowUpdate = False And Not MultipleSelected Then
                 If SelectedUIObjects.Count <> 0 Then
                     If Not SelectedUIObjects(0) Is Nothing Then
                         UIControl.SaveUndoModel()
