@@ -62,6 +62,11 @@ Public Class PropertiesSupport
     ''' <remarks></remarks>
     Private NodeIndex As Long = 0
     ''' <summary>
+    ''' Release checkbox that raised the last change.
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private ChangedReleaseBox As CheckBox = Nothing
+    ''' <summary>
     ''' Flag for allowing the update of the model when controls are changed.
     ''' ByDesign UIControler can set it to false when it is catching an event
     ''' that can modify a value(TreeNode Selection) and we don not want to loop
@@ -134,7 +139,7 @@ Public Class PropertiesSupport
     ''' <remarks></remarks>
     Private Sub setReleaseCheckBoxes()
         ' With several supports selected every box shows unchecked. Toggling one box then writes
-        ' all six states to every selected support, so the other five become False on all of them.
+        ' only that box's state to every selected support.
         If Me.MultipleSelected = False Then
 
             Dim aRelease As Integer() = New Integer(5) {}
@@ -260,18 +265,21 @@ Public Class PropertiesSupport
         ' Skipped while UpdateForm is filling the controls, so loading a support does not write it
         ' back.
         If Me.AllowUpdate = True Then
+            Me.ChangedReleaseBox = CType(sender, CheckBox)
             Me.SetReleases()
         End If
     End Sub
 
     Private Sub CheckBox_UY_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_UY.CheckedChanged
         If Me.AllowUpdate = True Then
+            Me.ChangedReleaseBox = CType(sender, CheckBox)
             Me.SetReleases()
         End If
     End Sub
 
     Private Sub CheckBox_UZ_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_UZ.CheckedChanged
         If Me.AllowUpdate = True Then
+            Me.ChangedReleaseBox = CType(sender, CheckBox)
             Me.SetReleases()
         End If
     End Sub
@@ -279,6 +287,7 @@ Public Class PropertiesSupport
 
     Private Sub CheckBox_RX_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_RX.CheckedChanged
         If Me.AllowUpdate = True Then
+            Me.ChangedReleaseBox = CType(sender, CheckBox)
             Me.SetReleases()
         End If
     End Sub
@@ -286,6 +295,7 @@ Public Class PropertiesSupport
 
     Private Sub CheckBox_RY_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_RY.CheckedChanged
         If Me.AllowUpdate = True Then
+            Me.ChangedReleaseBox = CType(sender, CheckBox)
             Me.SetReleases()
         End If
     End Sub
@@ -293,6 +303,7 @@ Public Class PropertiesSupport
 
     Private Sub CheckBox_RZ_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_RZ.CheckedChanged
         If Me.AllowUpdate = True Then
+            Me.ChangedReleaseBox = CType(sender, CheckBox)
             Me.SetReleases()
         End If
     End Sub
@@ -307,13 +318,14 @@ Public Class PropertiesSupport
         If Not Me.SelectedUIObjects Is Nothing Then
             'We update the multiple selected objects
             For Each oSelectedObject As clsUISupport In Me._oSelectedUIObjects
-                ' All six states are written each time, whichever box raised the change.
-                oSelectedObject.TX = Me.CheckBox_UX.Checked
-                oSelectedObject.TY = Me.CheckBox_UY.Checked
-                oSelectedObject.TZ = Me.CheckBox_UZ.Checked
-                oSelectedObject.RX = Me.CheckBox_RX.Checked
-                oSelectedObject.RY = Me.CheckBox_RY.Checked
-                oSelectedObject.RZ = Me.CheckBox_RZ.Checked
+                ' With one support all six states are written; with several only the box that raised
+                ' the change is written.
+                If Not Me.MultipleSelected OrElse Me.ChangedReleaseBox Is Me.CheckBox_UX Then oSelectedObject.TX = Me.CheckBox_UX.Checked
+                If Not Me.MultipleSelected OrElse Me.ChangedReleaseBox Is Me.CheckBox_UY Then oSelectedObject.TY = Me.CheckBox_UY.Checked
+                If Not Me.MultipleSelected OrElse Me.ChangedReleaseBox Is Me.CheckBox_UZ Then oSelectedObject.TZ = Me.CheckBox_UZ.Checked
+                If Not Me.MultipleSelected OrElse Me.ChangedReleaseBox Is Me.CheckBox_RX Then oSelectedObject.RX = Me.CheckBox_RX.Checked
+                If Not Me.MultipleSelected OrElse Me.ChangedReleaseBox Is Me.CheckBox_RY Then oSelectedObject.RY = Me.CheckBox_RY.Checked
+                If Not Me.MultipleSelected OrElse Me.ChangedReleaseBox Is Me.CheckBox_RZ Then oSelectedObject.RZ = Me.CheckBox_RZ.Checked
             Next
             Me.UIControl.UpdateModel(False)
         End If
@@ -329,7 +341,7 @@ Public Class PropertiesSupport
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub TextBoxName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxName.Leave
-        If Me.AllowUpdate = True Then
+        If Me.AllowUpdate = True AndAlso Not (Me.MultipleSelected AndAlso Me.TextBoxName.Text = "") Then
             For Each UIObjectData As clsUISupport In Me.SelectedUIObjects
                 If Not UIObjectData Is Nothing Then
                     'Checks if the value has really been changed.
