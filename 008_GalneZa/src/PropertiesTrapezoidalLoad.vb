@@ -118,8 +118,8 @@ Public Class PropertiesTrapezoidalLoad
                 TextBox_EndLocation.Enabled = False
             End If
         Else
-            ' Blank boxes show that the values may differ. Leaving a blank box writes the parsed
-            ' blank text to every selected load.
+            ' Blank boxes show that the values may differ. Leaving a box that is still blank
+            ' writes nothing to the selected loads.
             TextBox_Name.Text = ""
             TextBox_FxS.Text = ""
             TextBox_FyS.Text = ""
@@ -284,7 +284,7 @@ Public Class PropertiesTrapezoidalLoad
     ''' tree node.
     ''' </summary>
     Private Sub TextBox_Name_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_Name.Leave
-        If AllowUpdate Then
+        If AllowUpdate AndAlso Not (MultipleSelected AndAlso TextBox_Name.Text = "") Then
 
             For Each oUIObject As clsUIContinuousLoad In _oSelectedUIObjects
                 If Not oUIObject Is Nothing Then
@@ -319,7 +319,7 @@ Public Class PropertiesTrapezoidalLoad
     ''' clsTextConversion.StringToDouble.
     ''' </summary>
     Private Sub TextBox_Fxs_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_FxS.Leave
-        If AllowUpdate Then
+        If AllowUpdate AndAlso Not (MultipleSelected AndAlso TextBox_FxS.Text = "") Then
             For Each oUIContinuousTrapezoidalLoad As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIContinuousTrapezoidalLoad Is Nothing Then
                     oUIContinuousTrapezoidalLoad.XDirectionStart = clsTextConversion.StringToDouble(TextBox_FxS.Text)
@@ -342,7 +342,7 @@ Public Class PropertiesTrapezoidalLoad
     End Sub
 
     Private Sub TextBox_Fys_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_FyS.Leave
-        If AllowUpdate Then
+        If AllowUpdate AndAlso Not (MultipleSelected AndAlso TextBox_FyS.Text = "") Then
             For Each oUIContinuousTrapezoidalLoad As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIContinuousTrapezoidalLoad Is Nothing Then
                     oUIContinuousTrapezoidalLoad.YDirectionStart = clsTextConversion.StringToDouble(TextBox_FyS.Text)
@@ -365,7 +365,7 @@ Public Class PropertiesTrapezoidalLoad
     End Sub
 
     Private Sub TextBox_Fz_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_FzS.Leave
-        If AllowUpdate Then
+        If AllowUpdate AndAlso Not (MultipleSelected AndAlso TextBox_FzS.Text = "") Then
             For Each oUIContinuousTrapezoidalLoad As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIContinuousTrapezoidalLoad Is Nothing Then
                     oUIContinuousTrapezoidalLoad.ZDirectionStart = clsTextConversion.StringToDouble(TextBox_FzS.Text)
@@ -388,7 +388,7 @@ Public Class PropertiesTrapezoidalLoad
     End Sub
 
     Private Sub TextBox_Fxe_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_FxE.Leave
-        If AllowUpdate Then
+        If AllowUpdate AndAlso Not (MultipleSelected AndAlso TextBox_FxE.Text = "") Then
             For Each oUIContinuousTrapezoidalLoad As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIContinuousTrapezoidalLoad Is Nothing Then
                     oUIContinuousTrapezoidalLoad.XDirectionEnd = clsTextConversion.StringToDouble(TextBox_FxE.Text)
@@ -412,7 +412,7 @@ Public Class PropertiesTrapezoidalLoad
     End Sub
 
     Private Sub TextBox_Fye_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_FyE.Leave
-        If AllowUpdate Then
+        If AllowUpdate AndAlso Not (MultipleSelected AndAlso TextBox_FyE.Text = "") Then
             For Each oUIContinuousTrapezoidalLoad As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIContinuousTrapezoidalLoad Is Nothing Then
                     oUIContinuousTrapezoidalLoad.YDirectionEnd = clsTextConversion.StringToDouble(TextBox_FyE.Text)
@@ -436,7 +436,7 @@ Public Class PropertiesTrapezoidalLoad
     End Sub
 
     Private Sub TextBox_Fze_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_FzE.Leave
-        If AllowUpdate Then
+        If AllowUpdate AndAlso Not (MultipleSelected AndAlso TextBox_FzE.Text = "") Then
             For Each oUIContinuousTrapezoidalLoad As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIContinuousTrapezoidalLoad Is Nothing Then
                     oUIContinuousTrapezoidalLoad.ZDirectionEnd = clsTextConversion.StringToDouble(TextBox_FzE.Text)
@@ -490,7 +490,7 @@ Public Class PropertiesTrapezoidalLoad
     End Sub
 
     Private Sub TextBox_StartLocation_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_StartLocation.Leave
-        If AllowUpdate Then
+        If AllowUpdate AndAlso Not (MultipleSelected AndAlso TextBox_StartLocation.Text = "") Then
             For Each oUIContinuousTrapezoidalLoad As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIContinuousTrapezoidalLoad Is Nothing Then
                     oUIContinuousTrapezoidalLoad.StartPosition = clsTextConversion.StringToDouble(TextBox_StartLocation.Text)
@@ -516,7 +516,7 @@ Public Class PropertiesTrapezoidalLoad
     End Sub
 
     Private Sub TextBox_EndLocation_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_EndLocation.Leave
-        If AllowUpdate Then
+        If AllowUpdate AndAlso Not (MultipleSelected AndAlso TextBox_EndLocation.Text = "") Then
             For Each oUIContinuousTrapezoidalLoad As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIContinuousTrapezoidalLoad Is Nothing Then
                     oUIContinuousTrapezoidalLoad.EndPosition = clsTextConversion.StringToDouble(TextBox_EndLocation.Text)
@@ -587,6 +587,7 @@ Public Class PropertiesTrapezoidalLoad
                     oUIContinuousLoad.CoordinateSystem = ComboBox_CoordinateSystem.SelectedIndex
                 End If
             Next
+            UIControl.UpdateModel(False)
         End If
 
         ' Index 0 gets uppercase labels. Every other index, including -1 for several selected,
