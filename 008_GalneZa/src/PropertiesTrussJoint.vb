@@ -71,6 +71,11 @@ Public Class PropertiesTrussJoint
                 End If
 
                 UpdateMemberSelectionList()
+                AllowUpdate = False
+                ComboBoxDiagonal1.SelectedIndex = 0
+                ComboBoxDiagonal2.SelectedIndex = 0
+                ComboBoxVertical3.SelectedIndex = 0
+                ComboBoxVertical4.SelectedIndex = 0
 
                 ' Combo index is member index + 1, because entry 0 is the " - " placeholder.
                 i = 1
@@ -94,12 +99,15 @@ Public Class PropertiesTrussJoint
                     i = i + 1
                 Next
             Else
+                TextBoxName.Text = ""
                 TextBoxOverlap.Text = ""
                 TextBoxGap.Text = ""
                 TextBoxWelda.Text = ""
             End If
 
 
+            ' Mono keeps Modified when Text is set, so shown values count as unedited.
+            TextBoxName.Modified = False : TextBoxWelda.Modified = False : TextBoxGap.Modified = False : TextBoxOverlap.Modified = False
             AllowUpdate = True
         End If
     End Sub
@@ -191,7 +199,8 @@ Public Class PropertiesTrussJoint
     ''' leaving the box applies and analyzes twice.
     ''' </summary>
     Private Sub TextBoxName_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxName.Leave
-        If AllowUpdate Then
+        If AllowUpdate AndAlso TextBoxName.Modified Then
+            TextBoxName.Modified = False
 
             For Each oObject In Me._oSelectedUIObjects
                 DirectCast(oObject, clsUITrussJoint).Name = TextBoxName.Text
@@ -214,7 +223,8 @@ Public Class PropertiesTrussJoint
     End Sub
 
     Private Sub TextBoxWelda_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxWelda.Leave
-        If AllowUpdate Then
+        If AllowUpdate AndAlso TextBoxWelda.Modified Then
+            TextBoxWelda.Modified = False
             Dim dValue As Double
             For Each oObject In Me._oSelectedUIObjects
                 Dim oMember As clsUITrussJoint = DirectCast(oObject, clsUITrussJoint)
@@ -250,7 +260,8 @@ Public Class PropertiesTrussJoint
     End Sub
 
     Private Sub TextBoxGap_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxGap.Leave
-        If AllowUpdate Then
+        If AllowUpdate AndAlso TextBoxGap.Modified Then
+            TextBoxGap.Modified = False
             Dim dValue As Double
             For Each oObject In Me._oSelectedUIObjects
                 Dim oMember As clsUITrussJoint = DirectCast(oObject, clsUITrussJoint)
@@ -287,7 +298,8 @@ Public Class PropertiesTrussJoint
     End Sub
 
     Private Sub TextBoxOverlap_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxOverlap.Leave
-        If AllowUpdate Then
+        If AllowUpdate AndAlso TextBoxOverlap.Modified Then
+            TextBoxOverlap.Modified = False
             Dim dValue As Double
             For Each oObject In Me._oSelectedUIObjects
                 Dim oMember As clsUITrussJoint = DirectCast(oObject, clsUITrussJoint)
