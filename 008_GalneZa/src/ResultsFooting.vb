@@ -502,7 +502,7 @@ Public Class ResultsFooting
     ''' </summary>
     Public Sub UpdateControl()
         If Not _oModelObject Is Nothing Then
-            Label_Name.Text = _oModelObject.Name
+            Label_MemberName.Text = _oModelObject.Name
             PictureBox_MemberResponse.Invalidate()
         End If
     End Sub
@@ -604,11 +604,14 @@ Public Class ResultsFooting
 
         ' The line runs from x 20 to 45 at y 5. The caption starts at x 50, and
         ' LineAlignment.Center centres it on the same y 5, so the text stays level with the line.
-        g.DrawLine(New Pen(Color.FromArgb(255, 255, 117, 2), 2), nLetterX, 5, nLetterX + 25, 5)
-        Dim oFormat As New StringFormat
-        oFormat.LineAlignment = StringAlignment.Center
+        Using oPen As New Pen(Color.FromArgb(255, 255, 117, 2), 2)
+            g.DrawLine(oPen, nLetterX, 5, nLetterX + 25, 5)
+        End Using
+        Using oFormat As New StringFormat, oFont As New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular)
+            oFormat.LineAlignment = StringAlignment.Center
 
-        g.DrawString(UIControl.oLanguage.GiveLine(178), New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular), Brushes.Black, nLetterX + 30, 5, oFormat)
+            g.DrawString(UIControl.oLanguage.GiveLine(178), oFont, Brushes.Black, nLetterX + 30, 5, oFormat)
+        End Using
     End Sub
 
     Private Sub RadioButton_Uz_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton_Uz.CheckedChanged
