@@ -568,11 +568,16 @@ Public Class ResultsMember
             Dim nStart As Integer = 20
             If nStart < 5 Then nStart = 5
 
-            g.DrawLine(New Pen(Color.FromArgb(255, 255, 117, 2), 2), New Point(nStart, 5), New Point(nStart + 25, 5))
-            Dim MsgFormat As New StringFormat
-            ' Centres the text vertically on y = 5 so it lines up with the sample line.
-            MsgFormat.LineAlignment = StringAlignment.Center
-            g.DrawString(Me.UIControl.oLanguage.GiveLine(178), New System.Drawing.Font("Microsoft Sans Serif", 8.25), Brushes.Black, nStart + 30, 5, MsgFormat)
+            Using oPen As New Pen(Color.FromArgb(255, 255, 117, 2), 2)
+                g.DrawLine(oPen, New Point(nStart, 5), New Point(nStart + 25, 5))
+            End Using
+            Using MsgFormat As New StringFormat
+                ' Centres the text vertically on y = 5 so it lines up with the sample line.
+                MsgFormat.LineAlignment = StringAlignment.Center
+                Using oFont As New System.Drawing.Font("Microsoft Sans Serif", 8.25)
+                    g.DrawString(Me.UIControl.oLanguage.GiveLine(178), oFont, Brushes.Black, nStart + 30, 5, MsgFormat)
+                End Using
+            End Using
 
         End With
 
