@@ -124,6 +124,7 @@ Partial Public Class StaticsUI
                                     UIloadForceOnMember.Node = nodeNearBy
                                 End If
                             End If
+                            If UIMember.ForceOnMembers.Contains(UIloadForceOnMember) = False Then UIMember.ForceOnMembers.Add(UIloadForceOnMember)
                         End If
                     End If
                     If TypeOf load Is clsUIContinuousLoad Then
@@ -159,7 +160,11 @@ Partial Public Class StaticsUI
                                 GetLoadPoint(StartNodePoint, EndNodePoint, normal, UIContinuousLoad.StartPosition, UIContinuousLoad.PositionFrom)
 
                             If UIContinuousLoad.StartPosition < DesignCode.GeometryTolerance Then
-                                UIContinuousLoad.StartNode = StartNode
+                                If UIContinuousLoad.PositionFrom = clsMember.MemberEnds.Start Then
+                                    UIContinuousLoad.StartNode = StartNode
+                                Else
+                                    UIContinuousLoad.StartNode = EndNode
+                                End If
 
                             ElseIf UIContinuousLoad.StartPosition > distance - DesignCode.GeometryTolerance Then
                                 If UIContinuousLoad.PositionFrom = clsMember.MemberEnds.Start Then
@@ -663,6 +668,7 @@ Partial Public Class StaticsUI
                     Dim oContinuousLoad As New clsContinuousTrapezoidalLoad()
                     If TypeOf UIContinuousLoad Is clsUISelfWeight Then
                         oContinuousLoad.SelfWeight = True
+                        UISelfWeights.Add(CType(UIContinuousLoad, clsUISelfWeight))
                     End If
                     oContinuousLoad.XLoadStart = UIContinuousLoad.XDirectionStart * 1000
                     oContinuousLoad.YLoadStart = UIContinuousLoad.YDirectionStart * 1000
