@@ -42,6 +42,8 @@ Partial Public Class StaticsUI
             oGraphics.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
             oGDIView.DrawGraphics(oGraphics)
             oBitmap.Save(sImageFileName, System.Drawing.Imaging.ImageFormat.Png)
+            oGraphics.Dispose()
+            oBitmap.Dispose()
             ' The width attribute scales the picture to 700 pixels whatever size GetPictureSize
             ' returned.
             fs.WriteLine("<img border='1' src='" & GUID & ".png' style='width:700px'>")
@@ -415,7 +417,9 @@ Partial Public Class StaticsUI
         Dim oGraphics As Graphics = Graphics.FromImage(oBitmap)
         oGraphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         ' A new Bitmap starts transparent; filling it white gives the PNG a solid background.
-        oGraphics.FillRectangle(New SolidBrush(Color.White), New Rectangle(0, 0, 500, 250))
+        Using oBrush As New SolidBrush(Color.White)
+            oGraphics.FillRectangle(oBrush, New Rectangle(0, 0, 500, 250))
+        End Using
 
         Dim bMM As Boolean = False
         ' Only DOF index 4 sets this flag.
@@ -424,6 +428,8 @@ Partial Public Class StaticsUI
         Dim DofGraph As New clsBeamStaticsGraph
         DofGraph.CreateBeamStaticsGraph(oGraphics, 500, 250, oBeam, nDof, szYAxisLabel, 0.001, bMM, -1)
         oBitmap.Save(szFileName, System.Drawing.Imaging.ImageFormat.Png)
+        oGraphics.Dispose()
+        oBitmap.Dispose()
     End Sub
 
     ''' <summary>
