@@ -225,6 +225,7 @@ Partial Public Class StaticsUI
                 oReportInformation.Design = oConcreteMember.DesignFor
                 oReportInformation.Direction = oConcreteMember.WeakestDirection
                 oReportInformation.Combination = oConcreteMember.WeakestCombination
+                oReportInformation.FullSection = ""
 
                 For Each oUITreeNodeMember As clsUITreeNodeMember In TreeView_ProjectExplorer.Nodes(memberNode).Nodes
                     If TypeOf oUITreeNodeMember.UIObject Is clsUIConcreteMember Then
@@ -253,6 +254,7 @@ Partial Public Class StaticsUI
                 oReportInformation.Design = oColumnFootingMember.DesignFor
                 oReportInformation.Direction = oColumnFootingMember.WeakestDirection
                 oReportInformation.Combination = oColumnFootingMember.WeakestCombination
+                oReportInformation.FullSection = ""
 
                 For Each oUITreeNode As clsUITreeNode In TreeView_ProjectExplorer.Nodes(memberNode).Nodes
                     If TypeOf oUITreeNode.UIObject Is clsUIColumnFooting Then
@@ -303,6 +305,8 @@ Partial Public Class StaticsUI
                 ' columns.
                 oReportInformation.Design = "-"
                 oReportInformation.Combination = "-"
+                oReportInformation.Direction = Nothing
+                oReportInformation.FullSection = ""
 
                 If Reports.ContainsKey(oUITrussJoint.Name) = False Then
                     Reports.Add(oUITrussJoint.Name, oReportInformation)
@@ -521,6 +525,7 @@ Partial Public Class StaticsUI
         Dim oGraphics As Graphics = Graphics.FromImage(oBitmap)
         oGraphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         oGDIView.DrawGraphics(oGraphics)
+        oGraphics.Dispose()
 
         'Save as png image
 
@@ -537,6 +542,7 @@ Partial Public Class StaticsUI
                 sFile.Close()
             End If
         End If
+        oBitmap.Dispose()
     End Sub
 
 
@@ -554,9 +560,9 @@ Partial Public Class StaticsUI
         sStylePath = sStylePath.Replace(" ", "%20")
 
         'Create the html report
-        Dim sHtmlReportPath As String = _sReportFolder + GUID + ".html"
-        ' This is the folder part of the report path, up to and including the last backslash.
-        Dim sReportFolder As String = sHtmlReportPath.Substring(0, sHtmlReportPath.LastIndexOf("\") + 1)
+        Dim sHtmlReportPath As String = IO.Path.Combine(_sReportFolder, GUID + ".html")
+        ' This is the folder part of the report path, up to and including the last separator.
+        Dim sReportFolder As String = sHtmlReportPath.Substring(0, sHtmlReportPath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
 
         Dim MemberCounter As Integer = 0
         For Each oElement In oModel.Elements
@@ -638,6 +644,7 @@ Partial Public Class StaticsUI
         ' while it is open.
         If Not Reports.Count = 0 Then
             ofrmReportTool.ShowDialog(Me)
+            ofrmReportTool.Dispose()
             ofrmReportTool = Nothing
             'Remove the reports generated
             RemoveReportFiles()
