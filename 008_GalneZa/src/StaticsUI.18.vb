@@ -48,6 +48,7 @@ Partial Public Class StaticsUI
             ' Old is removed before the new member is added under the kept Id.
             DataModel.removeMember(Old.Id)
             DataModel.addMember(oId, NewMember)
+            Return NewMember
 
         End If
 
@@ -84,6 +85,7 @@ Partial Public Class StaticsUI
             DataModel.addMember(oId, NewMember)
             ' The rebar material is assigned only after the member is in the model.
             NewMember.RebarMaterial = New clsMaterial(clsMaterial.MaterialTypes.Rebar, "A500HW")
+            Return NewMember
         End If
 
         If NewMemberSection.MaterialType = frmSectionDatabase.MaterialTypes.Timber Then
@@ -112,6 +114,7 @@ Partial Public Class StaticsUI
 
             DataModel.removeMember(Old.Id)
             DataModel.addMember(oId, NewMember)
+            Return NewMember
 
         End If
 
