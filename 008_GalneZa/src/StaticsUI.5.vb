@@ -89,6 +89,8 @@ Partial Public Class StaticsUI
 
                     Case "XD2" : oObject.ExposureClass = DesignCode.ExposureClasses.XD2
 
+                    Case "XD3" : oObject.ExposureClass = DesignCode.ExposureClasses.XD3
+
 
 
                     Case "XS1" : oObject.ExposureClass = DesignCode.ExposureClasses.XS1
