@@ -106,6 +106,8 @@ Partial Public Class StaticsUI
                             oTabpage.Controls.Clear()
                         Case Else
                             TabControl_Element.TabPages.Remove(oTabpage)
+                            oTabpage.Controls.Clear()
+                            oTabpage.Dispose()
                     End Select
                 Next
             End If
@@ -117,10 +119,10 @@ Partial Public Class StaticsUI
             If Not SelectedUIObjects Is Nothing And SelectedUIObjects.Count = 1 Then
 
                 ' Results
-                ShowElementResults(oSelectedNode.UIObject)
+                ShowElementResults(SelectedUIObjects.Item(0))
 
                 ' Design
-                ShowElementDesignTabs(oSelectedNode.UIObject)
+                ShowElementDesignTabs(SelectedUIObjects.Item(0))
 
                 ' Select the first tab
                 If TabControl_Element.TabCount >= (PropertiesFormActiveTabIndex + 1) Then
@@ -407,6 +409,8 @@ Partial Public Class StaticsUI
                     Case "TabPage_Statics"
                     Case Else
                         oTabControl.TabPages.Remove(oTabpage)
+                        oTabpage.Controls.Clear()
+                        oTabpage.Dispose()
                 End Select
             Next
         End If
