@@ -57,11 +57,13 @@ Partial Public Class StaticsUI
         Dim oLastBeam As New clsBeam
         oLastBeam.StartNode = oStartNode
         oLastBeam.EndNode = oMember.EndNode
+        oLastBeam.ParentMember = oMember
         ' Only the last segment inherits the end release.
         oLastBeam.EndRelease = oMember.EndRelease
         ' Index equals the number of intermediate nodes, so names run "_0" to "_n" with no
         ' gaps.
         CopyBeamProperties(oMember, oLastBeam, oIntermediateNodes.Count)
+        If oMember.ChildMembers Is Nothing Then oMember.ChildMembers = New List(Of clsBeam)
         oMember.ChildMembers.Add(oLastBeam)
     End Sub
 
