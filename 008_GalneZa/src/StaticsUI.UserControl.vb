@@ -598,6 +598,7 @@ Partial Public Class StaticsUI
         If oFiles.Count <> 0 Then
             frmReportTool.ShowDialog(Me)
         End If
+        frmReportTool.Dispose()
         frmReportTool = Nothing
     End Sub
 #End Region
