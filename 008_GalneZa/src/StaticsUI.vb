@@ -186,6 +186,8 @@ Partial Public Class StaticsUI
             Me.ofrmAddSupport.UpdateLanguage()
             'Update add force on member
             Me.ofrmAddForceOnMember.UpdateLanguage()
+            'Update add continuous trapezoidal load
+            Me.ofrmAddContinuousTrapezoidalLoad.UpdateLanguage()
             'Update the copy/move items
             Me.ofrmCopyMove.UpdateLanguage()
             'Update add truss joint
