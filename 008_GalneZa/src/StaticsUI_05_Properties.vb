@@ -568,8 +568,8 @@ Partial Public Class StaticsUI
         'retrieve snaps (one is the node snap)
         Dim oPoint As clsPoint3D = oGDIView.FinishedSnapRequests(0).SelectedPoint
 
-        ' When a node already exists at the snapped point, the model and the snap state are both
-        ' left as they are.
+        ' When a node already exists at the snapped point, the model is left as it is; the snap
+        ' state is still ended and reset.
         If GetNodeWithPoint(oPoint) Is Nothing Then
 
             'save model
@@ -582,6 +582,9 @@ Partial Public Class StaticsUI
 
             'update
             UpdateModel(False)
+        Else
+            EndSnap()
+            oGDIView.ResetSnapRequests()
         End If
 
     End Sub
