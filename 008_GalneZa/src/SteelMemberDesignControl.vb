@@ -167,6 +167,11 @@ Public Class SteelMemberDesignControl
         ' touched.
         If UIControl.ResultsAreValid = False Then
             arrRatioCurve = Nothing
+            arrDisplChCurve = Nothing
+            arrDisplFrCurve = Nothing
+            arrDisplQPCurve = Nothing
+            StressTables.Clear()
+            StressNames.Clear()
             Exit Sub
         End If
 
@@ -470,6 +475,14 @@ Public Class SteelMemberDesignControl
             nBarLeft += 1
         Next
 
+        oFont.Dispose()
+        oPen.Dispose()
+        oLightPen.Dispose()
+        oLightPen2.Dispose()
+        oCenterStringFormat.Dispose()
+        oFarStringFormat.Dispose()
+        oBrushNormalColor.Dispose()
+        oBrushOverstressedColor.Dispose()
 
     End Sub
 
@@ -510,7 +523,9 @@ Public Class SteelMemberDesignControl
 
         ' DrawCurve draws a smooth spline through the points, which can overshoot slightly between
         ' them.
-        g.DrawCurve(New Pen(oLineColor), arrPDraw)
+        Using oCurvePen As New Pen(oLineColor)
+            g.DrawCurve(oCurvePen, arrPDraw)
+        End Using
 
     End Sub
 
@@ -529,7 +544,7 @@ Public Class SteelMemberDesignControl
         Dim nHeight As Integer = Me.PictureBox_Ratios.Height
         Dim nWidth As Integer = Me.PictureBox_Ratios.Width
 
-        If ValueTables Is Nothing Then
+        If ValueTables Is Nothing OrElse ValueTables.Count = 0 Then
             Exit Sub
         End If
 
@@ -543,6 +558,7 @@ Public Class SteelMemberDesignControl
 
         Dim nColorIndex As Integer = 0
         For Each ValueList In ValueTables
+            If nColorIndex >= ColorList.Count Then Exit For
 
             For nPoint = 0 To nNumberOfPoints - 1
                 nPosX = 18 + nPoint * nStepSize
@@ -551,7 +567,9 @@ Public Class SteelMemberDesignControl
                 arrPDraw(nPoint) = New Point(nPosX, nPosY)
             Next
 
-            g.DrawCurve(New Pen(ColorList(nColorIndex)), arrPDraw)
+            Using oCurvePen As New Pen(ColorList(nColorIndex))
+                g.DrawCurve(oCurvePen, arrPDraw)
+            End Using
             nColorIndex += 1
 
         Next
@@ -831,14 +849,16 @@ Public Class SteelMemberDesignControl
         Dim nX As Integer = 20
         Dim oStringFormat As System.Drawing.StringFormat = New System.Drawing.StringFormat()
         oStringFormat.LineAlignment = StringAlignment.Center
-        g.DrawLine(New Pen(Color.Red, 2), nX, nPicBoxHeight - 9, nX + 20, nPicBoxHeight - 9)
-        g.DrawString(UIControl.oLanguage.GiveLine(459), New Font("Arial", 7), Brushes.Black, nX + 20, nPicBoxHeight - 9, oStringFormat)
+        Using oLegendFont As New Font("Arial", 7), oRedPen As New Pen(Color.Red, 2), oGreenPen As New Pen(Color.Green, 2), oBluePen As New Pen(Color.Blue, 2)
+            g.DrawLine(oRedPen, nX, nPicBoxHeight - 9, nX + 20, nPicBoxHeight - 9)
+            g.DrawString(UIControl.oLanguage.GiveLine(459), oLegendFont, Brushes.Black, nX + 20, nPicBoxHeight - 9, oStringFormat)
 
-        g.DrawLine(New Pen(Color.Green, 2), nX + 45, nPicBoxHeight - 9, nX + 20 + 45, nPicBoxHeight - 9)
-        g.DrawString(UIControl.oLanguage.GiveLine(460), New Font("Arial", 7), Brushes.Black, nX + 20 + 45, nPicBoxHeight - 9, oStringFormat)
+            g.DrawLine(oGreenPen, nX + 45, nPicBoxHeight - 9, nX + 20 + 45, nPicBoxHeight - 9)
+            g.DrawString(UIControl.oLanguage.GiveLine(460), oLegendFont, Brushes.Black, nX + 20 + 45, nPicBoxHeight - 9, oStringFormat)
 
-        g.DrawLine(New Pen(Color.Blue, 2), nX + 90, nPicBoxHeight - 9, nX + 20 + 90, nPicBoxHeight - 9)
-        g.DrawString(UIControl.oLanguage.GiveLine(461), New Font("Arial", 7), Brushes.Black, nX + 20 + 90, nPicBoxHeight - 9, oStringFormat)
+            g.DrawLine(oBluePen, nX + 90, nPicBoxHeight - 9, nX + 20 + 90, nPicBoxHeight - 9)
+            g.DrawString(UIControl.oLanguage.GiveLine(461), oLegendFont, Brushes.Black, nX + 20 + 90, nPicBoxHeight - 9, oStringFormat)
+        End Using
 
     End Sub
 
@@ -902,17 +922,14 @@ Public Class SteelMemberDesignControl
         Dim oStringFormat As System.Drawing.StringFormat = New System.Drawing.StringFormat()
         oStringFormat.LineAlignment = StringAlignment.Center
 
-        g.DrawLine(New Pen(Color.FromArgb(255, 231, 120, 23)), nX, nPicBoxHeight - 9, nX + 20, nPicBoxHeight - 9)
-        g.DrawString("Mises", New Font("Arial", 7), Brushes.Black, nX + 20, nPicBoxHeight - 9, oStringFormat)
-
-        g.DrawLine(New Pen(Color.Green, 2), nX + 45, nPicBoxHeight - 9, nX + 20 + 45, nPicBoxHeight - 9)
-        g.DrawString("σ My", New Font("Arial", 7), Brushes.Black, nX + 20 + 45, nPicBoxHeight - 9, oStringFormat)
-
-        g.DrawLine(New Pen(Color.Red, 2), nX + 90, nPicBoxHeight - 9, nX + 20 + 90, nPicBoxHeight - 9)
-        g.DrawString("σ Mz", New Font("Arial", 7), Brushes.Black, nX + 20 + 90, nPicBoxHeight - 9, oStringFormat)
-
-        g.DrawLine(New Pen(Color.Blue, 2), nX + 135, nPicBoxHeight - 9, nX + 20 + 135, nPicBoxHeight - 9)
-        g.DrawString("σ N", New Font("Arial", 7), Brushes.Black, nX + 20 + 135, nPicBoxHeight - 9, oStringFormat)
+        Using oLegendFont As New Font("Arial", 7)
+            For nLegendIndex As Integer = 0 To Math.Min(LegendNames.Count, ColorList.Count) - 1
+                Using oLegendPen As New Pen(ColorList(nLegendIndex), 2)
+                    g.DrawLine(oLegendPen, nX + 65 * nLegendIndex, nPicBoxHeight - 9, nX + 20 + 65 * nLegendIndex, nPicBoxHeight - 9)
+                End Using
+                g.DrawString(LegendNames(nLegendIndex), oLegendFont, Brushes.Black, nX + 20 + 65 * nLegendIndex, nPicBoxHeight - 9, oStringFormat)
+            Next
+        End Using
 
 
     End Sub
