@@ -9,7 +9,7 @@ Partial Public Class SteelMemberLateralBucklingParameters
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
         Me._oUIObject = oUIObject
-        Me.UpdateLanguage()
+        If Not (Me.UIControl Is Nothing) Then Me.UpdateLanguage()
     End Sub
     ''' <summary>
     ''' This constructor is for the designer. With no member object, every handler returns without
@@ -340,7 +340,7 @@ Partial Public Class SteelMemberLateralBucklingParameters
                 If CheckBox_ManLTBUpper.Checked = True Then
                     LTBUManual.Enabled = True
 
-                    CType(Me._oUIObject, clsUIMember).UseManualLTBUpper = LTBUManual.Text
+                    If Math.Abs(clsTextConversion.StringToDouble(LTBUManual.Text)) > 0 Then CType(Me._oUIObject, clsUIMember).LTBucklingLenghtUpper = Math.Abs(clsTextConversion.StringToDouble(LTBUManual.Text))
                     CType(Me._oUIObject, clsUIMember).UseManualLTBUpper = True
                 End If
                 If CheckBox_ManLTBUpper.Checked = False Then
@@ -362,7 +362,7 @@ Partial Public Class SteelMemberLateralBucklingParameters
                 If CheckBox_ManLTBLower.Checked = True Then
                     LTBLManual.Enabled = True
 
-                    CType(Me._oUIObject, clsUIMember).UseManualLTBLower = LTBLManual.Text
+                    If Math.Abs(clsTextConversion.StringToDouble(LTBLManual.Text)) > 0 Then CType(Me._oUIObject, clsUIMember).LTBucklingLenghtLower = Math.Abs(clsTextConversion.StringToDouble(LTBLManual.Text))
                     CType(Me._oUIObject, clsUIMember).UseManualLTBLower = True
 
                 End If
