@@ -20,7 +20,7 @@ Public Class SteelMemberStabilityParameters
     Public Sub New(oUIObject As JalmeTra.clsUISteelMember)
         InitializeComponent()
         _oUIObject = oUIObject
-        UpdateLanguage()
+        If UIControl IsNot Nothing Then UpdateLanguage()
     End Sub
 
     Public Sub New()
@@ -170,8 +170,8 @@ Public Class SteelMemberStabilityParameters
                 _oUIObject.BucklingTypeY = 1
                 _oUIObject.BucklingLenghtY = 1
                 UpdateModel()
+                AllowModelUpdate = True
             End If
-            AllowModelUpdate = True
         End If
     End Sub
 
@@ -342,9 +342,9 @@ Public Class SteelMemberStabilityParameters
             If AllowModelUpdate = True Then
                 If CheckBox_ManY.Checked = True Then
                     TextBox_ManLenghtY.Enabled = True
-                    ' This takes the box text directly. TextBox_ManLenghtY_TextChanged parses the
-                    ' text through StringToDouble instead.
-                    _oUIObject.ManualBucklingLenghtY = TextBox_ManLenghtY.Text
+                    ' This parses the box text through StringToDouble, as
+                    ' TextBox_ManLenghtY_TextChanged does.
+                    _oUIObject.ManualBucklingLenghtY = ZenneVan.clsTextConversion.StringToDouble(TextBox_ManLenghtY.Text)
                     _oUIObject.UseManualBucklingLenghtY = True
                 End If
                 If CheckBox_ManY.Checked = False Then
@@ -362,7 +362,7 @@ Public Class SteelMemberStabilityParameters
             If AllowModelUpdate = True Then
                 If CheckBox_ManZ.Checked = True Then
                     TextBox_ManLenghtZ.Enabled = True
-                    _oUIObject.ManualBucklingLenghtZ = TextBox_ManLenghtZ.Text
+                    _oUIObject.ManualBucklingLenghtZ = ZenneVan.clsTextConversion.StringToDouble(TextBox_ManLenghtZ.Text)
                     _oUIObject.UseManualBucklingLenghtZ = True
                 End If
                 If CheckBox_ManZ.Checked = False Then
