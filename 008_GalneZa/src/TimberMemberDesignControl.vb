@@ -130,6 +130,16 @@ Public Class TimberMemberDesignControl
 
     End Sub
 
+    Private Sub ClearDisplayedResults()
+        Me.arrRatioCurve = Nothing
+        Me.arrDisplChCurve = Nothing
+        Me.arrDisplFrCurve = Nothing
+        Me.arrDisplQPCurve = Nothing
+        Me.Label_MaxRatio.Text = ""
+        Me.PictureBox_IsOK.BackgroundImage = Nothing
+        Me.PictureBox_Ratios.Invalidate()
+    End Sub
+
     ''' <summary>
     ''' This does nothing while Beam is Nothing. UIControl must be set before calling, because it is
     ''' dereferenced without a check.
@@ -139,11 +149,11 @@ Public Class TimberMemberDesignControl
 
             Try
 
-                ' Only the ratio curve is cleared. The displacement arrays and the previous
-                ' oBeamDesign stay as they were.
+                ' The curves, the max-ratio label and the OK image are cleared. The previous
+                ' oBeamDesign stays as it was.
                 If Me.UIControl.ResultsAreValid = False Then
                     'Clear the Analysis
-                    Me.arrRatioCurve = Nothing
+                    Me.ClearDisplayedResults()
                     Return
                 End If
 
@@ -263,6 +273,7 @@ Public Class TimberMemberDesignControl
             Catch ex As Exception
                 'Clear the Report
                 Me._sReportPath = ""
+                Me.ClearDisplayedResults()
             End Try
 
         End If
@@ -301,7 +312,11 @@ Public Class TimberMemberDesignControl
 
         ' DrawCurve draws a smooth spline through the points, so the line can bend past the
         ' sampled values between them.
-        g.DrawCurve(New Pen(oLineColor), arrPoints)
+        Using oCurvePen As New Pen(oLineColor)
+            g.DrawCurve(oCurvePen, arrPoints)
+        End Using
+        sbBLACK.Dispose()
+        format.Dispose()
 
     End Sub
 
@@ -358,6 +373,10 @@ Public Class TimberMemberDesignControl
             g.FillPolygon(sbNotOK, arrPoints)
             g.FillPolygon(sbStandard, arrPoints2)
         End If
+        sbStandard.Dispose()
+        sbNotOK.Dispose()
+        sbBLACK.Dispose()
+        format.Dispose()
     End Sub
 
     ''' <summary>
@@ -514,6 +533,15 @@ Public Class TimberMemberDesignControl
 
             nBarSeparation += 1
         Next
+
+        smallFont.Dispose()
+        smallPen.Dispose()
+        smallPen2.Dispose()
+        smallPen3.Dispose()
+        sbStandard.Dispose()
+        sbNotOK.Dispose()
+        format.Dispose()
+        format2.Dispose()
 
     End Sub
 
@@ -690,12 +718,19 @@ Public Class TimberMemberDesignControl
 
         Dim format3 As New StringFormat
         format3.LineAlignment = StringAlignment.Center
-        g.DrawLine(New Pen(Color.Red, 2), XOrigo, nPicBoxHeight - 9, XOrigo + TimberMemberDesignControl.nBottomMargin, nPicBoxHeight - 9)
-        g.DrawString(UIControl.oLanguage.GiveLine(459), New Font("Arial", 7), Brushes.Black, XOrigo + TimberMemberDesignControl.nBottomMargin, nPicBoxHeight - 9, format3)
-        g.DrawLine(New Pen(Color.Green, 2), XOrigo + 45, nPicBoxHeight - 9, XOrigo + TimberMemberDesignControl.nBottomMargin + 45, nPicBoxHeight - 9)
-        g.DrawString(UIControl.oLanguage.GiveLine(460), New Font("Arial", 7), Brushes.Black, XOrigo + TimberMemberDesignControl.nBottomMargin + 45, nPicBoxHeight - 9, format3)
-        g.DrawLine(New Pen(Color.Blue, 2), XOrigo + 90, nPicBoxHeight - 9, XOrigo + TimberMemberDesignControl.nBottomMargin + 90, nPicBoxHeight - 9)
-        g.DrawString(UIControl.oLanguage.GiveLine(461), New Font("Arial", 7), Brushes.Black, XOrigo + TimberMemberDesignControl.nBottomMargin + 90, nPicBoxHeight - 9, format3)
+        Using oLegendFont As New Font("Arial", 7), oRedPen As New Pen(Color.Red, 2), oGreenPen As New Pen(Color.Green, 2), oBluePen As New Pen(Color.Blue, 2)
+            g.DrawLine(oRedPen, XOrigo, nPicBoxHeight - 9, XOrigo + TimberMemberDesignControl.nBottomMargin, nPicBoxHeight - 9)
+            g.DrawString(UIControl.oLanguage.GiveLine(459), oLegendFont, Brushes.Black, XOrigo + TimberMemberDesignControl.nBottomMargin, nPicBoxHeight - 9, format3)
+            g.DrawLine(oGreenPen, XOrigo + 45, nPicBoxHeight - 9, XOrigo + TimberMemberDesignControl.nBottomMargin + 45, nPicBoxHeight - 9)
+            g.DrawString(UIControl.oLanguage.GiveLine(460), oLegendFont, Brushes.Black, XOrigo + TimberMemberDesignControl.nBottomMargin + 45, nPicBoxHeight - 9, format3)
+            g.DrawLine(oBluePen, XOrigo + 90, nPicBoxHeight - 9, XOrigo + TimberMemberDesignControl.nBottomMargin + 90, nPicBoxHeight - 9)
+            g.DrawString(UIControl.oLanguage.GiveLine(461), oLegendFont, Brushes.Black, XOrigo + TimberMemberDesignControl.nBottomMargin + 90, nPicBoxHeight - 9, format3)
+        End Using
+        format3.Dispose()
+        format2.Dispose()
+        format.Dispose()
+        oSmallFont.Dispose()
+        oPen.Dispose()
 
 
     End Sub
@@ -768,6 +803,11 @@ Public Class TimberMemberDesignControl
             g.DrawString(String.Format("{0:0}", nLargestValue * 100) & "%", oSmallFont, Brushes.Black, nPicBoxWidth - 2, ScaleMarker, format2)
 
         End If
+
+        format2.Dispose()
+        format.Dispose()
+        oSmallFont.Dispose()
+        oPen.Dispose()
 
     End Sub
 
