@@ -51,7 +51,7 @@ Public Class TimberMemberDesignParameters
         Call Me.InitializeComponent()
         Me._oUIObject = oUIObject
         SetSupports()
-        Call Me.UpdateLanguage()
+        If Me.UIControl IsNot Nothing Then Call Me.UpdateLanguage()
     End Sub
 
     ''' <summary>
@@ -127,8 +127,10 @@ Public Class TimberMemberDesignParameters
 
     Private Sub ComboBox_ServiceClass_SelectedIndexChanged(ByVal sender As System.Object, _
             ByVal e As System.EventArgs) Handles ComboBox_ServiceClass.SelectedIndexChanged
-        Me._oUIObject.ServiceClass = ComboBox_ServiceClass.SelectedIndex
-        Call Me.UpdateModel()
+        If Not Me._oUIObject Is Nothing Then
+            Me._oUIObject.ServiceClass = ComboBox_ServiceClass.SelectedIndex
+            Call Me.UpdateModel()
+        End If
     End Sub
 
     ''' <summary>
@@ -186,12 +188,11 @@ Public Class TimberMemberDesignParameters
     End Sub
 
     ''' <summary>
-    ''' This is raised for the button losing its check as well, and the value is set without reading
-    ''' Checked. One switch therefore runs UpdateModel twice, and whichever handler runs last
-    ''' decides the flag.
+    ''' This is raised for the button losing its check as well, so only the button that becomes
+    ''' checked sets the flag and runs UpdateModel.
     ''' </summary>
     Private Sub RadioButtonManWidth_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonManWidth.CheckedChanged
-        If Me.AllowModelUpdate Then
+        If Me.AllowModelUpdate AndAlso RadioButtonManWidth.Checked Then
             If Not Me._oUIObject Is Nothing Then
                 Me._oUIObject.UseManualMemberwidth = True
                 Call UpdateModel()
@@ -202,7 +203,7 @@ Public Class TimberMemberDesignParameters
     End Sub
 
     Private Sub RadioButtonAutoWith_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonAutoWith.CheckedChanged
-        If Me.AllowModelUpdate Then
+        If Me.AllowModelUpdate AndAlso RadioButtonAutoWith.Checked Then
             If Not Me._oUIObject Is Nothing Then
                 Me._oUIObject.UseManualMemberwidth = False
                 Call UpdateModel()
