@@ -338,7 +338,7 @@ Public Class TimberMemberStabilityParameters
             If _bAllowModelUpdate = True Then
                 If Me.CheckBox_ManY.Checked = True Then
                     Me.TextBox_ManLenghtY.Enabled = True
-                    Me._oUIObject.ManualBucklingLenghtY = Me.TextBox_ManLenghtY.Text
+                    Me._oUIObject.ManualBucklingLenghtY = clsTextConversion.StringToDouble(Me.TextBox_ManLenghtY.Text)
                     Me._oUIObject.UseManualBucklingLenghtY = True
                 End If
                 If Me.CheckBox_ManY.Checked = False Then
@@ -355,7 +355,7 @@ Public Class TimberMemberStabilityParameters
             If _bAllowModelUpdate = True Then
                 If Me.CheckBox_ManZ.Checked = True Then
                     Me.TextBox_ManLenghtZ.Enabled = True
-                    Me._oUIObject.ManualBucklingLenghtZ = Me.TextBox_ManLenghtZ.Text
+                    Me._oUIObject.ManualBucklingLenghtZ = clsTextConversion.StringToDouble(Me.TextBox_ManLenghtZ.Text)
                     Me._oUIObject.UseManualBucklingLenghtZ = True
                 End If
                 If Me.CheckBox_ManZ.Checked = False Then
