@@ -40,7 +40,9 @@ Public Class TimberMemberVibration
         ' Add any initialization after the InitializeComponent() call.
         _oUIObject = oUIObject
         UpdateModel()
-        UpdateLanguage()
+        If Not UIControl Is Nothing Then
+            UpdateLanguage()
+        End If
     End Sub
 
     Public Sub New()
@@ -63,6 +65,7 @@ Public Class TimberMemberVibration
             'STEP 2. Control value of Object passed on to usercontrol.
             ComboBox_Glue.SelectedIndex = _oUIObject.GlueConnection
             CheckBox_FloorBeam.Checked = _oUIObject.FloorBeam
+            CheckBoxtransversalStiffeners.Checked = _oUIObject.FloorStiffeners
             ' Spacing is held in metres and shown in millimetres, e.g. 0.6 shows as "600". Floor
             ' width stays in metres.
             TextBox_S.Text = CStr(_oUIObject.DistanceBetweenBeams * 1000)
@@ -276,6 +279,7 @@ Public Class TimberMemberVibration
                 End If
 
             End If
+            frmMaterialDb.Dispose()
             ' Runs even when the dialog was cancelled.
             UpdateModel()
 
