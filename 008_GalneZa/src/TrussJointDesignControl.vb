@@ -144,21 +144,13 @@ Public Class TrussJointDesignControl
 
         ' Turns a list index into a brace number (1 to 4). A slot left at 0 matches none of the
         ' branches below, so the diagram is drawn without bars.
-        If ConstrainedElements(0) = True Then
-            ElementNumbers(0) = 1
-            If ConstrainedElements(1) = True Then
-                ElementNumbers(1) = 2
-                If ConstrainedElements(2) = True Then
-                    ElementNumbers(2) = 3
-                End If
-            Else : ElementNumbers(1) = 3
+        Dim ListIndex As Integer = 0
+        For i As Integer = 0 To 3
+            If ConstrainedElements(i) = True Then
+                ElementNumbers(ListIndex) = i + 1
+                ListIndex += 1
             End If
-        Else ' element 1 is not constrained
-            ElementNumbers(0) = 3
-            If ConstrainedElements(3) = True Then
-                ElementNumbers(1) = 4
-            End If
-        End If
+        Next
 
 
         ' Return before indexing: SelectedIndex -1 would be out of range for ElementNumbers.
