@@ -561,6 +561,7 @@ Partial Public Class TrussJointDesignForm
         oReportDialog = New DesignModuleReport
         oReportDialog.HTMLFile = oJoint.ReportPath
         oReportDialog.ShowDialog()
+        oReportDialog.Dispose()
     End Sub
 
     ''' <summary>
@@ -609,8 +610,8 @@ Partial Public Class TrussJointDesignForm
         GroupBoxChord.Text = oLanguage.GiveLine(744) & " 0"
         LabelDiagonal1.Text = oLanguage.GiveLine(742) & " 1"
         LabelDiagonal2.Text = oLanguage.GiveLine(742) & " 2"
-        LabelDiagonal3.Text = oLanguage.GiveLine(742) & " 3"
-        LabelDiagonal4.Text = oLanguage.GiveLine(742) & " 4"
+        LabelDiagonal3.Text = oLanguage.GiveLine(743) & " 3"
+        LabelDiagonal4.Text = oLanguage.GiveLine(743) & " 4"
 
         LabelFailFF.Text = oLanguage.GiveLine(745)
         LabelFailBF.Text = oLanguage.GiveLine(746)
