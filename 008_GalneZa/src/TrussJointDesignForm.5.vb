@@ -728,6 +728,7 @@ Partial Public Class TrussJointDesignForm
                 End If
             End If
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub ButtonDiagonal2SelectSection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDiagonal2SelectSection.Click
@@ -759,6 +760,7 @@ Partial Public Class TrussJointDesignForm
                 End If
             End If
         End If
+        dlg.Dispose()
     End Sub
 
 #End Region
