@@ -94,14 +94,15 @@ Partial Public Class TrussJointDesignForm
         ' Nothing is changed when the dialog is cancelled or returns no section.
         If oSectionForm.Cancelled = False And oSectionForm.SectionToModel IsNot Nothing Then
             If oSectionForm.SectionToModel.MaterialType = frmSectionDatabase.MaterialTypes.Steel Then
-                ' Only these six tube types are applied. Any other returned section is dropped
+                ' Only these tube and box types are applied. Any other returned section is dropped
                 ' without a message, and the member keeps its previous section and text.
                 If oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.ColdFormedTube _
                     Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.RHSColdFormed _
                     Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.RHSHotRolled _
                     Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.SHSColdFormed _
                     Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.SHSHotRolled _
-                    Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.HotRolledTube Then
+                    Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.HotRolledTube _
+                    Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.BoxWelded Then
                     oBeamVertical3.Section = oSectionForm.SectionToModel
                     TextBoxVertical3Section.Text = oSectionForm.SectionToModel.Name
                     CalculateElement()
@@ -132,7 +133,8 @@ Partial Public Class TrussJointDesignForm
                     Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.RHSHotRolled _
                     Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.SHSColdFormed _
                     Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.SHSHotRolled _
-                    Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.HotRolledTube Then
+                    Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.HotRolledTube _
+                    Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.BoxWelded Then
                     oBeamVertical4.Section = oSectionForm.SectionToModel
                     TextBoxVertical4Section.Text = oSectionForm.SectionToModel.Name
                     CalculateElement()
@@ -165,7 +167,8 @@ Partial Public Class TrussJointDesignForm
                     Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.RHSHotRolled _
                     Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.SHSColdFormed _
                     Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.SHSHotRolled _
-                    Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.HotRolledTube Then
+                    Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.HotRolledTube _
+                    Or oSectionForm.SectionToModel.SectionType = clsSection.SectionTypes.BoxWelded Then
                     oBeamChord.Section = oSectionForm.SectionToModel
                     TextBoxChordSection.Text = oSectionForm.SectionToModel.Name
                     CalculateElement()
@@ -276,7 +279,7 @@ Partial Public Class TrussJointDesignForm
             TextBoxOverlap.Enabled = True
             ' An overlap is stored as a negative gap, so the single field g carries both modes.
             ' For example, an overlap of 25 gives g = -25, and a gap of 10 gives g = 10.
-            oJoint.g = StringToDouble(TextBoxOverlap.Text) * -1
+            oJoint.g = Math.Max(StringToDouble(TextBoxOverlap.Text), 1) * -1
             CalculateElement()
             ' This runs after g is written, because the picture is chosen from the sign of g.
             DefineJointType()
