@@ -7,8 +7,8 @@ Imports System.Drawing
 ''' </summary>
 Public Class clsBeamStaticsGraph
     ''' <summary>
-    ''' These start at opposite sentinels and only SetMinMaxValues narrows them; nothing resets
-    ''' them, so one instance keeps the extremes of every beam it has drawn.
+    ''' These start at opposite sentinels; SetMinMaxValues resets them and then narrows them for
+    ''' the beam and quantity being drawn.
     ''' </summary>
     Private _nMinValue As Double = 100000000000
     Private _nMaxValue As Double = -100000000000
@@ -127,6 +127,9 @@ Public Class clsBeamStaticsGraph
         Dim font As New System.Drawing.Font("Microsoft Sans Serif", 7)
         g.DrawString(sText & ": " & String.Format("{0:0.0}", nYvalue * nUnitFactor) & " " & sUnitName, font,
            System.Drawing.Brushes.Black, oTextEndPoint.X + nOffsetX * 2, oTextEndPoint.Y, oDrawFormat)
+        font.Dispose()
+        oDrawFormat.Dispose()
+        oPen.Dispose()
 
     End Sub
     Private Sub PlotResponses(ByVal g As Graphics, ByVal oBeam As clsBeam, ByVal nDof As Integer, ByVal nUnitFactor As Double, ByVal nPicWidth As Integer, ByVal nPicHeight As Integer, _
@@ -188,7 +191,10 @@ Public Class clsBeamStaticsGraph
         Next
         Dim oBrush As New System.Drawing.SolidBrush(Color.FromArgb(150, 190, 190, 190))
         g.FillPolygon(oBrush, oDisplayPoints)
-        g.DrawPolygon(New Pen(Color.FromArgb(255, 190, 190, 190)), oDisplayPoints)
+        oBrush.Dispose()
+        Using oEdgePen As New Pen(Color.FromArgb(255, 190, 190, 190))
+            g.DrawPolygon(oEdgePen, oDisplayPoints)
+        End Using
     End Sub
     Private Sub PlotHighlightedCurve(ByVal g As Graphics, ByVal oBeam As clsBeam, ByVal nDof As Integer, ByVal nUnitFactor As Double, ByVal nPicWidth As Integer,
         ByVal nPicHeight As Integer, ByVal bFlipYvalues As Boolean, ByVal nHighlightedCurve As Integer)
@@ -230,7 +236,9 @@ Public Class clsBeamStaticsGraph
             oDisplayPoints(i) = oIconLocation
         Next
 
-        g.DrawLines(New Pen(Color.FromArgb(255, 255, 117, 2), 2), oDisplayPoints)
+        Using oCurvePen As New Pen(Color.FromArgb(255, 255, 117, 2), 2)
+            g.DrawLines(oCurvePen, oDisplayPoints)
+        End Using
     End Sub
 
     Private Sub SetScaleFactors(ByVal nPicWidth As Integer, ByVal nPicHeight As Integer, ByVal nBeamLength As Double)
@@ -290,6 +298,7 @@ Public Class clsBeamStaticsGraph
         Next nYTic
 
 
+        DrawFormat.Dispose()
         DrawFormat = New StringFormat()
         DrawFormat.Alignment = StringAlignment.Center
         DrawFormat.LineAlignment = StringAlignment.Near
@@ -308,6 +317,11 @@ Public Class clsBeamStaticsGraph
         Next
 
         g.DrawString("[m]", font, textBrush, nPicWidth / 2, nPicHeight - 12, DrawFormat)
+        DrawFormat.Dispose()
+        textBrush.Dispose()
+        font.Dispose()
+        gridPen.Dispose()
+        axisPen.Dispose()
 
     End Sub
 
@@ -447,6 +461,8 @@ Public Class clsBeamStaticsGraph
     ''' Strict comparisons keep the first station where a tie occurs.
     ''' </summary>
     Private Sub SetMinMaxValues(ByVal oBeam As clsBeam, ByVal nDof As Integer)
+        _nMinValue = 100000000000
+        _nMaxValue = -100000000000
         For i = 0 To oBeam.Results(0).ForcePoints.Count - 1
             For Each oCombi As clsBeamResults In oBeam.Results
                 Dim nValue As Double
