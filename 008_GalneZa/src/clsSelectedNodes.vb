@@ -63,6 +63,7 @@ Public Class clsSelectedNodes
     Public Function Add(ByVal Node As TreeNode) As Boolean
         ' Dictionary.Add throws on a text already held.
         SelectedNodes.Add(Node.Text, Node)
+        Return True
     End Function
     Public Function Count() As Integer
         Return SelectedNodes.Count
@@ -104,7 +105,7 @@ Public Class clsSelectedNodes
                 Select Case sParent
                     Case "Node_Members", "Node_Loads", "Node_Nodes", "Node_Supports"
                         For Each selNode As TreeNode In SelectedNodes.Values
-                            If selNode.Parent.Name <> Node.Parent.Name Then
+                            If selNode.Parent Is Nothing OrElse selNode.Parent.Name <> Node.Parent.Name Then
                                 Return False
                             Else
                                 Return True
