@@ -30,7 +30,7 @@ Public Class dgvCheckBoxCell
             cellLocation.Offset(CInt((cellBounds.Width - editorSize.Width - 1) / 2), CInt((cellBounds.Height - editorSize.Height - 1) / 2))
 
             'This is for the checkbox only
-            If True.Equals(Me.Value) Then
+            If True.Equals(value) Then
                 CheckBoxRenderer.DrawCheckBox(graphics, cellLocation, CheckBoxState.CheckedDisabled)
             Else
                 ' Nothing, DBNull, False or any non-Boolean value draws unticked.
