@@ -151,7 +151,7 @@ Public Class frmAddColumnFooting
         Dim bError As Boolean = False
 
         Dim sError As String = ""
-        If CDbl(Me.TextBox_Thickness.Text) <= 0 Then
+        If StringToDouble(Me.TextBox_Thickness.Text) <= 0 Then
             sError = sError & UIControl.oLanguage.GiveLine(1201) & " "
             bError = True
         End If
@@ -171,19 +171,21 @@ Public Class frmAddColumnFooting
         End If
 
         'check if pier is off footing.
-        If Math.Abs(StringToDouble(Me.TextBox_x.Text)) + Math.Abs(StringToDouble(Me.TextBox_PierLenght.Text) / 2) > StringToDouble(Me.TextBox_PierLenght.Text) Then
+        If CheckBox_Symmetric.Checked = False And Math.Abs(StringToDouble(Me.TextBox_x.Text)) + Math.Abs(StringToDouble(Me.TextBox_PierLenght.Text) / 2) > StringToDouble(Me.TextBox_Lenght.Text) / 2 Then
             sError = sError & UIControl.oLanguage.GiveLine(1204) & " "
             bError = True
         End If
-        If Math.Abs(StringToDouble(Me.TextBox_y.Text)) + Math.Abs(StringToDouble(Me.TextBox_PierWidth.Text) / 2) > StringToDouble(Me.TextBox_PierWidth.Text) Then
+        If CheckBox_Symmetric.Checked = False And Math.Abs(StringToDouble(Me.TextBox_y.Text)) + Math.Abs(StringToDouble(Me.TextBox_PierWidth.Text) / 2) > StringToDouble(Me.TextBox_Width.Text) / 2 Then
             sError = sError & UIControl.oLanguage.GiveLine(1205) & " "
             bError = True
         End If
 
+        If bError Then MessageBox.Show(sError)
         Return bError
     End Function
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        If CheckFootingDimensions() = True Then Return
         ' CheckFootingDimensions returns True when a check failed, so False here means every
         ' dimension check passed.
         If UIControl.CheckFootingName(Me.TextBox_Name.Text) = True And CheckFootingDimensions() = False Then
