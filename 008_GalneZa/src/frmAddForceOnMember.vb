@@ -360,7 +360,7 @@ Partial Public Class frmAddForceOnMember
     Private Sub RadioButtonPosition_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonPosition.CheckedChanged
         ' These handlers do nothing while the load handler has AllowUpdate set to False.
         If AllowUpdate Then
-            If RadioButtonPosition.Enabled = False Then
+            If RadioButtonPosition.Checked = False Then
                 TextBox_Position.Enabled = False
             Else
                 TextBox_Position.Enabled = True
@@ -371,7 +371,7 @@ Partial Public Class frmAddForceOnMember
 
     Private Sub RadioButtonStart_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonStart.CheckedChanged
         If AllowUpdate Then
-            If RadioButtonPosition.Enabled = False Then
+            If RadioButtonPosition.Checked = False Then
                 TextBox_Position.Enabled = False
             Else
                 TextBox_Position.Enabled = True
@@ -382,7 +382,7 @@ Partial Public Class frmAddForceOnMember
 
     Private Sub RadioButtonMid_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonMid.CheckedChanged
         If AllowUpdate Then
-            If RadioButtonPosition.Enabled = False Then
+            If RadioButtonPosition.Checked = False Then
                 TextBox_Position.Enabled = False
             Else
                 TextBox_Position.Enabled = True
@@ -393,7 +393,7 @@ Partial Public Class frmAddForceOnMember
 
     Private Sub RadioButtonEnd_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonEnd.CheckedChanged
         If AllowUpdate Then
-            If RadioButtonPosition.Enabled = False Then
+            If RadioButtonPosition.Checked = False Then
                 TextBox_Position.Enabled = False
             Else
                 TextBox_Position.Enabled = True
