@@ -82,7 +82,7 @@ Public Class frmAddTrussJoint
         If id2 > 0 And id2 < s.Length Then ComboBoxDiagonal1.SelectedIndex = id2 Else ComboBoxDiagonal1.SelectedIndex = 0
         If id3 > 0 And id3 < s.Length Then ComboBoxDiagonal2.SelectedIndex = id3 Else ComboBoxDiagonal2.SelectedIndex = 0
         If id4 > 0 And id4 < s.Length Then ComboBoxVertical3.SelectedIndex = id4 Else ComboBoxVertical3.SelectedIndex = 0
-        If id4 > 0 And id5 < s.Length Then ComboBoxVertical4.SelectedIndex = id5 Else ComboBoxVertical4.SelectedIndex = 0
+        If id5 > 0 And id5 < s.Length Then ComboBoxVertical4.SelectedIndex = id5 Else ComboBoxVertical4.SelectedIndex = 0
         AllowUpdate = True
         Busy = False
     End Sub
