@@ -3,6 +3,7 @@ Public Class frmCombinations
     Public Property oLanguage As JalmeTra.LanguageDataBase
 
     Private Sub frmCombinations_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        UpdateLanguage()
         AddLoadCombinationsToDataGrid()
     End Sub
 
