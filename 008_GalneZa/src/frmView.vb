@@ -30,6 +30,7 @@ Public Class frmView
             oStaticsUI.oGDIView.ShowReactions = False
             oStaticsUI.oGDIView.SelectedMemberResponse = -1
             oStaticsUI.oGDIView.SelectedReactionResponse = -1
+            oStaticsUI.RefreshView()
             Me.Hide()
             e.Cancel = True
         End If
@@ -459,7 +460,7 @@ Public Class frmView
 
             If ComboBoxCombination.Items.Count >= dSelectedIndex + 1 Then
                 ComboBoxCombination.SelectedIndex = dSelectedIndex
-            Else
+            ElseIf ComboBoxCombination.Items.Count > 0 Then
                 ComboBoxCombination.SelectedIndex = 0
             End If
             Me.AllowUpdate = True
