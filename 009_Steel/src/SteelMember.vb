@@ -126,6 +126,7 @@ Public Class SteelMember
     Public MaxURInteractionCombination As Integer
     Public URInteraction As Double
     Public URTorsionalBuckling As Double
+    Private MaxURTorsionalBucklingCombination As Integer = 0
     Public MaxURTorsionCombination As Integer
     Private DisplacementYMaxCombinationValues(3) As Integer
     Private DisplacementGYMaxCombinationValues(3) As Integer
@@ -897,10 +898,11 @@ Public Class SteelMember
                     CrossSectionClassBucklingZ = CrossSection.CrossSectionClass
                 End If
 
-                ' No combination is recorded for torsional buckling. The summary row and the
-                ' detail section show it under MaxURBucklingYCombination.
+                ' The governing torsional buckling combination is recorded for the weakest
+                ' component, the summary row and the detail section.
                 If CrossSection.URTorsionBuckling >= URTorsionalBuckling Then
                     URTorsionalBuckling = CrossSection.URTorsionBuckling
+                    MaxURTorsionalBucklingCombination = CombinationNumber
                 End If
                 'Solve the selected deformation that will be used for the load-Deformation Diagram
                 SolveDeformationForInteraction(CrossSection, CombinationNumber)
@@ -1282,13 +1284,13 @@ Public Class SteelMember
                 WeakestDirection = "Y"
                 WeakestCombination = ZenneVan.clsTextConversion.NameToHtml(DesignCode.LoadCombinations(Me.DisplacementYMaxCombination(1)).Name)
             End If
-            ' DesignFor is not changed here, so it keeps the label of the previous winner. The
-            ' combination shown is the governing Y-buckling one.
+            ' The combination shown is the governing torsional buckling one.
             If UR < URTorsionalBuckling Then
                 UR = URTorsionalBuckling
                 WeakestComponent = LDB.GiveLine(82)
+                Me.DesignFor = "Buckl<sub>T</sub>"
                 WeakestDirection = ""
-                WeakestCombination = ZenneVan.clsTextConversion.NameToHtml(DesignCode.LoadCombinations(MaxURBucklingYCombination).Name)
+                WeakestCombination = ZenneVan.clsTextConversion.NameToHtml(DesignCode.LoadCombinations(MaxURTorsionalBucklingCombination).Name)
             End If
 
 
@@ -1387,13 +1389,13 @@ Public Class SteelMember
             If URBucklingZ <= 1 Then
                 CrossSection.Report &= "<tr><td height='" & LineHeight & "'>" & LDB.GiveLine(44) & " " & Math.Round(SolPosition * 1000, 0) & " mm " & LDB.GiveLine(20) & " " & DesignCode.LoadCombinations(MaxURBucklingZCombination).Nr & ": " & SolCmb & "</td><td align='right'>" & LDB.GiveLine(21) & ": " & String.Format("{0:0.00}", URBucklingZ) & " <img src='" & JigiFileIO.clsPaths.GetResourcesPath & "Report\OK.png' height='20' alt='Image'></td></tr>"
             End If
-            SolPosition = _Beam.Results(MaxURBucklingYCombination).ForcePoints(MaxNormalForcePoint(MaxURBucklingYCombination)).Position
-            SolCmb = ZenneVan.clsTextConversion.NameToHtml(DesignCode.LoadCombinations(MaxURBucklingYCombination).Name)
+            SolPosition = _Beam.Results(MaxURTorsionalBucklingCombination).ForcePoints(MaxNormalForcePoint(MaxURTorsionalBucklingCombination)).Position
+            SolCmb = ZenneVan.clsTextConversion.NameToHtml(DesignCode.LoadCombinations(MaxURTorsionalBucklingCombination).Name)
             If URTorsionalBuckling > 1 Then
-                CrossSection.Report &= "<tr><td height='" & LineHeight & "'>" & LDB.GiveLine(82) & " " & Math.Round(SolPosition * 1000, 0) & " mm " & LDB.GiveLine(20) & " " & DesignCode.LoadCombinations(MaxURBucklingYCombination).Nr & ": " & SolCmb & "</td><td align='right'>" & LDB.GiveLine(21) & ": " & String.Format("{0:0.00}", URTorsionalBuckling) & " <img src='" & JigiFileIO.clsPaths.GetResourcesPath & "Report\NotOK.png' height='20' alt='Image'></td></tr>"
+                CrossSection.Report &= "<tr><td height='" & LineHeight & "'>" & LDB.GiveLine(82) & " " & Math.Round(SolPosition * 1000, 0) & " mm " & LDB.GiveLine(20) & " " & DesignCode.LoadCombinations(MaxURTorsionalBucklingCombination).Nr & ": " & SolCmb & "</td><td align='right'>" & LDB.GiveLine(21) & ": " & String.Format("{0:0.00}", URTorsionalBuckling) & " <img src='" & JigiFileIO.clsPaths.GetResourcesPath & "Report\NotOK.png' height='20' alt='Image'></td></tr>"
             End If
             If URTorsionalBuckling <= 1 Then
-                CrossSection.Report &= "<tr><td height='" & LineHeight & "'>" & LDB.GiveLine(82) & " " & Math.Round(SolPosition * 1000, 0) & " mm " & LDB.GiveLine(20) & " " & DesignCode.LoadCombinations(MaxURBucklingYCombination).Nr & ": " & SolCmb & "</td><td align='right'>" & LDB.GiveLine(21) & ": " & String.Format("{0:0.00}", URTorsionalBuckling) & " <img src='" & JigiFileIO.clsPaths.GetResourcesPath & "Report\OK.png' height='20' alt='Image'></td></tr>"
+                CrossSection.Report &= "<tr><td height='" & LineHeight & "'>" & LDB.GiveLine(82) & " " & Math.Round(SolPosition * 1000, 0) & " mm " & LDB.GiveLine(20) & " " & DesignCode.LoadCombinations(MaxURTorsionalBucklingCombination).Nr & ": " & SolCmb & "</td><td align='right'>" & LDB.GiveLine(21) & ": " & String.Format("{0:0.00}", URTorsionalBuckling) & " <img src='" & JigiFileIO.clsPaths.GetResourcesPath & "Report\OK.png' height='20' alt='Image'></td></tr>"
             End If
 
             ' LTB and interaction are member checks, so their rows show a combination but no
@@ -1444,12 +1446,11 @@ Public Class SteelMember
             End If
             CrossSection.Report &= "<tr><td height='" & LineHeight & "'></td><td></td></tr>"
             CrossSection.Report &= "</table>"
-            ' A UR above 1 prints a failing bar and a UR below 1 a passing one; a UR of exactly 1
-            ' prints neither.
+            ' A UR above 1 prints a failing bar and a UR of 1 or below a passing one.
             If UR > 1 Then
                 CrossSection.PrintVerificationBar(False, LDB.GiveLine(37) & " " & String.Format("{0:0.0}", (UR * 100)) & " % " & LDB.GiveLine(38) & " " & DesignCode.NationalAnnex.ToString & ". " & LDB.GiveLine(39) & " " & WeakestComponent & ".")
             End If
-            If UR < 1 Then
+            If UR <= 1 Then
                 CrossSection.PrintVerificationBar(True, LDB.GiveLine(40) & " " & String.Format("{0:0.0}", (UR * 100)) & " % " & LDB.GiveLine(38) & " " & DesignCode.NationalAnnex.ToString & ". " & LDB.GiveLine(39) & " " & WeakestComponent & ".")
             End If
             ' The summary file is a snapshot of the report so far. It must be written before the
@@ -1612,11 +1613,11 @@ Public Class SteelMember
                 CrossSection.CalculateBuckling()
             End If
             If (URTorsionalBuckling > 0.01) Then
-                oFinalResult = _Beam.Results(MaxURBucklingYCombination)
+                oFinalResult = _Beam.Results(MaxURTorsionalBucklingCombination)
                 'cross-section classification
-                CrossSection.CrossSectionClass = CrossSectionClassBucklingY
-                CrossSection.MaxNormalForce = MaxNormalForce(MaxURBucklingYCombination)
-                CrossSection.Report &= "<h2>" & LDB.GiveLine(82) & " (x = " & String.Format("{0:0}", (_Beam.Results(MaxURBucklingYCombination).ForcePoints(MaxNormalForcePoint(MaxURBucklingYCombination)).Position * 1000)) & " mm)</h2><br/>"
+                CrossSection.CrossSectionClass = Math.Floor(MaxCrossSectionClass(MaxURTorsionalBucklingCombination))
+                CrossSection.MaxNormalForce = MaxNormalForce(MaxURTorsionalBucklingCombination)
+                CrossSection.Report &= "<h2>" & LDB.GiveLine(82) & " (x = " & String.Format("{0:0}", (_Beam.Results(MaxURTorsionalBucklingCombination).ForcePoints(MaxNormalForcePoint(MaxURTorsionalBucklingCombination)).Position * 1000)) & " mm)</h2><br/>"
                 CrossSection.CalculateTorsionalBuckling()
             End If
 
@@ -1930,7 +1931,9 @@ Public Class SteelMember
             Dim FontSize As Integer = 28
             Dim oBMP As New Bitmap(1300, 700)
             Dim oGraph As Graphics = Graphics.FromImage(oBMP)
-            oGraph.DrawRectangle(New Pen(Color.White), New Rectangle(0, 700, 1300, 700))
+            Using oPen As New Pen(Color.White)
+                oGraph.DrawRectangle(oPen, New Rectangle(0, 700, 1300, 700))
+            End Using
             Dim oView As New LanlaRa.View2D
             oView.PicHeight = 700
             oView.PicWidth = 1300
@@ -2110,6 +2113,7 @@ Public Class SteelMember
             ' ZoomAll fits all added objects into the 1300 × 700 bitmap before drawing.
             oView.ZoomAll(1300, 700)
             oView.DrawGraphics(oGraph)
+            oGraph.Dispose()
             DisplacementDiagram = oBMP
         Catch ex As Exception
 
@@ -2126,6 +2130,7 @@ Public Class SteelMember
         ' writes nothing.
         If DisplacementDiagram IsNot Nothing Then
             DisplacementDiagram.Save(sFilePath, Imaging.ImageFormat.Png)
+            DisplacementDiagram.Dispose()
             DisplacementDiagram = Nothing
         End If
     End Sub
