@@ -677,8 +677,8 @@ Partial Public Class SteelSection
                                 CmyAnima_S = "0.95 + 0.05&alpha;<Sub>h</Sub>(1+2&psi;)"
                             End If
                             If Me.MyDist = 3 Then
-                                Cmy = 0.95 - 0.1 * (alpha_h_y) * (1 + 2 * (RatioMy1))
-                                CmyAnima_S = "0.95 + 0.1&alpha;<Sub>h</Sub>(1+2&psi;)"
+                                Cmy = 0.9 + 0.1 * (alpha_h_y) * (1 + 2 * (RatioMy1))
+                                CmyAnima_S = "0.9 + 0.1&alpha;<Sub>h</Sub>(1+2&psi;)"
                             End If
                         End If
                     End If
