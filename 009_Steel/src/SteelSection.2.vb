@@ -147,7 +147,7 @@ Partial Public Class SteelSection
                 ' symmetry. It is the sum of area times the product of centroid offsets for the
                 ' rectangles of the two legs. Every other type uses the value Iyz already holds,
                 ' unchanged.
-                Iyz = -(Section.enY - Section.tw / 2) * Section.epZ / 2 * Section.epZ * Section.tw - (Section.enY - Section.tw / 2) * -Section.enZ / 2 * Section.enZ * Section.tw - (Section.enY - Section.tw) / 2 * -(Section.enZ - Section.tf / 2) * (Section.enY - Section.tw) * Section.tf + Section.epY / 2 * -(Section.enZ - Section.tf) * Section.epY * Section.tf
+                Iyz = -(Section.enY - Section.tw / 2) * Section.epZ / 2 * Section.epZ * Section.tw - (Section.enY - Section.tw / 2) * -Section.enZ / 2 * Section.enZ * Section.tw - (Section.enY - Section.tw) / 2 * -(Section.enZ - Section.tf / 2) * (Section.enY - Section.tw) * Section.tf + Section.epY / 2 * -(Section.enZ - Section.tf / 2) * Section.epY * Section.tf
 
             Case clsSection.SectionTypes.tee
                 Dim TopFlangeTopWeb As New SectionElement
@@ -451,7 +451,7 @@ Partial Public Class SteelSection
                 BotRightCorner.z = -Section.enZ
                 SectionCorners.Add(BotRightCorner)
 
-            Case clsSection.SectionTypes.circular_hollow_section, clsSection.SectionTypes.circular_hss
+            Case clsSection.SectionTypes.circular_hollow_section, clsSection.SectionTypes.circular_hss, clsSection.SectionTypes.tube_carre_mince
                 ' A circular section is a single element carrying the diameter in w, with no
                 ' StartPoint, EndPoint or corners. Its alpha comes from the arc formula below, not
                 ' from det.
@@ -564,7 +564,7 @@ Partial Public Class SteelSection
             Next
 
             'Initial solution of bi-symmetric sections
-            If Section.SectionType = clsSection.SectionTypes.circular_hollow_section Or Section.SectionType = clsSection.SectionTypes.circular_hss Or Section.SectionType = clsSection.SectionTypes.round_bar Then
+            If Section.SectionType = clsSection.SectionTypes.circular_hollow_section Or Section.SectionType = clsSection.SectionTypes.circular_hss Or Section.SectionType = clsSection.SectionTypes.tube_carre_mince Or Section.SectionType = clsSection.SectionTypes.round_bar Then
                 upperbound = Section.w / 2 : lowerbound = Section.w / 2
             End If
 
@@ -590,7 +590,7 @@ Partial Public Class SteelSection
 
             ' setting the position (alpha)
             For Each e As SectionElement In SCE
-                If Section.SectionType = clsSection.SectionTypes.circular_hollow_section Or Section.SectionType = clsSection.SectionTypes.circular_hss Then
+                If Section.SectionType = clsSection.SectionTypes.circular_hollow_section Or Section.SectionType = clsSection.SectionTypes.circular_hss Or Section.SectionType = clsSection.SectionTypes.tube_carre_mince Then
                     If FirstNA > Section.w / 2 Then
                         e.alpha = 0.0
                     ElseIf FirstNA < -Section.w / 2 Then
@@ -689,7 +689,7 @@ Partial Public Class SteelSection
 
             If CrossSectionElement.Type = CrossSectionElementType.Internal Then
 
-                If Not (Section.SectionType = clsSection.SectionTypes.circular_hollow_section Or Section.SectionType = clsSection.SectionTypes.circular_hss) Then
+                If Not (Section.SectionType = clsSection.SectionTypes.circular_hollow_section Or Section.SectionType = clsSection.SectionTypes.circular_hss Or Section.SectionType = clsSection.SectionTypes.tube_carre_mince) Then
                     ' Alpha 0, a fully tensioned element, also passes through these pure
                     ' compression limits. Its grade is then replaced by 1.0 at the end of the
                     ' loop.
@@ -874,7 +874,7 @@ Partial Public Class SteelSection
                 End If
             End If
 
-            If Section.SectionType = clsSection.SectionTypes.circular_hollow_section Or Section.SectionType = clsSection.SectionTypes.circular_hss Then
+            If Section.SectionType = clsSection.SectionTypes.circular_hollow_section Or Section.SectionType = clsSection.SectionTypes.circular_hss Or Section.SectionType = clsSection.SectionTypes.tube_carre_mince Then
                 ' Circular limits scale with epsilon squared, which equals 235 / fy. For example,
                 ' fy = 355 gives epsilon squared = 0.662 and a class 1 limit of d/t about 33.1.
                 If Section.w / Section.tw <= 50 * epsilon ^ 2 Then
@@ -925,6 +925,7 @@ Partial Public Class SteelSection
         Dim i As Integer = 0
         If Section.SectionType = clsSection.SectionTypes.solid_bar Or Section.SectionType = clsSection.SectionTypes.round_bar Then
             CrossSectionClassDecimal = 1.0
+            CrossSectionClass = 1
         Else
             ' The class is the integer part of the worst grade. For example, 3.98 gives class 3
             ' and 4.006 gives class 4.
@@ -1010,14 +1011,14 @@ Partial Public Class SteelSection
 
                 WriteToReport("<table width='" & PageWidth & "' cellpadding='5' style='border-collapse:collapse; border:1px solid black'>")
 
-                If Section.SectionType = clsSection.SectionTypes.circular_hollow_section Or Section.SectionType = clsSection.SectionTypes.circular_hss Then
+                If Section.SectionType = clsSection.SectionTypes.circular_hollow_section Or Section.SectionType = clsSection.SectionTypes.circular_hss Or Section.SectionType = clsSection.SectionTypes.tube_carre_mince Then
                     WriteToReport("<tr><th height='" & LineHeight & "' style='border-style: solid; border-width: 1px; border-top-color: black;'>" & LDB.GiveLine(266) & "</th><th style='border-style: solid; border-width: 1px; border-top-color: black;'>d [mm]</th><th style='border-style: solid; border-width: 1px; border-top-color: black;'>t [mm]</th><th style='border-style: solid; border-width: 1px; border-top-color: black;'>d / t</th><th style='border-style: solid; border-width: 1px; border-top-color: black;'>&alpha; %</th><th style='border-style: solid; border-width: 1px; border-top-color: black;'>" & LDB.GiveLine(268) & "</th ><th style='border-style: solid; border-width: 1px; border-top-color: black;'>" & LDB.GiveLine(267) & "</th></tr>")
                 Else
                     WriteToReport("<tr><th height='" & LineHeight & "' style='border-style: solid; border-width: 1px; border-top-color: black;'>" & LDB.GiveLine(266) & "</th><th style='border-style: solid; border-width: 1px; border-top-color: black;'>c [mm]</th><th style='border-style: solid; border-width: 1px; border-top-color: black;'>t [mm]</th><th style='border-style: solid; border-width: 1px; border-top-color: black;'>c / t</th><th style='border-style: solid; border-width: 1px; border-top-color: black;'>&alpha; %</th><th style='border-style: solid; border-width: 1px; border-top-color: black;'>" & LDB.GiveLine(268) & "</th ><th style='border-style: solid; border-width: 1px; border-top-color: black;'>" & LDB.GiveLine(267) & "</th></tr>")
                 End If
 
                 For Each s As SectionElement In SCE
-                    If Section.SectionType = clsSection.SectionTypes.circular_hollow_section Or Section.SectionType = clsSection.SectionTypes.circular_hss Then
+                    If Section.SectionType = clsSection.SectionTypes.circular_hollow_section Or Section.SectionType = clsSection.SectionTypes.circular_hss Or Section.SectionType = clsSection.SectionTypes.tube_carre_mince Then
                         ' Circular rows show w / t, the d/t used in the grading, rather than
                         ' ctRatio.
                         WriteToReport("<tr><td height='" & LineHeight & "' style='border-width: 1px; border-color: black; border-right-style: solid; border-left-style: solid;'>" & s.Name & "</td><td align='center' style='border-width: 1px; border-color: black; border-right-style: solid; border-left-style: solid;'>" & String.Format("{0:0.0}", s.w * 1000) & "</td><td align='center' style='border-width: 1px; border-color: black; border-right-style: solid; border-left-style: solid;'>" & String.Format("{0:0.0}", s.t * 1000) & "</td><td align='center' style='border-width: 1px; border-color: black; border-right-style: solid; border-left-style: solid;'>" & String.Format("{0:0.0}", s.w / s.t) & "</td><td align='center' style='border-width: 1px; border-color: black; border-right-style: solid; border-left-style: solid;'>" & String.Format("{0:0}", s.alpha * 100) & "</td><td style='border-width: 1px; border-color: black; border-right-style: solid; border-left-style: solid;'>" & s.ClassFormula & " = " & String.Format("{0:0.0}", s.EtaPlus) & "</td><td align='center' style='border-width: 1px; border-color: black; border-right-style: solid; border-left-style: solid;'>" & Math.Floor(s.ClassOfPart) & "</td></tr>")
