@@ -128,13 +128,13 @@ Partial Public Class SteelSection
                 ' The divisor uses 2 tf because the top and bottom flanges are cut together.
                 If axis = "Y" Then tauEd = ShearY * Sy_flange_mid / (Section.Iz * Section.tf * 2) 'Taken at the inner edge of the flange (not in the fillets)
                 If axis = "Y" Then tauf_ed_mid = ShearY * Sy_flange_mid2 / (Section.Iz * (Section.tf + Section.ri) * 2) 'Taken at the inner edge of the flange (not in the fillets)
-                If axis = "Y" Then tauf_Ed_mid2 = ShearY * Sy_flange_mid2 / (Section.Iz * Section.h * 2) 'Taken at the inner edge of the flange (not in the fillets)
+                If axis = "Y" Then tauf_Ed_mid2 = ShearY * Sy_flange_mid2 / (Section.Iz * Section.h) 'Taken at the inner edge of the flange (not in the fillets)
             Case JalmeTra.clsSection.SectionTypes.I_section_roll, JalmeTra.clsSection.SectionTypes.T_section, JalmeTra.clsSection.SectionTypes.T_section_roll, JalmeTra.clsSection.SectionTypes.I_Welded
                 If axis = "Z" Then     'Parallel to the web (excluding fillets)
                     ' T_section_roll uses tw in the flange area terms where the other types use
                     ' tf.
                     If Section.SectionType = JalmeTra.clsSection.SectionTypes.T_section_roll Then
-                        Sy_flange_mid = Section.tw * Section.w * (Section.h * 0.5 - Section.tf * 0.5) + (Section.h / 2 - Section.tw) / 2 * (Section.h / 2 - Section.tw) * Section.tw
+                        Sy_flange_mid = Section.tw * Section.w * (Section.h * 0.5 - Section.tw * 0.5) + (Section.h / 2 - Section.tw) / 2 * (Section.h / 2 - Section.tw) * Section.tw
                         Sy_top3 = Section.tw * Section.w * (Section.h / 2 - Section.tw / 2)
                         Sy_top2 = Section.tw * Section.w * (Section.h / 2 - Section.tw / 2)
                         Sy_web_top = Section.tw * Section.w * (Section.h / 2 - Section.tw / 2) + Section.tw * Section.ri * (Section.h / 2 - Section.tw - Section.ri / 2)
@@ -310,10 +310,10 @@ Partial Public Class SteelSection
                 End If
 
             Case Else
-                ' The second assignment replaces the first. The stress for both axes is therefore
-                ' built from A/2 times w/4.
-                Sy_flange_mid = Section.Area / 2 * (Section.h / 4)
-                Sy_flange_mid = Section.Area / 2 * (Section.w / 4)
+                ' The Z stress is built from A/2 times h/4 and the Y stress from A/2 times
+                ' w/4.
+                If axis = "Z" Then Sy_flange_mid = Section.Area / 2 * (Section.h / 4)
+                If axis = "Y" Then Sy_flange_mid = Section.Area / 2 * (Section.w / 4)
                 If axis = "Z" Then tauEd = ShearZ * Sy_flange_mid / (Section.Iy * Section.tw)
                 If axis = "Y" Then tauEd = ShearY * Sy_flange_mid / (Section.Iz * Section.tf)
                 ' Together with the message in the plastic Select, an unsupported type raises two
