@@ -159,6 +159,7 @@ Partial Public Class SteelSection
                                     ReductionFactor = (Section.Area - (2 * Section.w * Section.tf)) / Section.Area
                                     If ReductionFactor > 0.5 Then ReductionFactor = 0.5
                                     MyMRdPlasticReduced = (MyMRdPlastic * (1 - URNormalForce) / (1 - 0.5 * ReductionFactor))
+                                    If MyMRdPlasticReduced > MyMRdPlastic Then MyMRdPlasticReduced = MyMRdPlastic
                                 End If
                             End If
                             If Axis = "Z" Then
