@@ -971,6 +971,7 @@ Partial Public Class SteelSection
                     .t = Me.Section.tf
                     .tauII = Me.tauy_left
                     .tauT = Me.tauz_bot
+                    .tauTorsion = Me.taut_flange_bot
                 End With
                 sbb.Add(Point)
 
@@ -1818,6 +1819,7 @@ Partial Public Class SteelSection
                 Me.WriteToReport("<tr><td height='" & Me.LineHeight & "'></td><td></td></tr>")
                 Me.WriteToReport("<tr><td height='" & Me.LineHeight & "'>[M<sub>y.Ed</sub> / M<sub>N.y.Rd</sub>]<sup>&alpha;</sup>+[M<sub>z.Ed</sub> / M<sub>N.z.Rd</sub>]<sup>&beta;</sup> = " & String.Format("{0:0.00}", Me.URBiAxial) & " <td align='right'>EN 1993-1-1 / (6.41)</td></tr>")
                 Me.WriteToReport("<tr><td height='" & Me.LineHeight & "'></td><td></td></tr>")
+                Me.WriteToReport("</table>")
 
             End If
 
