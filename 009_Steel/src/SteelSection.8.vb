@@ -90,7 +90,7 @@ Partial Public Class SteelSection
         UsedBucklingCurveZ = "a0"
 
         Select Case Section.SectionType
-            Case JalmeTra.clsSection.SectionTypes.I_Section_rolled, JalmeTra.clsSection.SectionTypes.I_Section_welded
+            Case JalmeTra.clsSection.SectionTypes.I_Section_rolled
                 Dim Temp1 As Double
                 ' Only the ratio h/w matters, e.g. h = 0.30 and w = 0.15 give 2.0 and take the >
                 ' 1.2 branch. tf is in metres, so 0.04 is 40 mm and 0.1 is 100 mm. Re is in MPa,
@@ -154,6 +154,14 @@ Partial Public Class SteelSection
                         End If
                     End If
                 End If
+            Case JalmeTra.clsSection.SectionTypes.I_Section_welded
+                If Section.tf <= 0.04 Then
+                    UsedBucklingCurveY = "b"
+                    UsedBucklingCurveZ = "c"
+                Else
+                    UsedBucklingCurveY = "c"
+                    UsedBucklingCurveZ = "d"
+                End If
             ' U sections choose the curve by flange thickness alone; yield strength is not used.
             Case JalmeTra.clsSection.SectionTypes.U_Section
                 If Section.tf <= 0.04 Then
@@ -164,7 +172,10 @@ Partial Public Class SteelSection
                     UsedBucklingCurveY = "c"
                     UsedBucklingCurveZ = "d"
                 End If
-            Case JalmeTra.clsSection.SectionTypes.Fabricated_welded_square_jointed_section, JalmeTra.clsSection.SectionTypes.Box_girder, JalmeTra.clsSection.SectionTypes.Rectangular_hollow_section
+            Case JalmeTra.clsSection.SectionTypes.Fabricated_welded_square_jointed_section, JalmeTra.clsSection.SectionTypes.Box_girder
+                UsedBucklingCurveY = "b"
+                UsedBucklingCurveZ = "b"
+            Case JalmeTra.clsSection.SectionTypes.Rectangular_hollow_section
                 If Material.Re < 460 Then
                     UsedBucklingCurveY = "a"
                     UsedBucklingCurveZ = "a"
