@@ -69,7 +69,7 @@ Partial Public Class SteelSection
 
             'Check which buckling length should be used
             If UseManualBucklingLenghtY = False Then
-                ' KT is fixed at 1.0, so LT equals the chosen length. Only the report uses LT.
+                ' KT is fixed at 1.0, so LT equals the chosen length.
                 LT = Lenght * KT
             Else
                 LT = ManualBucklingLenghtY * KT
@@ -85,7 +85,7 @@ Partial Public Class SteelSection
 
             'Critical normal force for torsional buckling
 
-            NcrT = (Math.PI ^ 2 * Material.E * (Iw) / (Lenght * KT) ^ 2 + Material.G *
+            NcrT = (Math.PI ^ 2 * Material.E * (Iw) / LT ^ 2 + Material.G *
                     (ItU)) * (1 / i0TF)
 
             'Critical normal force for flexural-torsional buckling
