@@ -99,8 +99,8 @@ Partial Public Class SteelSection
                 ' Adds the two web strips through the parallel-axis term, each offset laterally by
                 ' (w - tw)/2, and counts both strips in LTBM1w.
                 Case 6, 7, 17 'double HEM, HEB, UNP, flat bar
-                    LTBIfz = (Me.Section.tf * Me.Section.w ^ 3 / 12.0#) + ((Me.Section.tw ^ 3) * (Me.Section.h * 0.5 - Me.Section.tf) _
-                    / 36.0#) + Me.Section.tw * ((Me.Section.h / 2.0# - Me.Section.tf) / 3.0#) * (Me.Section.w / 2.0# - Me.Section.tw / 2.0#) ^ 2.0#
+                    LTBIfz = (Me.Section.tf * Me.Section.w ^ 3 / 12.0#) + 2.0# * ((Me.Section.tw ^ 3) * (Me.Section.h * 0.5 - Me.Section.tf) _
+                    / 36.0#) + 2.0# * Me.Section.tw * ((Me.Section.h / 2.0# - Me.Section.tf) / 3.0#) * (Me.Section.w / 2.0# - Me.Section.tw / 2.0#) ^ 2.0#
 
                     LTBM1w = Me.Section.tf * Me.Section.w + ((Me.Section.h / 2 - Me.Section.tf) * Me.Section.tw / 3) * 2.0#
 
@@ -114,8 +114,8 @@ Partial Public Class SteelSection
                         If Me.MomentY < 0.0# Then
                             iiwTmp = Me.Section.W2
                         End If
-                        LTBIfz = (Me.Section.tf * (iiwTmp ^ 3) / 12.0#) + ((Me.Section.tw ^ 3) * (Me.Section.h * 0.5 - Me.Section.tf) _
-    / 36.0#) + Me.Section.tw * ((Me.Section.h / 2.0# - Me.Section.tf) / 3.0#) * (iiwTmp / 2.0# - Me.Section.tw / 2.0#) ^ 2.0#
+                        LTBIfz = (Me.Section.tf * (iiwTmp ^ 3) / 12.0#) + 2.0# * ((Me.Section.tw ^ 3) * (Me.Section.h * 0.5 - Me.Section.tf) _
+    / 36.0#) + 2.0# * Me.Section.tw * ((Me.Section.h / 2.0# - Me.Section.tf) / 3.0#) * (iiwTmp / 2.0# - Me.Section.tw / 2.0#) ^ 2.0#
 
 
                         LTBM1w = Me.Section.tf * iiwTmp + ((Me.Section.h / 2 - Me.Section.tf) * Me.Section.tw / 3) * 2.0#
@@ -295,7 +295,7 @@ Partial Public Class SteelSection
 
                     LTBIw = 0.0#
                 Case 11, 12, 13, 15 'HEAB, HEBA, UNP e flat bar
-                    IwLT = (2.0# * (Me.Section.w - Me.Section.tw * 0.5) * (Me.Section.tf ^ 3.0#)) + ((Me.Section.h - Me.Section.tf) * (Me.Section.tw ^ 3.0#) / 3.0#)
+                    IwLT = (2.0# * (Me.Section.w - Me.Section.tw * 0.5) * (Me.Section.tf ^ 3.0#) / 3.0#) + ((Me.Section.h - Me.Section.tf) * (Me.Section.tw ^ 3.0#) / 3.0#)
                     ' Web parameter, used only in the warping expression that follows.
                     LTBalphaweb = 1.0# / (2.0# + (Me.Section.h - Me.Section.tf) * Me.Section.tw / (3.0# * (Me.Section.w - 0.5 * Me.Section.tw) * Me.Section.tf))
                     LTBIw = ((Me.Section.h - Me.Section.tf) ^ 2.0#) * ((Me.Section.w - Me.Section.tw * 0.5) ^ 3.0#) * Me.Section.tf * _
@@ -520,14 +520,14 @@ Partial Public Class SteelSection
 
                     ' Maps the load level onto 0..1 across the depth: 0 mm gives 0.5, +h/2 gives 1
                     ' and -h/2 gives 0. Example: h = 0.3 m and LoadLevel = 150 give 0.15/0.3 + 0.5
-                    ' = 1.0. The clamp is at -1..1, so loads between -h/2 and -1.5h extrapolate
-                    ' below 0.
+                    ' = 1.0. The clamp is at 0..1, so loads beyond either flange take the flange
+                    ' value.
                     Dim LTBload As Double = Me.LoadLevel * 0.001 / Me.Section.h + 0.5
                     If LTBload > 1.0# Then
                         LTBload = 1.0#
                     End If
-                    If LTBload < -1.0# Then
-                        LTBload = -1.0#
+                    If LTBload < 0.0# Then
+                        LTBload = 0.0#
                     End If
 
 
@@ -584,8 +584,7 @@ Partial Public Class SteelSection
                     End If
 
                     ' Piecewise in LTBload: 1 gives LTBC3up, 0.5 gives LTBC3dw and 0 gives
-                    ' LTBC3dwdw. Values in between interpolate along the matching segment, and
-                    ' negative values extrapolate the lower segment.
+                    ' LTBC3dwdw. Values in between interpolate along the matching segment.
                     If LTBload >= 0.5 Then
                         LTBC3 = (2.0# * LTBload - 1.0#) * (LTBC3up - LTBC3dw) + LTBC3dw
                     Else
