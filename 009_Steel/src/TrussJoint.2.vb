@@ -537,7 +537,7 @@ Partial Public Class TrussJoint
                         'EN3-1-1 para. 5.5 for class of cross section b70 and b0
                         o = 50 * (e4) ^ 2
 
-                        reportLines &= "<tr><td height='" & LineHeight & "'>&epsilon;<sub>4</sub> = &radic;(235 / &fnof;sub>y</sub>) = " & String.Format("{0:0.00}", e4) & " </td><td align='right'>EN 1993-1-1 / 5.5</td></tr>"
+                        reportLines &= "<tr><td height='" & LineHeight & "'>&epsilon;<sub>4</sub> = &radic;(235 / &fnof;<sub>y</sub>) = " & String.Format("{0:0.00}", e4) & " </td><td align='right'>EN 1993-1-1 / 5.5</td></tr>"
                         If m > o Then
                             Table78Valid = False
                             reportLines &= "<tr><td height='" & LineHeight & "'>d<sub>4</sub> / t<sub>4</sub> = " & String.Format("{0:0.0}", m) &
@@ -1030,31 +1030,31 @@ Partial Public Class TrussJoint
                         reportLines &= "<tr><td height='" & LineHeight & "'>d<sub>4</sub> / b<sub>0</sub> = " & String.Format("{0:0.00}", j) &
                         " </td><td align='right'> 0.8 > d<sub>i</sub> / b<sub>0</sub> > 0.4 " & "<img src='" & clsPaths.GetResourcesPath & "Report\OK.png' height='20' alt='OK'></td></tr>"
                     End If
-                End If
-                l = b3 / t3
+                l = b4 / t4
 
-                If N3 < 0 Then
+                If N4 < 0 Then
                     'Compression
                     'EN3-1-1 para. 5.5 for class of cross section b70 and b0
-                    n = 50 * (e3) ^ 2
-                    reportLines &= "<tr><td height='" & LineHeight & "'>&epsilon;<sub>3</sub> = &radic;(235 / &fnof;<sub>y</sub>) = " & String.Format("{0:0.00}", e3) & " </td><td align='right'>EN 1993-1-1 / 5.5</td></tr>"
+                    n = 50 * (e4) ^ 2
+                    reportLines &= "<tr><td height='" & LineHeight & "'>&epsilon;<sub>4</sub> = &radic;(235 / &fnof;<sub>y</sub>) = " & String.Format("{0:0.00}", e4) & " </td><td align='right'>EN 1993-1-1 / 5.5</td></tr>"
                     If l > n Then
                         Table78Valid = False
-                        reportLines &= "<tr><td height='" & LineHeight & "'>d<sub>3</sub> / t<sub>3</sub> = " & String.Format("{0:0.0}", l) &
+                        reportLines &= "<tr><td height='" & LineHeight & "'>d<sub>4</sub> / t<sub>4</sub> = " & String.Format("{0:0.0}", l) &
                             " </td><td align='right'>c / t < 50&epsilon;<sup>2</sup> " & "<img src='" & clsPaths.GetResourcesPath & "Report\NotOK.png' height='20' alt='NOTOK'></td></tr>"
                     Else
-                        reportLines &= "<tr><td height='" & LineHeight & "'>d<sub>3</sub> / t<sub>3</sub> = " & String.Format("{0:0.0}", l) &
+                        reportLines &= "<tr><td height='" & LineHeight & "'>d<sub>4</sub> / t<sub>4</sub> = " & String.Format("{0:0.0}", l) &
                             " </td><td align='right'>c / t < 50&epsilon;<sup>2</sup> " & "<img src='" & clsPaths.GetResourcesPath & "Report\OK.png' height='20' alt='OK'></td></tr>"
                     End If
                 Else
                     If l > 50 Then
                         Table78Valid = False
-                        reportLines &= "<tr><td height='" & LineHeight & "'>d<sub>3</sub> / t<sub>3</sub> = " & String.Format("{0:0.0}", l) &
+                        reportLines &= "<tr><td height='" & LineHeight & "'>d<sub>4</sub> / t<sub>4</sub> = " & String.Format("{0:0.0}", l) &
                             " </td><td align='right'>c / t < 50 " & "<img src='" & clsPaths.GetResourcesPath & "Report\NotOK.png' height='20' alt='NOTOK'></td></tr>"
                     Else
-                        reportLines &= "<tr><td height='" & LineHeight & "'>d<sub>3</sub> / t<sub>3</sub> = " & String.Format("{0:0.0}", l) &
+                        reportLines &= "<tr><td height='" & LineHeight & "'>d<sub>4</sub> / t<sub>4</sub> = " & String.Format("{0:0.0}", l) &
                             " </td><td align='right'>c / t < 50 " & "<img src='" & clsPaths.GetResourcesPath & "Report\OK.png' height='20' alt='OK'></td></tr>"
                     End If
+                End If
                 End If
             End If
             ' The summary row is written once per gap joint, even when no brace is rectangular. In
@@ -1663,7 +1663,7 @@ Partial Public Class TrussJoint
                     lowerG2 = t1 + t3
                 End If
 
-                If g < lowerG2 Then
+                If g * 0.001 < lowerG2 Then
                     Table78Valid = False
                     reportLines &= "<tr><td height='" & LineHeight & "'>g = " & String.Format("{0:0}", g) & " mm </td><td align='right'>g > t<sub>1</sub> + t<sub>2</sub> " & "<img src='" & clsPaths.GetResourcesPath & "Report\NotOK.png' height='20' alt='NOTOK'></td></tr>"
                 Else
@@ -1694,14 +1694,14 @@ Partial Public Class TrussJoint
                             " % </td><td align='right'> 25 % < &lambda;<sub>ov</sub> < 80 % " & "<img src='" & clsPaths.GetResourcesPath & "Report\OK.png' height='20' alt='OK'></td></tr>"
 
                 End If
-                If d91 > 0.75 Then
+                If d91 < 0.75 Then
                     Table78Valid = False
                     reportLines &= "<tr><td height='" & LineHeight & "'>b<sub>i</sub> / b<sub>j</sub> = " & String.Format("{0:0.00}", d91) &
-                    " </td><td align='right'>b<sub>i</sub> / b<sub>j</sub>  < 75 % " & "<img src='" & clsPaths.GetResourcesPath & "Report\NotOK.png' height='20' alt='NOTOK'></td></tr>"
+                    " </td><td align='right'>b<sub>i</sub> / b<sub>j</sub>  > 75 % " & "<img src='" & clsPaths.GetResourcesPath & "Report\NotOK.png' height='20' alt='NOTOK'></td></tr>"
 
                 Else
                     reportLines &= "<tr><td height='" & LineHeight & "'>b<sub>i</sub> / b<sub>j</sub> = " & String.Format("{0:0.00}", d91) &
-                    " </td><td align='right'>b<sub>i</sub> / b<sub>j</sub>  < 75 % " & "<img src='" & clsPaths.GetResourcesPath & "Report\OK.png' height='20' alt='OK'></td></tr>"
+                    " </td><td align='right'>b<sub>i</sub> / b<sub>j</sub>  > 75 % " & "<img src='" & clsPaths.GetResourcesPath & "Report\OK.png' height='20' alt='OK'></td></tr>"
 
                 End If
 
