@@ -160,7 +160,7 @@ Partial Public Class TrussJoint
         End If
 
         ' Rm is in MPa, so multiplying by 1000 * 1000 gives Pa to match the stresses.
-        If Chord.Material.Rm >= fyi Then
+        If Chord.Material.Rm <= Rmi Then
             fu = Chord.Material.Rm * 1000 * 1000
         Else
             fu = Rmi * 1000 * 1000
@@ -267,7 +267,7 @@ Partial Public Class TrussJoint
             WriteToReport("<tr><td height='" & LineHeight & "'>" & "&tau;<sub>||</sub>" & " = " + String.Format("{0:0.0}", tausp / 1000000) & " MPa </td></td><td align='right'>EN 1993-1-8 / 4.5.3.2</td></tr>")
             WriteToReport("<tr><td height='" & LineHeight & "'>" & "&tau;<sub>&perp;</sub>" & " = " + String.Format("{0:0.0}", tauparallel / 1000000) & " MPa </td></td><td align='right'>EN 1993-1-8 / 4.5.3.2</td></tr>")
 
-            WriteToReport("<tr><td height='" & LineHeight & "'>" & "&sigma;<sub>vM,Ed</sub>" & " = [&sigma;<sub>&perp;</sub><sup>2</sup> + 3 (&tau;<sub>&perp;</sub><sup>2</sup> + &tau;<sub>||</sub><sup>2</sup>)]<sup>2</sup> = " & " " + String.Format("{0:0.0}", sigVmedfEd / 1000000) & " MPa </td></td><td align='right'>EN 1993-1-8 / 4.5.3.2</td></tr>")
+            WriteToReport("<tr><td height='" & LineHeight & "'>" & "&sigma;<sub>vM,Ed</sub>" & " = [&sigma;<sub>&perp;</sub><sup>2</sup> + 3 (&tau;<sub>&perp;</sub><sup>2</sup> + &tau;<sub>||</sub><sup>2</sup>)]<sup>0.5</sup> = " & " " + String.Format("{0:0.0}", sigVmedfEd / 1000000) & " MPa </td></td><td align='right'>EN 1993-1-8 / 4.5.3.2</td></tr>")
 
             WriteToReport("<tr><td height='" & LineHeight & "'><img src='" & clsPaths.GetResourcesPath() & "Report\WeldSym.png' height='" & LineHeight2 & "' alt='Image'></td><td></td></tr>")
 
