@@ -364,9 +364,9 @@ Partial Public Class TrussJoint
             ' At low slenderness the formula gives more than 1 (lambdaBar = 0 gives 1.108), so it
             ' is capped.
             If gamma > 1.0 Then gamma = 1.0
-            ' Only T, Y and K joints set fb under compression. X, KT and N keep the initial 0.0.
+            ' Only T, Y, X and K joints set fb under compression. KT and N keep the initial 0.0.
             If JointType = jointTypes.T Or JointType = jointTypes.Y Then fb = gamma * fy0 * 1000000.0
-            If JointType = jointTypes.K Then fb = 0.8 * gamma * fy0 * 1000000.0 * Sin(Brtheta)
+            If JointType = jointTypes.K Or JointType = jointTypes.X Then fb = 0.8 * gamma * fy0 * 1000000.0 * Sin(Brtheta)
         Else
             fb = fy0 * 1000000.0
         End If
@@ -439,7 +439,7 @@ Partial Public Class TrussJoint
             Else
                 NprPunch = 0.25 * Math.PI * fy0 * 1000000.0 * t0 / (Sqrt(3.0) * Sin(Brtheta)) * ((2.0 * Brh / Sin(Brtheta)) + (2.0 * bep)) / gammaM5
             End If
-            If Brfy > 355.001 Then NprPunch = NprPunch * 0.9
+            If fy0 > 355.001 Then NprPunch = NprPunch * 0.9
             '***************************************************************************
             '
             ' Chord shear
