@@ -148,7 +148,7 @@ Partial Public Class TrussJoint
         ' The j and k moments are turned by alfa0Deg, converted with 2π/360. At alfa0Deg = 0,
         ' M0 is the j moment and M0op the k moment; at 90 they swap.
         M0 = Math.Cos(2 * Math.PI * Me.alfa0Deg / 360) * Me.Chord.Results(CombinationNumber).MomentPoints(Me.DiagonalConnectionPointNumber).Vector.j + Math.Sin(2 * Math.PI * Me.alfa0Deg / 360) * Me.Chord.Results(CombinationNumber).MomentPoints(Me.DiagonalConnectionPointNumber).Vector.k
-        M0op = Math.Sin(2 * Math.PI * Me.alfa0Deg / 360) * Me.Chord.Results(CombinationNumber).MomentPoints(Me.DiagonalConnectionPointNumber).Vector.j + Math.Cos(2 * Math.PI * Me.alfa0Deg / 360) * Me.Chord.Results(CombinationNumber).MomentPoints(Me.DiagonalConnectionPointNumber).Vector.k
+        M0op = -Math.Sin(2 * Math.PI * Me.alfa0Deg / 360) * Me.Chord.Results(CombinationNumber).MomentPoints(Me.DiagonalConnectionPointNumber).Vector.j + Math.Cos(2 * Math.PI * Me.alfa0Deg / 360) * Me.Chord.Results(CombinationNumber).MomentPoints(Me.DiagonalConnectionPointNumber).Vector.k
         If IsNothing(Me.VerticalUpper) = False Then
             ' Point 0 is used when the brace starts at the joint node and the last point when
             ' it ends there. If neither end's name matches JointNode.Name, N3, M3 and M3op
