@@ -677,7 +677,7 @@ Partial Public Class TimberMember
                                 CrossSection.ShearY = BeamResult.ForcePoints(j).Vector.j
                                 CrossSection.ShearZ = BeamResult.ForcePoints(j).Vector.k
                                 CrossSection.MaxNormalForce = MaxNormalForce(ULTS)
-                                CrossSection.MomentX = BeamResult.ForcePoints(j).Vector.i
+                                CrossSection.MomentX = BeamResult.MomentPoints(j).Vector.i
                                 CrossSection.MomentY = BeamResult.MomentPoints(j).Vector.j
                                 CrossSection.MomentZ = BeamResult.MomentPoints(j).Vector.k
 
@@ -2390,6 +2390,9 @@ Partial Public Class TimberMember
                     Next
 
                     If PrintReport = True Then
+                        If Not System.IO.Directory.Exists(ReportFolder) Then
+                            System.IO.Directory.CreateDirectory(ReportFolder)
+                        End If
                         If ZUp = True And ZDown = True Then
 
                             Dim ZDiagramData As New LanlaRa.ReportDiagram
@@ -3093,7 +3096,7 @@ Partial Public Class TimberMember
 
                         End If
 
-                        If UR < 1 Then
+                        If UR <= 1 Then
                             CrossSection.PrintVerificationBar(True, LDB.GiveLine(40) & " " & String.Format("{0:0.0}", 100 * UR) & " %" & " " & LDB.GiveLine(38) & " " & DesignCode.NationalAnnex.ToString & ". " & LDB.GiveLine(39) & " " & WeakestComponent & ".")
 
                         End If
@@ -3335,7 +3338,7 @@ Partial Public Class TimberMember
                             CrossSection.Report += "<tr><td height='" & LineHeight & "'>" & LDB.GiveLine(27) & ", u<sub>inst</sub> = " & String.Format("{0:0.0}", wMauersicht) & " mm,  " & LDB.GiveLine(28) & " " & String.Format("{0:0.0}", Beam.Results(0).ForcePoints(wMaxIndex).Position) & " m" & "<td align='right'>EN 1995-1-1 / 2.2.3(2) </td></td></tr>"
                             CrossSection.Report += "<tr><td height='" & LineHeight & "'>u<sub>inf</sub>, " & LDB.GiveLine(398) & " " & WMaxCaseName & "<td align='right'>EN 1995-1-1 / 2.2.3(3) </td></td></tr>"
                             CrossSection.Report += "<tr><td height='" & LineHeight & "'>u<sub>inf</sub> = u<sub>inst,G</sub>(1 + k<sub>def</sub>) + u<sub>inst,Q,1</sub>(1 + &psi;<sub>2,1</sub>k<sub>def</sub>) + u<sub>inst,Q,i</sub>(&psi;<sub>0,i</sub> + &psi;<sub>2,i</sub>k<sub>def</sub>) <td align='right'>EN 1995-1-1 / 2.2.3(3) </td></td></tr>"
-                            CrossSection.Report += "<tr><td height='" & LineHeight & "'>" & LDB.GiveLine(27) & " u<sub>inf</sub> = " & String.Format("{0:0.0}", totalMax) & " mm,  " & LDB.GiveLine(28) & " " & String.Format("{0:0.0}", Beam.Results(0).ForcePoints(wMaxIndex).Position) & " m<td></td></td></tr>"
+                            CrossSection.Report += "<tr><td height='" & LineHeight & "'>" & LDB.GiveLine(27) & " u<sub>inf</sub> = " & String.Format("{0:0.0}", totalMax) & " mm,  " & LDB.GiveLine(28) & " " & String.Format("{0:0.0}", wcoordinate) & " m<td></td></td></tr>"
 
                             If UdeformationZLocal = True Then
                                 CrossSection.Report += "<tr><td height='" & LineHeight & "'>" & LDB.GiveLine(289) & " &delta;<sub>lim</sub> = l / " & Beam.DisplacementLimitZLocalDiv & " = " & String.Format("{0:0.0}", DisplacementLimitZLocal) & " mm </td><td></td></tr>"
@@ -3417,50 +3420,50 @@ Partial Public Class TimberMember
                         End If
 
                         ' Per-point curves of the three SLS types, local (Tilted) and global, each
-                        ' taken from the combination that gave that type's z maximum. The same
-                        ' combination also supplies the y curves.
+                        ' taken from the combination that gave that type's maximum in the same
+                        ' direction.
                         For iDef As Integer = 0 To Beam.Results(0).ForcePoints.Count - 1
 
                             Dim dv As JalmeTra.clsResultVector
 
                             dv = Beam.Results(DisplacementZMaxCombination(1)).TiltedDeformations(iDef)
                             Dim uZ As Double = 1000 * dv.Vector.k
-                            Dim uY As Double = 1000 * dv.Vector.j
+                            Dim uY As Double = 1000 * Beam.Results(DisplacementYMaxCombination(1)).TiltedDeformations(iDef).Vector.j
 
                             Disp1Z.Add(uZ)
                             Disp1Y.Add(uY)
 
                             dv = Beam.Results(DisplacementGZMaxCombination(1)).GlobalDeformations(iDef)
                             uZ = 1000 * dv.Vector.k
-                            uY = 1000 * dv.Vector.j
+                            uY = 1000 * Beam.Results(DisplacementGYMaxCombination(1)).GlobalDeformations(iDef).Vector.j
 
                             Disp1ZG.Add(uZ)
                             Disp1YG.Add(uY)
 
                             dv = Beam.Results(DisplacementZMaxCombination(2)).TiltedDeformations(iDef)
                             uZ = 1000 * dv.Vector.k
-                            uY = 1000 * dv.Vector.j
+                            uY = 1000 * Beam.Results(DisplacementYMaxCombination(2)).TiltedDeformations(iDef).Vector.j
 
                             Disp2Z.Add(uZ)
                             Disp2Y.Add(uY)
 
                             dv = Beam.Results(DisplacementGZMaxCombination(2)).GlobalDeformations(iDef)
                             uZ = 1000 * dv.Vector.k
-                            uY = 1000 * dv.Vector.j
+                            uY = 1000 * Beam.Results(DisplacementGYMaxCombination(2)).GlobalDeformations(iDef).Vector.j
 
                             Disp2ZG.Add(uZ)
                             Disp2YG.Add(uY)
 
                             dv = Beam.Results(DisplacementZMaxCombination(3)).TiltedDeformations(iDef)
                             uZ = 1000 * dv.Vector.k
-                            uY = 1000 * dv.Vector.j
+                            uY = 1000 * Beam.Results(DisplacementYMaxCombination(3)).TiltedDeformations(iDef).Vector.j
 
                             Disp3Z.Add(uZ)
                             Disp3Y.Add(uY)
 
                             dv = Beam.Results(DisplacementGZMaxCombination(3)).GlobalDeformations(iDef)
                             uZ = 1000 * dv.Vector.k
-                            uY = 1000 * dv.Vector.j
+                            uY = 1000 * Beam.Results(DisplacementGYMaxCombination(3)).GlobalDeformations(iDef).Vector.j
 
                             Disp3ZG.Add(uZ)
                             Disp3YG.Add(uY)
