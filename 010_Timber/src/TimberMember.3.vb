@@ -132,9 +132,11 @@ Partial Public Class TimberMember
             Dim sz_text As Integer = 36
 
             Dim bmp As New Bitmap(2200, 900)
-            Dim g As Graphics = Graphics.FromImage(bmp)
+            Using g As Graphics = Graphics.FromImage(bmp)
 
-            g.DrawRectangle(New Pen(Color.White), New Rectangle(0, 900, 2200, 900))
+            Using rectPen As New Pen(Color.White)
+                g.DrawRectangle(rectPen, New Rectangle(0, 900, 2200, 900))
+            End Using
             Dim view As New LanlaRa.View2D
             view.PicHeight = 900
             view.PicWidth = 2200
@@ -410,7 +412,9 @@ Partial Public Class TimberMember
             view.ZoomAll(2200, 900)
             view.DrawGraphics(g)
             ' The bitmap is kept until SaveDisplacementDiagram writes it.
+            If Me.DisplacementDiagram IsNot Nothing Then Me.DisplacementDiagram.Dispose()
             Me.DisplacementDiagram = bmp
+            End Using
         Catch ex As Exception
 
         End Try
@@ -423,6 +427,7 @@ Partial Public Class TimberMember
     Public Sub SaveDisplacementDiagram(sFilePath As String)
         If Me.DisplacementDiagram IsNot Nothing Then
             Me.DisplacementDiagram.Save(sFilePath, Imaging.ImageFormat.Png)
+            Me.DisplacementDiagram.Dispose()
             Me.DisplacementDiagram = Nothing
         End If
     End Sub
