@@ -359,7 +359,7 @@ Public Class TimberSection
             If Not DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NA_BE_GB Then
                 sigmacm90k = Material.ftcF * 1000 * 1000 * kmod / gammaM
             ElseIf DesignCode.NationalAnnex = JalmeTra.DesignCode.NationalAnnexes.NA_BE_GB Then
-                sigmacm90k = Material.ftcE * 1000 * 1000 * move / moveGamma
+                sigmacm90k = Material.ftcF * 1000 * 1000 * move / moveGamma
             End If
         End If
 
@@ -776,7 +776,7 @@ Public Class TimberSection
     ''' </summary>
     Public Sub CalculateNormalForce()
         Dim gammaM As Double
-        Dim hNRdC As Double = 0
+        Dim hNRdC As Double = Math.Max(Section.h, Section.w) * 1000
         Dim kl As Double = 1
         Dim kh As Double = 1
         Dim sigma0c As Double
@@ -873,7 +873,7 @@ Public Class TimberSection
 
             Select Case Material.MaterialSubType
                 Case JalmeTra.clsMaterial.MaterialSubTypes.SolidTimber
-                    WriteToReport("<tr><td height='" & LineHeight & "'>h = " & Material.fac & " MPa</td><td align='right'> " + LDB.GiveLine(213) + " </td></tr>")
+                    WriteToReport("<tr><td height='" & LineHeight & "'>&fnof;<sub>c,0,k</sub> = " & Material.fac & " MPa</td><td align='right'> " + LDB.GiveLine(213) + " </td></tr>")
 
                     If Section.h >= Section.w Then
                         WriteToReport("<tr><td height='" & LineHeight & "'>h = " & hNRdC & " mm</td><td align='right'> " + LDB.GiveLine(105) + " (k<sub>h</sub>)" + "</td></tr>")
@@ -1293,8 +1293,8 @@ Public Class TimberSection
             Else
                 ' The compression interaction rows are printed only for NormalForce < 0, matching
                 ' the pair filled above.
-                WriteToReport("<tr><td height='" & LineHeight & "'>(&sigma;<sub>c,0,d</sub> / &fnof;<sub>t,0,d</sub>)<sup>2</sup> + &sigma;<sub>m,y,d</sub> / &fnof;<sub>m,y,d</sub> +  k<sub>m</sub> &sigma;<sub>m,z,d</sub> / &fnof;<sub>m,z,d</sub>= " & String.Format("{0:0.00}", URNFbend) & " <td align='right'>EN 1995-1-1 (6.19)</td></tr>")
-                WriteToReport("<tr><td height='" & LineHeight & "'>(&sigma;<sub>c,0,d</sub> / &fnof;<sub>t,0,d</sub>)<sup>2</sup> + k<sub>m</sub> &sigma;<sub>m,y,d</sub> / &fnof;<sub>m,y,d</sub> +   &sigma;<sub>m,z,d</sub> / &fnof;<sub>m,z,d</sub>= " & String.Format("{0:0.00}", URNFbendAltEC) & " <td align='right'>EN 1995-1-1 (6.20)</td></tr>")
+                WriteToReport("<tr><td height='" & LineHeight & "'>(&sigma;<sub>c,0,d</sub> / &fnof;<sub>c,0,d</sub>)<sup>2</sup> + &sigma;<sub>m,y,d</sub> / &fnof;<sub>m,y,d</sub> +  k<sub>m</sub> &sigma;<sub>m,z,d</sub> / &fnof;<sub>m,z,d</sub>= " & String.Format("{0:0.00}", URNFbend) & " <td align='right'>EN 1995-1-1 (6.19)</td></tr>")
+                WriteToReport("<tr><td height='" & LineHeight & "'>(&sigma;<sub>c,0,d</sub> / &fnof;<sub>c,0,d</sub>)<sup>2</sup> + k<sub>m</sub> &sigma;<sub>m,y,d</sub> / &fnof;<sub>m,y,d</sub> +   &sigma;<sub>m,z,d</sub> / &fnof;<sub>m,z,d</sub>= " & String.Format("{0:0.00}", URNFbendAltEC) & " <td align='right'>EN 1995-1-1 (6.20)</td></tr>")
             End If
 
             WriteToReport("<tr><td height='" & LineHeight & "'></td><td></td></tr>")
@@ -1585,9 +1585,9 @@ Public Class TimberSection
                 WriteToReport("<tr><td height='" & LineHeight & "'>&beta;<sub>c</sub> = " & String.Format("{0:0.00}", bc) & " <td align='right'> " + LDB.GiveLine(233) + " </td></tr>")
 
                 ' The radius of gyration is printed with four decimals.
-                WriteToReport("<tr><td height='" & LineHeight & "'>i<sub>y</sub> = h / &radic;(12) = " & String.Format("{0:0.0000}", kmYN) & " m<sup>4</sup> " & "<td align='right'> " + LDB.GiveLine(234) + " </td></tr>")
+                WriteToReport("<tr><td height='" & LineHeight & "'>i<sub>y</sub> = h / &radic;(12) = " & String.Format("{0:0.0000}", kmYN) & " m " & "<td align='right'> " + LDB.GiveLine(234) + " </td></tr>")
 
-                WriteToReport("<tr><td height='" & LineHeight & "'>i<sub>z</sub> = w / &radic;(12) = " & String.Format("{0:0.0000}", kmZN) & " m<sup>4</sup> " & "<td align='right'> " + LDB.GiveLine(235) + " </td></tr>")
+                WriteToReport("<tr><td height='" & LineHeight & "'>i<sub>z</sub> = w / &radic;(12) = " & String.Format("{0:0.0000}", kmZN) & " m " & "<td align='right'> " + LDB.GiveLine(235) + " </td></tr>")
                 WriteToReport("<tr><td height='" & LineHeight & "'></td><td></td></tr>")
 
 
@@ -1709,7 +1709,7 @@ Public Class TimberSection
 
         Dim MIlikMh As Double
         Dim MIMh As Double
-        Dim psimom As Double
+        Dim psimom As Double = 1
 
 
         ' MyDist 1 is a linear end-moment diagram. The end with the larger absolute moment becomes
@@ -2563,7 +2563,7 @@ Public Class TimberSection
     End Function
 
     ''' <summary>
-    ''' Returns gammaM from DesignCode by material subtype. LVL and OSB both read
+    ''' Returns gammaM from DesignCode by material subtype. LVL, OSB and Plywood all read
     ''' TimberGammaMPlywood. It writes nothing to the report.
     ''' </summary>
     Public Function GivegammaM() As Double
@@ -2589,7 +2589,7 @@ Public Class TimberSection
                 GivegammaM = DesignCode.TimberGammaMPlywood
             Case JalmeTra.clsMaterial.MaterialSubTypes.MDF
                 GivegammaM = DesignCode.TimberGammaMMDF
-            Case JalmeTra.clsMaterial.MaterialSubTypes.OSB
+            Case JalmeTra.clsMaterial.MaterialSubTypes.OSB, JalmeTra.clsMaterial.MaterialSubTypes.Plywood
                 GivegammaM = DesignCode.TimberGammaMPlywood
             Case JalmeTra.clsMaterial.MaterialSubTypes.FibreboardHard
                 GivegammaM = DesignCode.TimberGammaMFibreBoardHard
@@ -2648,10 +2648,10 @@ Public Class TimberSection
                 End If
                 kh = (600 / hEffective) ^ 0.1
 
-                ' Values above 1.1 are reset to 1, while values from 1 to 1.1 are kept. Example: h
-                ' = 300 mm gives 1.07, and h = 180 mm gives 1.13, which becomes 1.
+                ' Values above 1.1 are capped at 1.1, while values from 1 to 1.1 are kept. Example: h
+                ' = 300 mm gives 1.07, and h = 180 mm gives 1.13, which becomes 1.1.
                 If kh > 1.1 Then
-                    kh = 1
+                    kh = 1.1
                 End If
                 If PrintReport Then
                     If NormalFactor = False Then
