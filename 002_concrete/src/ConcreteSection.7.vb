@@ -498,7 +498,7 @@ Partial Public Class ConcreteSection
             Else
 
                 '' Factor is reduced above 2Depth if there is no concentrated load above the support, EN 1992-1-1 6.2.2
-                If (ShearWithConcentratedLoad = False) And ((DistanceToSupport > Depth) Or (DistanceToSupport = -1)) Then
+                If (ShearWithConcentratedLoad = True) Or ((DistanceToSupport > Depth) Or (DistanceToSupport = -1)) Then
                     If Axis = 1 Then
                         WriteToReport("<tr><td height='" + CStr(LineHeight) + "'>V<sub>Ed</sub>/V<sub>Rd,s</sub> = " + CStr(Math.Round(URShearZ, 2)) + "</td><td align = 'right'>" + LDB.GiveLine(75) + "</td></tr>")
                     End If

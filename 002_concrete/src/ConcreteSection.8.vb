@@ -369,7 +369,7 @@ Partial Public Class ConcreteSection
             End If
 
 
-            If (ShearDistance > d Or ShearDistance = -1) And ShearWithConcentratedLoad = False Then
+            If ((ShearDistance > d Or ShearDistance = -1) And ShearWithConcentratedLoad = False) Or (ShearWithConcentratedLoad = True And (ShearDistance > 2 * d Or ShearDistance = -1)) Then
                 If Axis = 1 Then WriteToReport("<tr><td height='" & LineHeight & "'>V<sub>Ed</sub> / V<sub>Rd,c</sub> = " & String.Format("{0:0.00}", URShearZwithoutShearReinforcement) & "</td><td align='right'>" & LDB.GiveLine(75) & "</td></tr>")
                 If Axis = 2 Then WriteToReport("<tr><td height='" & LineHeight & "'>V<sub>Ed</sub> / V<sub>Rd,c</sub> = " & String.Format("{0:0.00}", URShearYwithoutShearReinforcement) & "</td><td align='right'>" & LDB.GiveLine(75) & "</td></tr>")
             End If
