@@ -123,4 +123,115 @@ Public Class ConcreteTests
         Assert.Equal(500.0, oUI.DataModel.ColumnFootingList(0).RebarMaterial.Re)
     End Sub
 
+    ' The hand-calculation beam with bars in the first point's section, ready for the checks.
+    Private Shared Function NewSection(oBeam As clsBeamConcrete) As concrete.ConcreteSection
+        oBeam.TopBars.Add(True) : oBeam.BottomBars.Add(True)
+        Dim oSection As New concrete.ConcreteSection With {.Section = oBeam.Section, .Material = oBeam.Material, .RebarMaterial = oBeam.RebarMaterial,
+            .DucktilityClass = "B", .ConcreteCover = 30, .DesignCode = New DesignCode, .Lenght = 5}
+        oSection.Calculatefcd() : oSection.Calculatefctd() : oSection.CalculateEcm() : oSection.GenerateStrips()
+        oSection.Rebars = oBeam.GetRebarsByPoint(0)
+        Return oSection
+    End Function
+
+    ' A concentrated load at av from the face of a 300 mm support at x = 0.
+    Private Shared Sub LoadNearSupport(oSection As concrete.ConcreteSection, av As Double)
+        oSection.ShearWithConcentratedLoad = True
+        oSection.BearingChecks.Add(New concrete.ConcreteMember.BearingCheck With {.CheckName = "E1", .XCoordinate = 0, .BearingLenght = 0.3})
+        oSection.xCoordinate = av + 0.15
+        oSection.MomentY = 1 : oSection.ShearZ = 60000.0
+    End Sub
+
+    <Fact>
+    Public Sub BarsAtMidHeightDoNotShortenTheEffectiveDepth()
+        ' Two more bars at mid-height and at the top: d stays 450 mm to the bottom bars.
+        Dim oBeam As clsBeamConcrete = NewBeam(5)
+        For Each z As Double In {0.0, 0.2}
+            oBeam.MainRebarDiameters.Add(0.02) : oBeam.MainRebarY.Add(0.1) : oBeam.MainRebarZ.Add(z)
+            oBeam.MainBarTypes.Add(clsUIConcreteMember.RebarType.SideBar)
+        Next
+        Dim oSection As concrete.ConcreteSection = NewSection(oBeam)
+        oSection.MomentY = 120000.0
+        Assert.Equal(0.45, oSection.CalculateD(1), 6)
+    End Sub
+
+    <Fact>
+    Public Sub ConcentratedLoadBeyond2dIsCheckedWithoutShearReinforcement()
+        ' av = 2 m > 2d: no reduction (6.2.2 (6)), the full V / VRd,c.
+        Dim oSection As concrete.ConcreteSection = NewSection(NewBeam(5))
+        LoadNearSupport(oSection, 2.0)
+        oSection.CalculateShearWithoutShearReinforcement(1)
+        Assert.Equal(60000.0 / VRdc, oSection.URShearZwithoutShearReinforcement, 2)
+    End Sub
+
+    ' Stirrups of 8 mm, two legs, every 200 mm: VRd,s = 100.5 mm2 / 200 mm * 405 mm * 434.8 MPa = 88.5 kN (6.8).
+    Private Const VRds As Double = 88510.0
+
+    <Fact>
+    Public Sub ConcentratedLoadBeyond2dIsCheckedWithStirrups()
+        Dim oBeam As clsBeamConcrete = NewBeam(5)
+        oBeam.ShearRebarDivision = 200
+        Dim oSection As concrete.ConcreteSection = NewSection(oBeam)
+        LoadNearSupport(oSection, 2.0)
+        oSection.CalculateShearReinforcement(1)
+        Assert.Equal(60000.0 / VRds, oSection.URShearZ, 2)
+    End Sub
+
+    <Fact>
+    Public Sub ConcentratedLoadNearSupportIsReducedByBeta()
+        ' av = 0.6 m: beta = av / 2d = 0.667 (6.2.3 (8)); the stirrups within 0.75 av carry
+        ' 100.5 mm2 * 2 * 2.25 * 434.8 MPa = 197 kN > beta V, so VEd = beta V.
+        Dim oBeam As clsBeamConcrete = NewBeam(5)
+        oBeam.ShearRebarDivision = 200
+        Dim oSection As concrete.ConcreteSection = NewSection(oBeam)
+        LoadNearSupport(oSection, 0.6)
+        oSection.CalculateShearReinforcement(1)
+        Assert.Equal(60000.0 * 0.6 / 0.9 / VRds, oSection.URShearZ, 2)
+    End Sub
+
+    <Fact>
+    Public Sub TooLittleMinimumReinforcementFailsInTheReport()
+        ' 3 bars of 8 mm (151 mm2) against As,min = 0.26 * 2.9 / 500 * 300 * 450 = 204 mm2 (9.1N).
+        Dim oBeam As clsBeamConcrete = NewBeam(5)
+        For i As Integer = 0 To 2 : oBeam.MainRebarDiameters(i) = 0.008 : Next
+        Dim oSection As concrete.ConcreteSection = NewSection(oBeam)
+        oSection.LDB = New LanguageDataBase(LanguageDataBase.Report.Concrete)
+        oSection.PrintReport = True
+        oSection.MomentY = 120000.0
+        oSection.CalculateMinimumReinforcentAreas(1)
+        Assert.True(oSection.URMinimumReinforcementY > 1)
+        Assert.Contains("alt='NOTOK'", oSection.Report)
+        Assert.DoesNotContain("alt='OK'", oSection.Report)
+    End Sub
+
+    ' Largest global deflection of a 3 m member under one characteristic combination whose
+    ' moment grows as a^2 from the free end (a = distance from it), which moves most.
+    Private Shared Function GlobalDeflection(bFreeAtStart As Boolean) As Double
+        Dim L As Double = 3
+        Dim oBeam As clsBeamConcrete = NewBeam(L)
+        Dim oCode As New DesignCode
+        oCode.LoadCombinations.Add(New clsLoadCombination With {.Nr = 1, .Name = "LC 1", .CombinationType = clsLoadCombination.CombinationTypes.SLS_characteristic})
+        Dim oResult As New clsBeamResults
+        For i As Integer = 0 To 10
+            Dim x As Double = L * i / 10
+            Dim a As Double = If(bFreeAtStart, x, L - x)
+            oResult.ForcePoints.Add(New clsResultVector(x, New clsVector3D(0, 0, 0)))
+            oResult.MomentPoints.Add(New clsResultVector(x, New clsVector3D(0, 10000.0 * a ^ 2, 0)))
+            oResult.TiltedDeformations.Add(New clsResultVector(x, New clsVector3D()))
+            oResult.GlobalDeformations.Add(New clsResultVector(x, New clsVector3D(0, 0, -0.01 * (L - a) / L)))
+            oBeam.TopBars.Add(True) : oBeam.BottomBars.Add(True)
+        Next
+        oBeam.Results.Add(oResult)
+        Dim oMember As New concrete.ConcreteMember(oBeam, oCode, IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString)) With {.LDB = New LanguageDataBase(LanguageDataBase.Report.Concrete)}
+        oMember.Design(False)
+        Return oMember.MaxDisplacementGZ
+    End Function
+
+    <Fact>
+    Public Sub GlobalDeflectionOfAMirroredCantileverIsTheSame()
+        ' Fixed at the start or, mirrored, at the end: the free end moves the same.
+        Dim nFixedAtStart As Double = GlobalDeflection(False)
+        Assert.NotEqual(0.0, nFixedAtStart)
+        Assert.Equal(nFixedAtStart, GlobalDeflection(True), 6)
+    End Sub
+
 End Class
