@@ -77,4 +77,18 @@ Public Class ColumnFootingTests
         Assert.InRange(oCalc.MaxURXPierValue / (300.0 / 2863.0), 0.98, 1.02)
         Assert.InRange(oCalc.MaxURYPierValue / (300.0 / 2863.0), 0.98, 1.02)
     End Sub
+
+    <Fact>
+    Public Sub LaterNetUpliftCombinationKeepsTheEarlierOverturningRatio()
+        ' The second combination lifts 32 kN: more than 0.9 of the 33.4 kN self weight, yet no uplift failure.
+        Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.ULSshort, {0, 0, 300000.0, 0, 150000.0, 0})
+        oCalc.Design(False)
+        Dim dRatio As Double = oCalc.URMomentXStabilityValue
+        oCalc = NewFooting(clsLoadCombination.CombinationTypes.ULSshort, {0, 0, 300000.0, 0, 150000.0, 0})
+        oCalc.Footing.Support.Reactions.Add({0, 0, -32000.0, 0, 0, 0})
+        oCalc.DesignCode.LoadCombinations.Add(New clsLoadCombination With {.Name = "LC 2", .CombinationType = clsLoadCombination.CombinationTypes.ULSshort})
+        oCalc.Design(False)
+        Assert.True(dRatio > 0.1, dRatio.ToString)
+        Assert.Equal(dRatio, oCalc.URMomentXStabilityValue, 6)
+    End Sub
 End Class

@@ -7,7 +7,7 @@ Public Class TimberTests
     ' Simply supported C24 45x220 beam, span 4 m along x, medium-term load, service class 1, with a
     ' uniform downward load q (N/m) in load case 1 (dead load, psi2 = 1). Supports S1/S2 (bearing
     ' 100 mm) carry q L / 2 each. One ULS and one characteristic combination, both with that load.
-    Private Shared Function Design(q As Double, bFloorBeam As Boolean) As Timber.TimberMember
+    Private Shared Function Design(q As Double, bFloorBeam As Boolean, Optional bFolderExists As Boolean = True) As Timber.TimberMember
         Const L As Double = 4.0
         Dim oCode As New DesignCode
         oCode.LoadCases.Add(New clsLoadCase("Dead", "", 1, 1, 1, False, 1, False, clsLoadCase.Casetype.Dead))
@@ -53,8 +53,10 @@ Public Class TimberTests
             oUIMember.Supports.Add(New clsUISupport With {.Name = oSupport.Name, .Node = oUINode})
         Next
 
-        ' The report goes to an existing folder, as StaticsUI's report tool passes it.
-        Dim sFolder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString)).FullName
+        ' The report goes to an existing folder, as StaticsUI's report tool passes it, or to a new
+        ' one, as the timber design control passes it.
+        Dim sFolder As String = IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString))
+        If bFolderExists Then IO.Directory.CreateDirectory(sFolder)
         Dim oMember As New Timber.TimberMember(oBeam, oCode, sFolder) With {.oModel = oModel, .oUIMember = oUIMember}
         oMember.LDB = New LanguageDataBase(LanguageDataBase.Report.Timber)
         oMember.Design(True)
@@ -88,6 +90,41 @@ Public Class TimberTests
         Assert.Equal(2.2779, oMember.URVibrationDeflection, 3)
         Assert.Equal(oMember.URVibrationDeflection, oMember.URVibration)
         Assert.True(oMember.UR >= oMember.URVibration)
+    End Sub
+
+    <Fact>
+    Public Sub DesignWithReportCreatesAMissingReportFolder()
+        Design(2000.0, False, False)
+    End Sub
+
+    Private Shared Function NewSection() As Timber.TimberSection
+        Return New Timber.TimberSection With {.DesignCode = New DesignCode, .LoadDuration = DesignCode.LoadDurationClasses.Medium, .Lenght = 4.0,
+            .Material = New clsMaterial(clsMaterial.MaterialTypes.Timber, "C24"),
+            .Section = New clsSection(frmSectionDatabase.MaterialTypes.Timber, "Sawn timber, dimensioned", "45x220")}
+    End Function
+
+    <Fact>
+    Public Sub TensionRatioTakesTheSizeFactorOfTheSectionDepth()
+        ' 50 kN on 45 x 220 mm: h = 220 mm > 150 mm gives k_h = 1, so f_t,0,d = 0.8 f_t,0,k / 1.3.
+        Dim oSection As Timber.TimberSection = NewSection()
+        oSection.NormalForce = 50000.0
+        oSection.CalculateNormalForce()
+        Assert.Equal(50000.0 / 9900.0 / (0.8 * oSection.Material.fat / 1.3), oSection.URNormalForce, 3)
+    End Sub
+
+    <Fact>
+    Public Sub UnknownMomentShapeTakesTheFullLateralTorsionalBucklingLength()
+        ' A uniform moment (MyDist 1, psi = 1) gives l_ef = l; an unclassified shape (MyDist 0) must not be shorter.
+        Dim oSection As Timber.TimberSection = NewSection()
+        oSection.MomentY = 4000.0 : oSection.StartMomentY = 4000.0 : oSection.EndMomentY = 4000.0 : oSection.MidMomentY = 4000.0
+        oSection.MyDist = 1
+        oSection.CalculateBuckling()
+        oSection.CalculateLateralTorsionalBuckling()
+        Dim dUniform As Double = oSection.URLateralTorsionalBuckling
+        oSection.MyDist = 0
+        oSection.CalculateLateralTorsionalBuckling()
+        Assert.True(dUniform > 0.1, dUniform.ToString)
+        Assert.Equal(dUniform, oSection.URLateralTorsionalBuckling, 6)
     End Sub
 
 End Class
