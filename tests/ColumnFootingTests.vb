@@ -91,4 +91,18 @@ Public Class ColumnFootingTests
         Assert.True(dRatio > 0.1, dRatio.ToString)
         Assert.Equal(dRatio, oCalc.URMomentXStabilityValue, 6)
     End Sub
+
+    <Fact>
+    Public Sub PierOffsetToEitherSideGivesTheSameSlabShearRatios()
+        ' Mirror images: the pier 0.3 m and 0.2 m off the centre to one side or the other, under a centric load.
+        Dim aRatios As New List(Of Double)
+        For Each dOffset As Double In {1, -1}
+            Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.ULS, {0, 0, 1200000.0, 0, 0, 0})
+            oCalc.Footing.X = 0.3 * dOffset : oCalc.Footing.Y = 0.2 * dOffset
+            oCalc.Design(False)
+            aRatios.AddRange({oCalc.MaxURshearXSlabValue, oCalc.MaxURshearYSlabValue})
+        Next
+        Assert.Equal(aRatios(0), aRatios(2), 6)
+        Assert.Equal(aRatios(1), aRatios(3), 6)
+    End Sub
 End Class
