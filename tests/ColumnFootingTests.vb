@@ -3,13 +3,13 @@ Imports JalmeTra
 
 Public Class ColumnFootingTests
 
-    ' A 2.0 x 1.6 x 0.4 m C25/30 pad with a 0.4 x 0.4 x 0.5 m pier, no fill, bars and soil from the UI defaults,
+    ' A 2.0 x 1.6 x 0.4 m C25/30 pad with a 0.5 m high pier (0.4 x 0.4 m unless given), no fill, bars and soil from the UI defaults,
     ' carrying one load combination of the given type with reactions {Fx, Fy, Fz, Mx, My, Mz} (N, Nm).
-    Private Shared Function NewFooting(eType As clsLoadCombination.CombinationTypes, aReactions() As Double, Optional sFolder As String = "") As ColumnFooting.ColumnFooting
-        Dim oUI As New clsUIColumnFooting With {.Lenght = 2.0, .Width = 1.6, .Thickness = 0.4, .PierLenght = 0.4, .PierWidth = 0.4, .Height = 0.5}
+    Private Shared Function NewFooting(eType As clsLoadCombination.CombinationTypes, aReactions() As Double, Optional sFolder As String = "", Optional dPierLenght As Double = 0.4, Optional dPierWidth As Double = 0.4) As ColumnFooting.ColumnFooting
+        Dim oUI As New clsUIColumnFooting With {.Lenght = 2.0, .Width = 1.6, .Thickness = 0.4, .PierLenght = dPierLenght, .PierWidth = dPierWidth, .Height = 0.5}
         oUI.UpdateRebarTable()
         Dim oFooting As New clsColumnFooting With {.Name = "F1", .Support = New clsSupport, .Lenght = 2.0, .Width = 1.6, .Thickness = 0.4,
-            .PierLenght = 0.4, .PierWidth = 0.4, .Height = 0.5, .FillHeight = 0, .EarthDensity = oUI.EarthDensity, .GroundLoading = 0, .Theta = 45, .DryingTime = 28,
+            .PierLenght = dPierLenght, .PierWidth = dPierWidth, .Height = 0.5, .FillHeight = 0, .EarthDensity = oUI.EarthDensity, .GroundLoading = 0, .Theta = 45, .DryingTime = 28,
             .Friction = oUI.Friction, .FrictionAngle = oUI.FrictionAngle, .Cu = oUI.Cu, .Drained = oUI.Drained,
             .ConcreteCover = 35, .Material = New clsMaterial(clsMaterial.MaterialTypes.Concrete, "C25/30"),
             .RebarMaterial = New clsMaterial(clsMaterial.MaterialTypes.ReinforcementSteel, "B500B"),
@@ -104,5 +104,14 @@ Public Class ColumnFootingTests
         Next
         Assert.Equal(aRatios(0), aRatios(2), 6)
         Assert.Equal(aRatios(1), aRatios(3), 6)
+    End Sub
+
+    <Fact>
+    Public Sub PureCompressionOfAnOblongPierGivesItsAxialRatio()
+        ' 300 kN on a 0.3 x 0.6 m pier: NRd = 0.18 m2 * 16.7 MPa + 4 * 113 mm2 * 435 MPa = 3203 kN.
+        Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.ULS, {0, 0, 300000.0, 0, 0, 0}, "", 0.3, 0.6)
+        oCalc.Design(False)
+        Assert.InRange(oCalc.MaxURXPierValue / (300.0 / 3203.0), 0.98, 1.02)
+        Assert.InRange(oCalc.MaxURYPierValue / (300.0 / 3203.0), 0.98, 1.02)
     End Sub
 End Class
