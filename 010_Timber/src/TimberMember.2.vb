@@ -3129,7 +3129,7 @@ Partial Public Class TimberMember
 
                         CrossSection.MaxNormalForce = MaxNormalForce(MaxURNormalForceCombination)
 
-                        CrossSection.MomentX = tResultB.ForcePoints(MaxURNormalForcePoint).Vector.i
+                        CrossSection.MomentX = tResultB.MomentPoints(MaxURNormalForcePoint).Vector.i
                         CrossSection.MomentY = tResultB.MomentPoints(MaxURNormalForcePoint).Vector.j
                         CrossSection.MomentZ = tResultB.MomentPoints(MaxURNormalForcePoint).Vector.k
 
@@ -3152,7 +3152,7 @@ Partial Public Class TimberMember
 
                             CrossSection.MaxNormalForce = MaxNormalForce(MaxURShearZCombination)
 
-                            CrossSection.MomentX = tResultBShear.ForcePoints(MaxURshearZPoint).Vector.i
+                            CrossSection.MomentX = tResultBShear.MomentPoints(MaxURshearZPoint).Vector.i
                             CrossSection.MomentY = tResultBShear.MomentPoints(MaxURshearZPoint).Vector.j
                             CrossSection.MomentZ = tResultBShear.MomentPoints(MaxURshearZPoint).Vector.k
 
@@ -3174,7 +3174,7 @@ Partial Public Class TimberMember
 
                             CrossSection.MaxNormalForce = MaxNormalForce(MaxURShearYCombination)
 
-                            CrossSection.MomentX = tResultBShearY.ForcePoints(MaxURShearYPoint).Vector.i
+                            CrossSection.MomentX = tResultBShearY.MomentPoints(MaxURShearYPoint).Vector.i
                             CrossSection.MomentY = tResultBShearY.MomentPoints(MaxURShearYPoint).Vector.j
                             CrossSection.MomentZ = tResultBShearY.MomentPoints(MaxURShearYPoint).Vector.k
 
@@ -3195,7 +3195,7 @@ Partial Public Class TimberMember
 
                         CrossSection.MaxNormalForce = MaxNormalForce(MaxURYCombination)
 
-                        CrossSection.MomentX = tResultBMy.ForcePoints(MaxURYPoint).Vector.i
+                        CrossSection.MomentX = tResultBMy.MomentPoints(MaxURYPoint).Vector.i
                         CrossSection.MomentY = tResultBMy.MomentPoints(MaxURYPoint).Vector.j
                         CrossSection.MomentZ = tResultBMy.MomentPoints(MaxURYPoint).Vector.k
 
@@ -3228,7 +3228,7 @@ Partial Public Class TimberMember
 
                         CrossSection.MaxNormalForce = MaxNormalForce(MaxURBucklingCombination)
 
-                        CrossSection.MomentX = tResultBBuck.ForcePoints(MaxURBucklingPoint).Vector.i
+                        CrossSection.MomentX = tResultBBuck.MomentPoints(MaxURBucklingPoint).Vector.i
                         CrossSection.MomentY = tResultBBuck.MomentPoints(MaxURBucklingPoint).Vector.j
                         CrossSection.MomentZ = tResultBBuck.MomentPoints(MaxURBucklingPoint).Vector.k
 
@@ -3251,7 +3251,7 @@ Partial Public Class TimberMember
 
                         CrossSection.MaxNormalForce = MaxNormalForce(MaxURLateralTorsionalBucklingCombination)
 
-                        CrossSection.MomentX = tResultBLTB.ForcePoints(MaxURLateralTorsionalBucklingPoint).Vector.i
+                        CrossSection.MomentX = tResultBLTB.MomentPoints(MaxURLateralTorsionalBucklingPoint).Vector.i
                         CrossSection.MomentY = tResultBLTB.MomentPoints(MaxURLateralTorsionalBucklingPoint).Vector.j
                         CrossSection.MomentZ = tResultBLTB.MomentPoints(MaxURLateralTorsionalBucklingPoint).Vector.k
                         ' Lateral torsional buckling also needs the start, end and midspan moments
