@@ -94,6 +94,7 @@ Partial Public Class ColumnFooting
         FootingView.DrawGraphics(FootingDrawingGraphics)
         FootingDrawingGraphics.Dispose()
 
+        If FootingDrawing IsNot Nothing Then FootingDrawing.Dispose()
         FootingDrawing = FootingDrawingBitmap
 
     End Sub
@@ -324,6 +325,8 @@ Partial Public Class ColumnFooting
         PressureDrawingGraphics.Dispose()
 
         ' Each call replaces only the bitmap of its own axis.
+        If Axis = "X" And LoadingDrawingX IsNot Nothing Then LoadingDrawingX.Dispose()
+        If Axis = "Y" And LoadingDrawingY IsNot Nothing Then LoadingDrawingY.Dispose()
         If Axis = "X" Then LoadingDrawingX = PressureDrawingBitmap
         If Axis = "Y" Then LoadingDrawingY = PressureDrawingBitmap
 
