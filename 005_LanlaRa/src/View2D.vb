@@ -362,7 +362,7 @@ Public Class View2D
         Else
             oColor = oPolygon.Color
         End If
-        Dim nPenWidth As Integer
+        Dim nPenWidth As Single
         If oPolygon.LineWidth = 0 Then
             nPenWidth = oPolygon.Layer.LineWidth
         Else
@@ -405,7 +405,7 @@ Public Class View2D
         Else
             oColor = oRectangle.Color
         End If
-        Dim nPenWidth As Integer
+        Dim nPenWidth As Single
         If oRectangle.LineWidth = 0 Then
             nPenWidth = oRectangle.Layer.LineWidth
         Else
@@ -462,7 +462,7 @@ Public Class View2D
         Else
             oColor = oLine.Color
         End If
-        Dim nPenWidth As Integer
+        Dim nPenWidth As Single
         If oLine.LineWidth = 0 Then
             nPenWidth = oLine.Layer.LineWidth
         Else
@@ -688,7 +688,7 @@ Public Class View2D
                             Convert.ToInt32(nXEnd), Convert.ToInt32(nYEnd))
             Next
         End If
-        oPen = Nothing
+        oPen.Dispose()
     End Sub
     Private Function Lenght(ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double) As Double
         Dim x As Double = x2 - x1
@@ -763,6 +763,7 @@ Public Class View2D
         oDimensionText.LineAlignment = StringAlignment.Far
         ' "{0:0}" rounds the value to a whole number; for example, 12.6 prints as 13.
         DrawText(g, String.Format("{0:0}", oLinearDimension.DimensionValue), oLinearDimension.FontName, oLinearDimension.TextHeight, TxtPoint(0), TxtPoint(1), oLinearDimension.TextColor, nRotationAngle, oDimensionText)
+        oDimensionText.Dispose()
 
 
     End Sub
@@ -815,6 +816,7 @@ Public Class View2D
         ' The length goes into a String parameter, so it prints with default Double formatting and
         ' is not rounded like the linear dimension. Size 8 and black are fixed here.
         DrawText(g, nDimensionLineLength, oAlignedDimension.FontName, 8, TxtPoint(0), TxtPoint(1), Color.Black, nRotationAngle, oDimensionText)
+        oDimensionText.Dispose()
 
     End Sub
     ''' <summary>
