@@ -722,7 +722,9 @@ Public Class frmSectionDatabase
         VedePisteet(2) = New Point(z0 + ArrowSize * 0.3, zkorkea + ArrowSize)
         g.FillPolygon(Brushes.Gray, VedePisteet)
 
-        g.DrawImage(My.Resources.Node_32, New Point(z0 - 10, y0 - 10))
+        Using oNodeImage As Drawing.Image = My.Resources.Node_32
+            g.DrawImage(oNodeImage, New Point(z0 - 10, y0 - 10))
+        End Using
         g.DrawString("C.G.", CoordFont, Brushes.Black, CSng(z0 + 10), CSng(y0 + 10), sfx)
         gr.Dispose()
         sfx.Dispose()
