@@ -102,4 +102,34 @@ Public Class PririTixTests
             v.DrawGraphics(g)
         End Using
     End Sub
+
+    Private Shared Function EmptyView() As View3D
+        Return New View3D With {.Size = New Size(600, 400), .Model = New clsModel(New clsVector3D(0, 0, -1, False), New clsVector3D(1, 0, 0, False), New clsVector3D(1, 2, -1, True))}
+    End Function
+
+    ' A new statics file: empty model with the start-up XY work plane and its snap grid.
+    <Fact>
+    Public Sub EmptyModelWithWorkPlaneGridPaints()
+        Dim v = EmptyView()
+        v.WorkPlane = New clsWorkPlane With {.BasePlane = clsWorkPlane.BasePlanes.XOY, .Elevation = 0, .GridSpacing = 1}
+        v.RefreshItems()
+        Paint(v)
+    End Sub
+
+    ' StaticsUI.UpdateModel centres the pivot after RefreshItems, also when the model holds nothing drawable.
+    <Fact>
+    Public Sub EmptyModelCentresThePivot()
+        Dim v = EmptyView()
+        v.RefreshItems()
+        v.CenterRotationPivot()
+    End Sub
+
+    ' A click released on the view before its first frame must not break the next paint.
+    <Fact>
+    Public Sub MouseUpBeforeFirstPaintKeepsTheViewPainting()
+        Dim v = EmptyView()
+        Dim oPic As Control = v.Controls.Find("pic", True)(0)
+        GetType(Control).GetMethod("OnMouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(oPic, {New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0)})
+        Paint(v)
+    End Sub
 End Class
