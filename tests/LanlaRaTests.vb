@@ -134,4 +134,20 @@ Public Class LanlaRaTests
         Dim nShare As Double = DarkColumns(oDiagram.FilePath, 55, 55).Skip(200).Take(750).Count(Function(n) n > 0) / 750.0
         Assert.InRange(nShare, 0.3, 0.85)
     End Sub
+
+    ' Every linear dimension (member and footing drawings) ends in a diagonal tick across each end.
+    <Fact>
+    Public Sub LinearDimensionDrawsItsEndTicks()
+        Dim oView As New View2D With {.PicWidth = 600, .PicHeight = 400}
+        oView.AddLinearDimension(New clsPoint2D(0, 0), New clsPoint2D(4, 0), clsLinearDimension.DimensionDirections.Horizontal, 2).DimensionLineExtension = 10
+        Using bmp As New Bitmap(600, 400), g = Graphics.FromImage(bmp)
+            g.Clear(Color.White)
+            oView.DrawGraphics(g)
+            ' The dimension line lies on row 160 from x 300 to 520 (scale 55, offsets 300 and 130); each
+            ' tick runs from 10 px right and above an end to 10 px left and below it.
+            For Each x As Integer In {300, 520}
+                Assert.True(Enumerable.Range(-1, 3).Any(Function(d) bmp.GetPixel(x + 5 + d, 155).R < 160), "no tick at x " & x)
+            Next
+        End Using
+    End Sub
 End Class
