@@ -125,6 +125,39 @@ Public Class JalmeTraTests
     End Sub
 
     <Fact>
+    Public Sub MissingSectionTakesTypeAndShapeFromTheDefaultSection()
+        Dim szReplacedBy As String = ""
+        Dim oSection As New clsSection(frmSectionDatabase.MaterialTypes.Steel, "Circular Hollow Sections", "CHS 1x1", szReplacedBy)
+        Dim oDefault As New clsSection(frmSectionDatabase.MaterialTypes.Steel, "IPE", "IPE 200")
+        Assert.Equal("IPE; IPE 200", szReplacedBy)
+        Assert.Equal(oDefault.SectionType, oSection.SectionType)
+        Assert.Equal(oDefault.Shape.Segments.Count, oSection.Shape.Segments.Count)
+    End Sub
+
+    <Fact>
+    Public Sub RebuildingACopiedConcreteMembersBarsLeavesTheOriginalsBars()
+        Dim oMember As New clsUIConcreteMember With {.TreeNode = New clsUITreeNodeMember}
+        oMember.Section = New clsSection(frmSectionDatabase.MaterialTypes.Concrete, "Rectangular", "300x500")
+        oMember.UpdateRebarTable()
+        Dim aBefore() As Double = oMember.MainRebarDiameters.ToArray()
+        Dim oCopy As clsUIConcreteMember = oMember.Clone()
+        oCopy.BottomCornerDiameter = 25
+        oCopy.UpdateRebarTable()
+        Assert.Equal(aBefore, oMember.MainRebarDiameters)
+    End Sub
+
+    <Fact>
+    Public Sub RebuildingACopiedFootingsBarsLeavesTheOriginalsBars()
+        Dim oFooting As New clsUIColumnFooting With {.TreeNode = New clsUITreeNodeColumnFooting}
+        oFooting.UpdateRebarTable()
+        Dim aBefore() As Double = oFooting.SlabXRebarY.ToArray()
+        Dim oCopy As clsUIColumnFooting = oFooting.Clone()
+        oCopy.Width = 2.4
+        oCopy.UpdateRebarTable()
+        Assert.Equal(aBefore, oFooting.SlabXRebarY)
+    End Sub
+
+    <Fact>
     Public Sub RefreshLoadCombinationsBuildsEurocodeFactorsForPermanentAndImposed()
         ' Finland, RC3: KFI = 1.1; dead load and imposed load category A (psi 0.7 / 0.5 / 0.3)
         Dim oCode = NewCode(DesignCode.NationalAnnexes.Finland, DesignCode.ReliabilityClasses.RC3, 0, 1)
