@@ -210,10 +210,18 @@ Partial Public Class StaticsUI
                                 GetLoadPoint(StartNodePoint, EndNodePoint, normal, UIContinuousLoad.EndPosition, UIContinuousLoad.PositionFrom)
 
                             If UIContinuousLoad.EndPosition < DesignCode.GeometryTolerance Then
-                                UIContinuousLoad.EndNode = StartNode
+                                If UIContinuousLoad.PositionFrom = clsMember.MemberEnds.Start Then
+                                    UIContinuousLoad.EndNode = StartNode
+                                Else
+                                    UIContinuousLoad.EndNode = EndNode
+                                End If
 
                             ElseIf UIContinuousLoad.EndPosition > distance - DesignCode.GeometryTolerance Then
-                                UIContinuousLoad.EndNode = EndNode
+                                If UIContinuousLoad.PositionFrom = clsMember.MemberEnds.Start Then
+                                    UIContinuousLoad.EndNode = EndNode
+                                Else
+                                    UIContinuousLoad.EndNode = StartNode
+                                End If
 
                             Else
                                 Dim nodeNearBy As clsNode = GetNodeCloseToDistance(
