@@ -54,6 +54,8 @@ Partial Public Class StaticsUI
                     Case Is = "TabPage_Properties" : Continue For
                     Case Is = "TabPage_Statics" : TabPage.Controls.Clear()
                     Case Else : TabControl_Element.TabPages.Remove(TabPage)
+                        TabPage.Controls.Clear()
+                        TabPage.Dispose()
                 End Select
             Next
         End If
