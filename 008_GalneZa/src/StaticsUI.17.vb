@@ -496,6 +496,7 @@ Partial Public Class StaticsUI
         Dim oGraphics As Graphics = Graphics.FromImage(oBitmap)
         oGraphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         oGDIView.DrawGraphics(oGraphics)
+        oGraphics.Dispose()
 
         'Save as png image
 
@@ -513,6 +514,7 @@ Partial Public Class StaticsUI
                 sFile.Close()
             End If
         End If
+        oBitmap.Dispose()
     End Sub
 
     Private Sub CaptureViewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CaptureViewToolStripMenuItem.Click
@@ -609,6 +611,7 @@ Partial Public Class StaticsUI
         ofrmReportTool.License = License
         If Not Reports.Count = 0 Then
             ofrmReportTool.ShowDialog(Me)
+            ofrmReportTool.Dispose()
             ofrmReportTool = Nothing
         End If
 
