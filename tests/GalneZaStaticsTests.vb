@@ -246,4 +246,72 @@ Public Class GalneZaStaticsTests
                         Assert.Equal(0, MessageBoxesDuring(Sub() Click(oUI, "ToolStripButton_RunAnalysis"), "torsion"))
                     End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ChangingTheLanguageRetitlesTheTrapezoidalLoadDialog()
+        Dim oUI = NewStatics()
+        Dim oFinnish As New LanguageDataBase With {.LanguageUI = LanguageDataBase.LanguageSelectionUI.Finnish}
+        oFinnish.InitializeArray()
+        oUI.oLanguage = oFinnish
+        oUI.UpdateLanguage()
+        Assert.Equal(oFinnish.GiveLine(708), CType(Member(oUI, "ofrmAddContinuousTrapezoidalLoad"), Form).Text)
+    End Sub
+
+    <Fact>
+    Public Sub DeselectingOneOfTwoMembersShowsTheResultsOfTheOtherOne()
+        Dim oUI = BuildFrame()
+        Click(oUI, "ToolStripButton_RunAnalysis")
+        Dim oColumn As clsUIMember = oUI.DataModel.MemberList(0)
+        Dim oBeam As clsUIMember = oUI.DataModel.MemberList(1)
+        oUI.SelectObject(oColumn.TreeNode, False)
+        oUI.SelectObject(oBeam.TreeNode, True)
+        oUI.SelectObject(oBeam.TreeNode, True) ' deselects the beam, the column stays selected
+        Dim oResults As ResultsMember = Member(oUI, "oResultsMember")
+        Assert.Equal(oColumn.Name, oResults.ModelObject.Name)
+    End Sub
+
+    <Fact>
+    Public Sub LoadMeasuredFromTheMemberEndStartsAtTheEndNode()
+        Dim oUI = BuildFrame()
+        Dim oAddLoad = Dialog(oUI, "ofrmAddContinuousTrapezoidalLoad")
+        CType(Member(oAddLoad, "TextBox_FzStart"), TextBox).Text = "-2"
+        Click(oAddLoad, "Button_OK")
+        Snap(oUI, MemberLine(oUI, oUI.DataModel.MemberList(1)))
+        ' As a saved model gives it: the whole beam, positions measured from its end (4, 0, 3).
+        Dim oLine As clsUIContinuousTrapezoidalLoad = oUI.DataModel.LoadList.Find(Function(l) TypeOf l Is clsUIContinuousTrapezoidalLoad AndAlso Not TypeOf l Is clsUISelfWeight)
+        oLine.PositionFrom = clsMember.MemberEnds.Finish
+        oUI.UpdateModel(False)
+        Dim oLoad = oUI.oModel.Elements.OfType(Of clsContinuousTrapezoidalLoad)().Single(Function(l) l.Id = oLine.Id)
+        Assert.Equal(4.0, oLoad.StartNode.x, 6)
+        Assert.Equal(0.0, oLoad.EndNode.x, 6)
+    End Sub
+
+    <Fact>
+    Public Sub MomentFinderTakesTheMomentClosestToMidspan()
+        ' A point load at midspan (triangle, 100 at 0.5) with unevenly spaced result points:
+        ' the point at 0.49 is the closest to midspan, the one at 0.6 only the second closest.
+        Dim oBeam As New clsBeam With {.StartNode = New clsNode(0, 0, 0), .EndNode = New clsNode(1, 0, 0)}
+        Dim oResult As New clsBeamResults
+        For Each x In {0.0, 0.1, 0.2, 0.3, 0.49, 0.6, 1.0}
+            oResult.MomentPoints.Add(New clsResultVector(x, New clsVector3D(0, 100 * (1 - 2 * Math.Abs(x - 0.5)), 0)))
+        Next
+        oBeam.Results.Add(oResult)
+        Dim oFinder As New MomentFinder With {.Beam = oBeam}
+        oFinder.CalculateDistributions(False)
+        Assert.Equal(3, oFinder.MyDistributionTypes(0)) ' 3 = triangle
+    End Sub
+
+    <Fact>
+    Public Sub UndoAfterTwoNewMembersRemovesOnlyTheSecond()
+        Dim oUI = NewStatics()
+        Dim oAddMember = Dialog(oUI, "ofrmAddMember")
+        Click(oAddMember, "Button_Draw")
+        Snap(oUI, New clsPoint3D(0, 0, 0), New clsPoint3D(0, 0, 3))
+        Click(oAddMember, "Button_Draw")
+        Snap(oUI, New clsPoint3D(0, 0, 3), New clsPoint3D(4, 0, 3))
+        Click(oUI, "UndoToolStripMenuItem")
+        Assert.Equal(3.0, oUI.DataModel.MemberList.Single().Lenght, 6)
+        Click(oUI, "RedoToolStripMenuItem")
+        Assert.Equal(2, oUI.DataModel.MemberList.Count)
+    End Sub
 End Class
