@@ -151,7 +151,7 @@ Public Class PropertiesColumnFooting
     ''' Runs on Leave, not on every keystroke; only names that differ are written.
     ''' </summary>
     Private Sub TextBoxName_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TextBoxName.Leave
-        If Me.AllowUpdate = False Then Exit Sub
+        If Me.AllowUpdate = False Or (MultipleSelected And Me.TextBoxName.Text = "") Then Exit Sub
 
         For Each oSelObj As clsUIColumnFooting In Me.SelectedUIObjects
 

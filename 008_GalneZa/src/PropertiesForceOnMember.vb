@@ -298,7 +298,7 @@ Public Class PropertiesForceOnMember
     End Sub
 
     Private Sub TextBox_Fy_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_Fy.Leave
-        If Me.AllowUpdate = True Then
+        If Me.AllowUpdate = True AndAlso Not (Me.MultipleSelected AndAlso Me.TextBox_Fy.Text = "") Then
             Dim oLoad As clsUIForceOnMember
             For Each oObject As clsUIObject In Me.SelectedUIObjects
                 oLoad = oObject
@@ -325,7 +325,7 @@ Public Class PropertiesForceOnMember
     End Sub
 
     Private Sub TextBox_Fz_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_Fz.Leave
-        If Me.AllowUpdate = True Then
+        If Me.AllowUpdate = True AndAlso Not (Me.MultipleSelected AndAlso Me.TextBox_Fz.Text = "") Then
             Dim oLoad As clsUIForceOnMember
             For Each oObject As clsUIObject In Me.SelectedUIObjects
                 oLoad = oObject
@@ -352,7 +352,7 @@ Public Class PropertiesForceOnMember
     End Sub
 
     Private Sub TextBox_mx_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_Mx.Leave
-        If Me.AllowUpdate = True Then
+        If Me.AllowUpdate = True AndAlso Not (Me.MultipleSelected AndAlso Me.TextBox_Mx.Text = "") Then
             Dim oLoad As clsUIForceOnMember
             For Each oObject As clsUIObject In Me.SelectedUIObjects
                 oLoad = oObject
@@ -378,7 +378,7 @@ Public Class PropertiesForceOnMember
     End Sub
 
     Private Sub TextBox_my_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_My.Leave
-        If Me.AllowUpdate = True Then
+        If Me.AllowUpdate = True AndAlso Not (Me.MultipleSelected AndAlso Me.TextBox_My.Text = "") Then
             Dim oLoad As clsUIForceOnMember
             For Each oObject As clsUIObject In Me.SelectedUIObjects
                 oLoad = oObject
@@ -404,7 +404,7 @@ Public Class PropertiesForceOnMember
     End Sub
 
     Private Sub TextBox_mz_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_Mz.Leave
-        If Me.AllowUpdate = True Then
+        If Me.AllowUpdate = True AndAlso Not (Me.MultipleSelected AndAlso Me.TextBox_Mz.Text = "") Then
             Dim oLoad As clsUIForceOnMember
             For Each oObject As clsUIObject In Me.SelectedUIObjects
                 oLoad = oObject
@@ -452,7 +452,7 @@ Public Class PropertiesForceOnMember
     End Sub
 
     Private Sub TextBox_Location_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_Location.Leave
-        If Me.AllowUpdate = True Then
+        If Me.AllowUpdate = True AndAlso Not (Me.MultipleSelected AndAlso Me.TextBox_Location.Text = "") Then
             Dim oLoad As clsUIForceOnMember
             For Each oObject As clsUIObject In Me.SelectedUIObjects
                 oLoad = oObject

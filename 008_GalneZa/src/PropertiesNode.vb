@@ -72,6 +72,7 @@ Public Class PropertiesNode
     ''' </summary>
     Private Sub TextBoxName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_Name.Leave
         If AllowUpdate = False Then Exit Sub
+        If MultipleSelected And TextBox_Name.Text = "" Then Exit Sub
         If SelectedUIObjects.Count = 0 Then Exit Sub
         If Not SelectedUIObjects(0) Is Nothing Then
             Dim oUINode As JalmeTra.clsUINode = CType(CObj(SelectedUIObjects(0)), JalmeTra.clsUINode)
