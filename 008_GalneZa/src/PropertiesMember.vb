@@ -514,9 +514,9 @@ Public Class PropertiesMember
     End Sub
 
     ''' <summary>
-    ''' Collects all six start checkboxes, so a change to one box writes every start flag.
+    ''' Collects all six start checkboxes; with several members selected only flag iFlag is written.
     ''' </summary>
-    Private Sub SetReleasesStart()
+    Private Sub SetReleasesStart(ByVal iFlag As Integer)
         'Starts
         Dim sStartReleases As String = ""
         Dim A_XS As Integer = BooleanToInteger(CheckBox_UXs.Checked)
@@ -527,17 +527,23 @@ Public Class PropertiesMember
         Dim D_ZS As Integer = BooleanToInteger(CheckBox_RZs.Checked)
 
         ' Must keep the field order that setReleaseCheckBoxes reads. With only Rz checked this
-        ' gives "0;0;0;0;0;1". Every selected member receives the same string, which overwrites
-        ' its own start releases.
+        ' gives "0;0;0;0;0;1". With one member selected the whole string is written.
         sStartReleases = A_XS & ";" & A_YS & ";" & A_ZS & ";" & D_XS & ";" & D_YS & ";" & D_ZS
 
         For Each uiMember As clsUIMember In Me._oSelectedUIObjects
-            uiMember.StartRelease = sStartReleases
+            If MultipleSelected And uiMember.StartRelease.Contains(";") Then
+                ' With several members only the flag of the box that changed is written.
+                Dim s() As String = uiMember.StartRelease.Split(";")
+                s(iFlag) = sStartReleases.Split(";")(iFlag)
+                uiMember.StartRelease = String.Join(";", s)
+            Else
+                uiMember.StartRelease = sStartReleases
+            End If
         Next
         UIControl.UpdateModel(False)
     End Sub
 
-    Private Sub SetReleasesEnd()
+    Private Sub SetReleasesEnd(ByVal iFlag As Integer)
         'Ends
         Dim sEndReleases As String = ""
         Dim A_XE As Integer = BooleanToInteger(CheckBox_UXe.Checked)
@@ -547,63 +553,69 @@ Public Class PropertiesMember
         Dim D_YE As Integer = BooleanToInteger(CheckBox_RYe.Checked)
         Dim D_ZE As Integer = BooleanToInteger(CheckBox_RZe.Checked)
 
-        ' Same order as the start string. Every selected member gets this end string.
+        ' Same order as the start string.
         sEndReleases = A_XE & ";" & A_YE & ";" & A_ZE & ";" & D_XE & ";" & D_YE & ";" & D_ZE
 
         For Each uiMember As clsUIMember In Me._oSelectedUIObjects
-            uiMember.EndRelease = sEndReleases
+            If MultipleSelected And uiMember.EndRelease.Contains(";") Then
+                Dim s() As String = uiMember.EndRelease.Split(";")
+                s(iFlag) = sEndReleases.Split(";")(iFlag)
+                uiMember.EndRelease = String.Join(";", s)
+            Else
+                uiMember.EndRelease = sEndReleases
+            End If
         Next
         UIControl.UpdateModel(False)
     End Sub
 
     Private Sub CheckBox_UXs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_UXs.CheckedChanged
         If AllowUpdate = True Then
-            SetReleasesStart()
+            SetReleasesStart(0)
         End If
     End Sub
 
     Private Sub CheckBox_UYs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_UYs.CheckedChanged
-        If AllowUpdate = True Then SetReleasesStart()
+        If AllowUpdate = True Then SetReleasesStart(1)
     End Sub
 
     Private Sub CheckBox_UZs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_UZs.CheckedChanged
-        If AllowUpdate = True Then SetReleasesStart()
+        If AllowUpdate = True Then SetReleasesStart(2)
     End Sub
 
     Private Sub CheckBox_RXs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_RXs.CheckedChanged
-        If AllowUpdate = True Then SetReleasesStart()
+        If AllowUpdate = True Then SetReleasesStart(3)
     End Sub
 
     Private Sub CheckBox_RYs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_RYs.CheckedChanged
-        If AllowUpdate = True Then SetReleasesStart()
+        If AllowUpdate = True Then SetReleasesStart(4)
     End Sub
 
     Private Sub CheckBox_RZs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_RZs.CheckedChanged
-        If AllowUpdate = True Then SetReleasesStart()
+        If AllowUpdate = True Then SetReleasesStart(5)
     End Sub
 
     Private Sub CheckBox_UXe_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_UXe.CheckedChanged
-        If AllowUpdate = True Then SetReleasesEnd()
+        If AllowUpdate = True Then SetReleasesEnd(0)
     End Sub
 
     Private Sub CheckBox_UYe_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_UYe.CheckedChanged
-        If AllowUpdate = True Then SetReleasesEnd()
+        If AllowUpdate = True Then SetReleasesEnd(1)
     End Sub
 
     Private Sub CheckBox_UZe_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_UZe.CheckedChanged
-        If AllowUpdate = True Then SetReleasesEnd()
+        If AllowUpdate = True Then SetReleasesEnd(2)
     End Sub
 
     Private Sub CheckBox_RXe_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_RXe.CheckedChanged
-        If AllowUpdate = True Then SetReleasesEnd()
+        If AllowUpdate = True Then SetReleasesEnd(3)
     End Sub
 
     Private Sub CheckBox_RYe_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_RYe.CheckedChanged
-        If AllowUpdate = True Then SetReleasesEnd()
+        If AllowUpdate = True Then SetReleasesEnd(4)
     End Sub
 
     Private Sub CheckBox_RZe_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_RZe.CheckedChanged
-        If AllowUpdate = True Then SetReleasesEnd()
+        If AllowUpdate = True Then SetReleasesEnd(5)
     End Sub
 
     Private Sub Label20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_StartNode.Click
