@@ -1,0 +1,82 @@
+Imports System.Reflection
+Imports Xunit
+Imports GalneZa
+Imports JalmeTra
+Imports ZenneVan
+
+' Edits in the statics tab's Properties panels and add dialogs, as a user makes them.
+Public Class GalneZaPropertiesTests
+    ' Beam (0,0,0)-(4,0,0) with a fixed support drawn at each end, named "Left" and "Right" in the dialog.
+    Private Shared Function BeamOnTwoSupports() As StaticsUI
+        Dim oUI = NewStatics()
+        Dim oAddMember = Dialog(oUI, "ofrmAddMember")
+        Click(oAddMember, "Button_Draw")
+        Snap(oUI, New clsPoint3D(0, 0, 0), New clsPoint3D(4, 0, 0))
+        Dim oAddSupport = Dialog(oUI, "ofrmAddSupport")
+        For Each oEnd In {New With {.Name = "Left", .X = 0.0}, New With {.Name = "Right", .X = 4.0}}
+            CType(Member(oAddSupport, "TextBox_Name"), TextBox).Text = oEnd.Name
+            Click(oAddSupport, "Button_Draw")
+            Snap(oUI, New clsPoint3D(oEnd.X, 0, 0))
+        Next
+        Return oUI
+    End Function
+
+    ' Selects all of aObjects as ctrl-clicks in the tree do and returns the Properties panel shown.
+    Private Shared Function SelectAll(ByVal oUI As StaticsUI, ByVal aObjects As IEnumerable(Of clsUIObject)) As Control
+        oUI.SelectObject(Nothing, False)
+        For Each oObject In aObjects
+            oUI.SelectObject(oObject.TreeNode, True)
+        Next
+        Return CType(Member(oUI, "TabPage_Properties"), TabPage).Controls(0)
+    End Function
+
+    ' Focus leaving a box, as a tab through it does.
+    Private Shared Sub LeaveBox(ByVal oBox As Control)
+        GetType(Control).GetMethod("OnLeave", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(oBox, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub DrawnSupportsKeepTheTypedNames()
+        Dim oUI = BeamOnTwoSupports()
+        Assert.Equal({"Left", "Right"}, oUI.DataModel.SupportList.Select(Function(s) s.Name))
+    End Sub
+
+    <Fact>
+    Public Sub TickingOneReleaseBoxOfTwoSupportsKeepsTheirOtherFixities()
+        Dim oUI = BeamOnTwoSupports()
+        Dim oPanel = SelectAll(oUI, oUI.DataModel.SupportList)
+        Assert.IsType(Of PropertiesSupport)(oPanel)
+        CType(Member(oPanel, "CheckBox_UX"), CheckBox).Checked = True
+        Assert.All(oUI.DataModel.SupportList, Sub(s) Assert.True(s.TX And s.TY And s.TZ And s.RX And s.RY And s.RZ))
+    End Sub
+
+    <Fact>
+    Public Sub TabbingThroughBlankForceBoxesKeepsEachSelectedLoadsValues()
+        Dim oUI = BeamOnTwoSupports()
+        Dim oAddForce = Dialog(oUI, "ofrmAddForceOnMember")
+        For Each dFz In {-5.0, -7.0}
+            CType(Member(oAddForce, "TextBox_Fz"), TextBox).Text = dFz.ToString()
+            CType(Member(oAddForce, "RadioButtonMid"), RadioButton).Checked = True
+            Click(oAddForce, "Button_OK")
+            Snap(oUI, MemberLine(oUI, oUI.DataModel.MemberList(0)))
+        Next
+        Dim aLoads = oUI.DataModel.LoadList.OfType(Of clsUIForceOnMember)().ToList()
+        Dim oPanel = SelectAll(oUI, aLoads)
+        Assert.IsType(Of PropertiesForceOnMember)(oPanel)
+        For Each sBox In {"TextBox_Name", "TextBox_Fz"}
+            LeaveBox(Member(oPanel, sBox))
+        Next
+        Assert.Equal({-5.0, -7.0}, aLoads.Select(Function(l) l.FZ))
+        Assert.DoesNotContain(aLoads, Function(l) l.Name = "")
+    End Sub
+
+    <Fact>
+    Public Sub FootingNarrowerThanItsPierIsRefused()
+        Dim oUI = BeamOnTwoSupports()
+        Dim oAddFooting = Dialog(oUI, "ofrmAddColumnFooting")
+        CType(Member(oAddFooting, "TextBox_Width"), TextBox).Text = "0.1"
+        Assert.Equal(1, MessageBoxesDuring(Sub() Click(oAddFooting, "btnOK")))
+        Assert.Empty(oUI.oGDIView.SnapRequests)
+    End Sub
+End Class
