@@ -23,9 +23,8 @@ Public Class GalneZaPropertiesTests
 
     ' Selects all of aObjects as ctrl-clicks in the tree do and returns the Properties panel shown.
     Private Shared Function SelectAll(ByVal oUI As StaticsUI, ByVal aObjects As IEnumerable(Of clsUIObject)) As Control
-        oUI.SelectObject(Nothing, False)
         For Each oObject In aObjects
-            oUI.SelectObject(oObject.TreeNode, True)
+            oUI.SelectObject(oObject.TreeNode, oObject IsNot aObjects.First())
         Next
         Return CType(Member(oUI, "TabPage_Properties"), TabPage).Controls(0)
     End Function
@@ -55,8 +54,8 @@ Public Class GalneZaPropertiesTests
     Public Sub TabbingThroughBlankForceBoxesKeepsEachSelectedLoadsValues()
         Dim oUI = BeamOnTwoSupports()
         Dim oAddForce = Dialog(oUI, "ofrmAddForceOnMember")
-        For Each dFz In {-5.0, -7.0}
-            CType(Member(oAddForce, "TextBox_Fz"), TextBox).Text = dFz.ToString()
+        For Each dFx In {-5.0, -7.0}
+            CType(Member(oAddForce, "TextBox_Fx"), TextBox).Text = dFx.ToString()
             CType(Member(oAddForce, "RadioButtonMid"), RadioButton).Checked = True
             Click(oAddForce, "Button_OK")
             Snap(oUI, MemberLine(oUI, oUI.DataModel.MemberList(0)))
@@ -64,10 +63,10 @@ Public Class GalneZaPropertiesTests
         Dim aLoads = oUI.DataModel.LoadList.OfType(Of clsUIForceOnMember)().ToList()
         Dim oPanel = SelectAll(oUI, aLoads)
         Assert.IsType(Of PropertiesForceOnMember)(oPanel)
-        For Each sBox In {"TextBox_Name", "TextBox_Fz"}
+        For Each sBox In {"TextBox_Name", "TextBox_Fx"}
             LeaveBox(Member(oPanel, sBox))
         Next
-        Assert.Equal({-5.0, -7.0}, aLoads.Select(Function(l) l.FZ))
+        Assert.Equal({-5.0, -7.0}, aLoads.Select(Function(l) l.FX))
         Assert.DoesNotContain(aLoads, Function(l) l.Name = "")
     End Sub
 
