@@ -382,7 +382,7 @@ Public Class ConcreteMemeberStabilityParameters
         ' Same behaviour as the Y check box.
         If CheckBox_ManZ.Checked = True Then
             TextBox_ManLenghtZ.Enabled = True
-            UIObject.ManualBucklingLenghtZ = TextBox_ManLenghtZ.Text
+            UIObject.ManualBucklingLenghtZ = ZenneVan.clsTextConversion.StringToDouble(TextBox_ManLenghtZ.Text)
             UIObject.UseManualBucklingLenghtZ = True
         End If
         If CheckBox_ManZ.Checked = False Then
