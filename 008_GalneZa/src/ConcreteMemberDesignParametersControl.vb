@@ -40,7 +40,7 @@ Public Class ConcreteMemberDesignParametersControl
 
         ' Add any initialization after the InitializeComponent() call.
         UIObject = oUIObject
-        UpdateLanguage()
+        If UIControl IsNot Nothing Then UpdateLanguage()
     End Sub
 
     Sub New()
