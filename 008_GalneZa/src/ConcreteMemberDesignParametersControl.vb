@@ -346,14 +346,14 @@ Public Class ConcreteMemberDesignParametersControl
     End Sub
 
     Private Sub RadioButtonManWidth_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonManWidth.CheckedChanged
-        If AllowModelUpdate = True AndAlso Not UIObject Is Nothing Then
+        If AllowModelUpdate = True AndAlso RadioButtonManWidth.Checked AndAlso Not UIObject Is Nothing Then
             UIObject.UseManualMemberwidth = True
             UpdateModel()
         End If
     End Sub
 
     Private Sub RadioButtonAutoWith_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonAutoWith.CheckedChanged
-        If AllowModelUpdate = True AndAlso Not UIObject Is Nothing Then
+        If AllowModelUpdate = True AndAlso RadioButtonAutoWith.Checked AndAlso Not UIObject Is Nothing Then
             UIObject.UseManualMemberwidth = False
             UpdateModel()
         End If
