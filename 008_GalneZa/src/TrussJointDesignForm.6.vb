@@ -109,6 +109,7 @@ Partial Public Class TrussJointDesignForm
                 End If
             End If
         End If
+        oSectionForm.Dispose()
     End Sub
 
     Private Sub ButtonVertical4SelectSection_Click(sender As System.Object, e As System.EventArgs) Handles ButtonVertical4SelectSection.Click
@@ -141,6 +142,7 @@ Partial Public Class TrussJointDesignForm
                 End If
             End If
         End If
+        oSectionForm.Dispose()
     End Sub
 
     ''' <summary>
@@ -175,6 +177,7 @@ Partial Public Class TrussJointDesignForm
                 End If
             End If
         End If
+        oSectionForm.Dispose()
     End Sub
 
     ''' <summary>
@@ -196,6 +199,7 @@ Partial Public Class TrussJointDesignForm
                 CalculateElement()
             End If
         End If
+        oMaterialBase.Dispose()
     End Sub
 
     Private Sub ButtonDiagonal2SelectMaterial_Click(sender As System.Object, e As System.EventArgs) Handles ButtonDiagonal2SelectMaterial.Click
@@ -213,6 +217,7 @@ Partial Public Class TrussJointDesignForm
                 CalculateElement()
             End If
         End If
+        oMaterialBase.Dispose()
     End Sub
 
     Private Sub ButtonDVertical3SelectMaterial_Click(sender As System.Object, e As System.EventArgs) Handles ButtonDVertical3SelectMaterial.Click
@@ -230,6 +235,7 @@ Partial Public Class TrussJointDesignForm
                 CalculateElement()
             End If
         End If
+        oMaterialBase.Dispose()
     End Sub
 
     Private Sub ButtonVertical4SelectMaterial_Click(sender As System.Object, e As System.EventArgs) Handles ButtonVertical4SelectMaterial.Click
@@ -247,6 +253,7 @@ Partial Public Class TrussJointDesignForm
                 CalculateElement()
             End If
         End If
+        oMaterialBase.Dispose()
     End Sub
 
     Private Sub ButtonChordSelectMaterial_Click(sender As System.Object, e As System.EventArgs) Handles ButtonChordSelectMaterial.Click
@@ -264,6 +271,7 @@ Partial Public Class TrussJointDesignForm
                 CalculateElement()
             End If
         End If
+        oMaterialBase.Dispose()
     End Sub
 
 #End Region
