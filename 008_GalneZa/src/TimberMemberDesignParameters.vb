@@ -121,8 +121,10 @@ Public Class TimberMemberDesignParameters
         Dim oComboBox As ComboBox = sender
         ' The stored value is the list position, so the order of LoadDurationClassNames fixes its
         ' meaning. With nothing selected this is -1.
-        Me._oUIObject.LoadDuration = ComboBox_LoadDuration.SelectedIndex
-        Call Me.UpdateModel()
+        If Not Me._oUIObject Is Nothing Then
+            Me._oUIObject.LoadDuration = ComboBox_LoadDuration.SelectedIndex
+            Call Me.UpdateModel()
+        End If
     End Sub
 
     Private Sub ComboBox_ServiceClass_SelectedIndexChanged(ByVal sender As System.Object, _
