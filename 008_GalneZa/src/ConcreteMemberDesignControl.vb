@@ -133,6 +133,8 @@ Public Class ConcreteMemberDesignControl
 
         If UIControl.ResultsAreValid = False Then
             arrRatioCurve = Nothing
+            Label_MaxRatio.Text = ""
+            PictureBox_IsOK.BackgroundImage = Nothing
             Exit Sub
         End If
 

@@ -163,8 +163,8 @@ Public Class SteelMemberDesignControl
 
         If Beam Is Nothing Then Exit Sub
 
-        ' Invalid results return early, before the report path, item texts and OK mark are
-        ' touched.
+        ' Invalid results clear the curves, ratio label and OK mark and return early, before the
+        ' report path and item texts are touched.
         If UIControl.ResultsAreValid = False Then
             arrRatioCurve = Nothing
             arrDisplChCurve = Nothing
@@ -172,6 +172,8 @@ Public Class SteelMemberDesignControl
             arrDisplQPCurve = Nothing
             StressTables.Clear()
             StressNames.Clear()
+            Label_MaxRatio.Text = ""
+            PictureBox_IsOK.BackgroundImage = Nothing
             Exit Sub
         End If
 
