@@ -224,4 +224,76 @@ Public Class GalneZaDesignTests
             IO.File.Delete(sFile)
         End Try
     End Sub
+
+    ' The standalone truss joint module as frmMain.CreateNewTrussJoint builds it, shown in a host window.
+    Private Shared Function NewTrussJointForm() As TrussJointDesignForm
+        Dim oHost As New Form With {.Width = 1200, .Height = 800}
+        Dim oModule As New DesignModule With {.oLanguage = Language(), .oMainform = oHost, .DesignCode = New DesignCode, .DesignUI = New TrussJointDesignForm, .License = True}
+        oHost.Controls.Add(oModule)
+        oModule.Dock = DockStyle.Fill
+        oHost.Show()
+        Application.DoEvents()
+        Return oModule.DesignUI
+    End Function
+
+    <Fact>
+    Public Sub ShowingAMemberAfterAnotherKeepsItsManualBucklingLength()
+        Dim oUI = AnalysedFrame()
+        ' A second steel column (3,0,0)-(3,0,3).
+        Dim oAddMember = Dialog(oUI, "ofrmAddMember")
+        CType(Member(oAddMember, "ComboBox_MemberType"), ComboBox).SelectedIndex = 0
+        Click(oAddMember, "Button_Draw")
+        Snap(oUI, New clsPoint3D(3, 0, 0), New clsPoint3D(3, 0, 3))
+        Dim oFirst As clsUIMember = oUI.DataModel.MemberList(0), oSecond As clsUIMember = oUI.DataModel.MemberList(3)
+        Dim oStability = Member(oUI, "oSteelMemberStabilityParameters")
+        ' The first column gets a manual Y length of 3 m, the second the factor 0.7.
+        oUI.SelectObject(oFirst.TreeNode, False)
+        CType(Member(oStability, "CheckBox_ManY"), CheckBox).Checked = True
+        CType(Member(oStability, "TextBox_ManLenghtY"), TextBox).Text = "3"
+        oUI.SelectObject(oSecond.TreeNode, False)
+        CType(Member(oStability, "BYLenghtN07"), RadioButton).Checked = True
+        oUI.SelectObject(oFirst.TreeNode, False)
+        Assert.True(oFirst.UseManualBucklingLenghtY)
+        Assert.Equal(3.0, oFirst.ManualBucklingLenghtY, 6)
+    End Sub
+
+    <Fact>
+    Public Sub TickingManualLateralBucklingWithAnEmptyLengthBox()
+        Dim oUI = AnalysedFrame()
+        Dim oColumn As clsUIMember = oUI.DataModel.MemberList(0)
+        oUI.SelectObject(oColumn.TreeNode, False)
+        Dim oLTB = Member(oUI, "oSteelMemberLateralBucklingParameters")
+        Dim oManual As CheckBox = Member(oLTB, "CheckBox_ManLTBUpper")
+        oManual.Checked = True
+        CType(Member(oLTB, "LTBUManual"), TextBox).Text = ""
+        oManual.Checked = False
+        oManual.Checked = True
+        Assert.True(oColumn.UseManualLTBUpper)
+    End Sub
+
+    <Fact>
+    Public Sub RebarMaterialsAreListedOnceAfterShowingTheBeamAgain()
+        Dim oUI = AnalysedFrame()
+        Dim oBeam As clsUIMember = oUI.DataModel.MemberList(2)
+        oUI.SelectObject(oBeam.TreeNode, False)
+        oUI.SelectObject(oUI.DataModel.MemberList(0).TreeNode, False)
+        oUI.SelectObject(oBeam.TreeNode, False)
+        Dim oRebar As ComboBox = Member(Member(oUI, "oConcreteMemberDesignParameters"), "ComboBox_RebarMaterial")
+        Assert.Equal(clsMaterial.GetAvailableMaterials(clsMaterial.MaterialTypes.Rebar).Length, oRebar.Items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub OverlapWithAnEmptyOverlapFieldIsStillAnOverlap()
+        Dim oForm = NewTrussJointForm()
+        CType(Member(oForm, "TextBoxOverlap"), TextBox).Text = ""
+        CType(Member(oForm, "RadioButtonOverlap"), RadioButton).Checked = True
+        Assert.True(oForm.oJoint.g < 0)
+    End Sub
+
+    <Fact>
+    Public Sub TrussJointResultsNameTheVerticals()
+        Dim oForm = NewTrussJointForm()
+        Assert.Equal(oForm.oLanguage.GiveLine(743) & " 3", CType(Member(oForm, "LabelDiagonal3"), Label).Text)
+        Assert.Equal(oForm.oLanguage.GiveLine(743) & " 4", CType(Member(oForm, "LabelDiagonal4"), Label).Text)
+    End Sub
 End Class
