@@ -776,8 +776,8 @@ Partial Public Class SteelSection
                                 CmzAnima_S = "0.95 + 0.05&alpha;<Sub>h</Sub>(1+2&psi;)"
                             End If
                             If Me.Mzdist = 3 Then
-                                Cmz = 0.95 - 0.1 * alpha_h_z * (1 + 2 * RatioMz1)
-                                CmzAnima_S = "0.95 + 0.1&alpha;<Sub>h</Sub>(1+2&psi;)"
+                                Cmz = 0.9 + 0.1 * alpha_h_z * (1 + 2 * RatioMz1)
+                                CmzAnima_S = "0.9 + 0.1&alpha;<Sub>h</Sub>(1+2&psi;)"
                             End If
                         End If
                     End If
