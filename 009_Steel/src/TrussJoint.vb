@@ -156,50 +156,50 @@ Partial Public Class TrussJoint
             If Me.VerticalUpper.StartNode.Name = Me.JointNode.Name Then
                 N3 = Me.VerticalUpper.Results(CombinationNumber).ForcePoints(0).Vector.i
                 M3 = Math.Cos(2 * Math.PI * Me.Alfa3Deg / 360) * Me.VerticalUpper.Results(CombinationNumber).MomentPoints(0).Vector.j + Math.Sin(2 * Math.PI * Me.Alfa3Deg / 360) * Me.VerticalUpper.Results(CombinationNumber).MomentPoints(0).Vector.k
-                M3op = Math.Sin(2 * Math.PI * Me.Alfa3Deg / 360) * Me.VerticalUpper.Results(CombinationNumber).MomentPoints(0).Vector.j + Math.Cos(2 * Math.PI * Me.Alfa3Deg / 360) * Me.VerticalUpper.Results(CombinationNumber).MomentPoints(0).Vector.k
+                M3op = -Math.Sin(2 * Math.PI * Me.Alfa3Deg / 360) * Me.VerticalUpper.Results(CombinationNumber).MomentPoints(0).Vector.j + Math.Cos(2 * Math.PI * Me.Alfa3Deg / 360) * Me.VerticalUpper.Results(CombinationNumber).MomentPoints(0).Vector.k
             End If
             If Me.VerticalUpper.EndNode.Name = Me.JointNode.Name Then
                 ' The last moment point is indexed with ForcePoints.Count, so MomentPoints
                 ' must hold at least as many points as ForcePoints.
                 N3 = Me.VerticalUpper.Results(CombinationNumber).ForcePoints(Me.VerticalUpper.Results(CombinationNumber).ForcePoints.Count - 1).Vector.i
                 M3 = Math.Cos(2 * Math.PI * Me.Alfa3Deg / 360) * Me.VerticalUpper.Results(CombinationNumber).MomentPoints(Me.VerticalUpper.Results(CombinationNumber).ForcePoints.Count - 1).Vector.j + Math.Sin(2 * Math.PI * Me.Alfa3Deg / 360) * Me.VerticalUpper.Results(CombinationNumber).MomentPoints(Me.VerticalUpper.Results(CombinationNumber).ForcePoints.Count - 1).Vector.k
-                M3op = Math.Sin(2 * Math.PI * Me.Alfa3Deg / 360) * Me.VerticalUpper.Results(CombinationNumber).MomentPoints(Me.VerticalUpper.Results(CombinationNumber).ForcePoints.Count - 1).Vector.j + Math.Cos(2 * Math.PI * Me.Alfa3Deg / 360) * Me.VerticalUpper.Results(CombinationNumber).MomentPoints(Me.VerticalUpper.Results(CombinationNumber).ForcePoints.Count - 1).Vector.k
+                M3op = -Math.Sin(2 * Math.PI * Me.Alfa3Deg / 360) * Me.VerticalUpper.Results(CombinationNumber).MomentPoints(Me.VerticalUpper.Results(CombinationNumber).ForcePoints.Count - 1).Vector.j + Math.Cos(2 * Math.PI * Me.Alfa3Deg / 360) * Me.VerticalUpper.Results(CombinationNumber).MomentPoints(Me.VerticalUpper.Results(CombinationNumber).ForcePoints.Count - 1).Vector.k
             End If
         End If
         If IsNothing(Me.VerticalLower) = False Then
             If Me.VerticalLower.StartNode.Name = Me.JointNode.Name Then
                 N4 = Me.VerticalLower.Results(CombinationNumber).ForcePoints(0).Vector.i
                 M4 = Math.Cos(2 * Math.PI * Me.Alfa4Deg / 360) * Me.VerticalLower.Results(CombinationNumber).MomentPoints(0).Vector.j + Math.Sin(2 * Math.PI * Me.Alfa4Deg / 360) * Me.VerticalLower.Results(CombinationNumber).MomentPoints(0).Vector.k
-                M4op = Math.Sin(2 * Math.PI * Me.Alfa4Deg / 360) * Me.VerticalLower.Results(CombinationNumber).MomentPoints(0).Vector.j + Math.Cos(2 * Math.PI * Me.Alfa4Deg / 360) * Me.VerticalLower.Results(CombinationNumber).MomentPoints(0).Vector.k
+                M4op = -Math.Sin(2 * Math.PI * Me.Alfa4Deg / 360) * Me.VerticalLower.Results(CombinationNumber).MomentPoints(0).Vector.j + Math.Cos(2 * Math.PI * Me.Alfa4Deg / 360) * Me.VerticalLower.Results(CombinationNumber).MomentPoints(0).Vector.k
             End If
             If Me.VerticalLower.EndNode.Name = Me.JointNode.Name Then
                 N4 = Me.VerticalLower.Results(CombinationNumber).ForcePoints(Me.VerticalLower.Results(CombinationNumber).ForcePoints.Count - 1).Vector.i
                 M4 = Math.Cos(2 * Math.PI * Me.Alfa4Deg / 360) * Me.VerticalLower.Results(CombinationNumber).MomentPoints(Me.VerticalLower.Results(CombinationNumber).ForcePoints.Count - 1).Vector.j + Math.Sin(2 * Math.PI * Me.Alfa4Deg / 360) * Me.VerticalLower.Results(CombinationNumber).MomentPoints(Me.VerticalLower.Results(CombinationNumber).ForcePoints.Count - 1).Vector.k
-                M4op = Math.Sin(2 * Math.PI * Me.Alfa4Deg / 360) * Me.VerticalLower.Results(CombinationNumber).MomentPoints(Me.VerticalLower.Results(CombinationNumber).ForcePoints.Count - 1).Vector.j + Math.Cos(2 * Math.PI * Me.Alfa4Deg / 360) * Me.VerticalLower.Results(CombinationNumber).MomentPoints(Me.VerticalLower.Results(CombinationNumber).ForcePoints.Count - 1).Vector.k
+                M4op = -Math.Sin(2 * Math.PI * Me.Alfa4Deg / 360) * Me.VerticalLower.Results(CombinationNumber).MomentPoints(Me.VerticalLower.Results(CombinationNumber).ForcePoints.Count - 1).Vector.j + Math.Cos(2 * Math.PI * Me.Alfa4Deg / 360) * Me.VerticalLower.Results(CombinationNumber).MomentPoints(Me.VerticalLower.Results(CombinationNumber).ForcePoints.Count - 1).Vector.k
             End If
         End If
         If IsNothing(Me.Diagonal1) = False Then
             If Me.Diagonal1.StartNode.Name = Me.JointNode.Name Then
                 Me.N1 = Me.Diagonal1.Results(CombinationNumber).ForcePoints(0).Vector.i
                 Me.M1 = Math.Cos(2 * Math.PI * Me.Alfa1Deg / 360) * Me.Diagonal1.Results(CombinationNumber).MomentPoints(0).Vector.j + Math.Sin(2 * Math.PI * Me.Alfa1Deg / 360) * Me.Diagonal1.Results(CombinationNumber).MomentPoints(0).Vector.k
-                Me.M1op = Math.Sin(2 * Math.PI * Me.Alfa1Deg / 360) * Me.Diagonal1.Results(CombinationNumber).MomentPoints(0).Vector.j + Math.Cos(2 * Math.PI * Me.Alfa1Deg / 360) * Me.Diagonal1.Results(CombinationNumber).MomentPoints(0).Vector.k
+                Me.M1op = -Math.Sin(2 * Math.PI * Me.Alfa1Deg / 360) * Me.Diagonal1.Results(CombinationNumber).MomentPoints(0).Vector.j + Math.Cos(2 * Math.PI * Me.Alfa1Deg / 360) * Me.Diagonal1.Results(CombinationNumber).MomentPoints(0).Vector.k
             End If
             If Me.Diagonal1.EndNode.Name = Me.JointNode.Name Then
                 N1 = Me.Diagonal1.Results(CombinationNumber).ForcePoints(Me.Diagonal1.Results(CombinationNumber).ForcePoints.Count - 1).Vector.i
                 M1 = Math.Cos(2 * Math.PI * Me.Alfa1Deg / 360) * Me.Diagonal1.Results(CombinationNumber).MomentPoints(Me.Diagonal1.Results(CombinationNumber).ForcePoints.Count - 1).Vector.j + Math.Sin(2 * Math.PI * Me.Alfa1Deg / 360) * Me.Diagonal1.Results(CombinationNumber).MomentPoints(Me.Diagonal1.Results(CombinationNumber).ForcePoints.Count - 1).Vector.k
-                M1op = Math.Sin(2 * Math.PI * Me.Alfa1Deg / 360) * Me.Diagonal1.Results(CombinationNumber).MomentPoints(Me.Diagonal1.Results(CombinationNumber).ForcePoints.Count - 1).Vector.j + Math.Cos(2 * Math.PI * Me.Alfa1Deg / 360) * Me.Diagonal1.Results(CombinationNumber).MomentPoints(Me.Diagonal1.Results(CombinationNumber).ForcePoints.Count - 1).Vector.k
+                M1op = -Math.Sin(2 * Math.PI * Me.Alfa1Deg / 360) * Me.Diagonal1.Results(CombinationNumber).MomentPoints(Me.Diagonal1.Results(CombinationNumber).ForcePoints.Count - 1).Vector.j + Math.Cos(2 * Math.PI * Me.Alfa1Deg / 360) * Me.Diagonal1.Results(CombinationNumber).MomentPoints(Me.Diagonal1.Results(CombinationNumber).ForcePoints.Count - 1).Vector.k
             End If
         End If
         If IsNothing(Me.Diagonal2) = False Then
             If Me.Diagonal2.StartNode.Name = Me.JointNode.Name Then
                 Me.N2 = Me.Diagonal2.Results(CombinationNumber).ForcePoints(0).Vector.i
                 Me.M2 = Math.Cos(2 * Math.PI * Me.Alfa2Deg / 360) * Me.Diagonal2.Results(CombinationNumber).MomentPoints(0).Vector.j + Math.Sin(2 * Math.PI * Me.Alfa2Deg / 360) * Me.Diagonal2.Results(CombinationNumber).MomentPoints(0).Vector.k
-                Me.M2op = Math.Sin(2 * Math.PI * Me.Alfa2Deg / 360) * Me.Diagonal2.Results(CombinationNumber).MomentPoints(0).Vector.j + Math.Cos(2 * Math.PI * Me.Alfa2Deg / 360) * Me.Diagonal2.Results(CombinationNumber).MomentPoints(0).Vector.k
+                Me.M2op = -Math.Sin(2 * Math.PI * Me.Alfa2Deg / 360) * Me.Diagonal2.Results(CombinationNumber).MomentPoints(0).Vector.j + Math.Cos(2 * Math.PI * Me.Alfa2Deg / 360) * Me.Diagonal2.Results(CombinationNumber).MomentPoints(0).Vector.k
             End If
             If Me.Diagonal2.EndNode.Name = Me.JointNode.Name Then
                 N2 = Me.Diagonal2.Results(CombinationNumber).ForcePoints(Me.Diagonal2.Results(CombinationNumber).ForcePoints.Count - 1).Vector.i
                 M2 = Math.Cos(2 * Math.PI * Me.Alfa2Deg / 360) * Me.Diagonal2.Results(CombinationNumber).MomentPoints(Me.Diagonal2.Results(CombinationNumber).ForcePoints.Count - 1).Vector.j + Math.Sin(2 * Math.PI * Me.Alfa2Deg / 360) * Me.Diagonal2.Results(CombinationNumber).MomentPoints(Me.Diagonal2.Results(CombinationNumber).ForcePoints.Count - 1).Vector.k
-                M2op = Math.Sin(2 * Math.PI * Me.Alfa2Deg / 360) * Me.Diagonal2.Results(CombinationNumber).MomentPoints(Me.Diagonal2.Results(CombinationNumber).ForcePoints.Count - 1).Vector.j + Math.Cos(2 * Math.PI * Me.Alfa2Deg / 360) * Me.Diagonal2.Results(CombinationNumber).MomentPoints(Me.Diagonal2.Results(CombinationNumber).ForcePoints.Count - 1).Vector.k
+                M2op = -Math.Sin(2 * Math.PI * Me.Alfa2Deg / 360) * Me.Diagonal2.Results(CombinationNumber).MomentPoints(Me.Diagonal2.Results(CombinationNumber).ForcePoints.Count - 1).Vector.j + Math.Cos(2 * Math.PI * Me.Alfa2Deg / 360) * Me.Diagonal2.Results(CombinationNumber).MomentPoints(Me.Diagonal2.Results(CombinationNumber).ForcePoints.Count - 1).Vector.k
             End If
         End If
         ' Each case writes only the flags it names. The other flags keep whatever an earlier
