@@ -1009,11 +1009,11 @@ Partial Public Class TrussJoint
                     k = h4 / b4
                     If k > 2.0 Or k < 0.5 Then
                         Table78Valid = False
-                        reportLines &= "<tr><td height='" & LineHeight & "'>h<sub>4</sub> / b<sub>3</sub> = " & String.Format("{0:0.00}", k) &
+                        reportLines &= "<tr><td height='" & LineHeight & "'>h<sub>4</sub> / b<sub>4</sub> = " & String.Format("{0:0.00}", k) &
                     " </td><td align='right'> 0.5 < h<sub>i</sub> / b<sub>i</sub> < 2.0 " & "<img src='" & clsPaths.GetResourcesPath & "Report\NotOK.png' height='20' alt='NOTOK'> </td></tr>"
 
                     Else
-                        reportLines &= "<tr><td height='" & LineHeight & "'>h<sub>4</sub> / b<sub>3</sub> = " & String.Format("{0:0.00}", k) &
+                        reportLines &= "<tr><td height='" & LineHeight & "'>h<sub>4</sub> / b<sub>4</sub> = " & String.Format("{0:0.00}", k) &
                     " </td><td align='right'> 0.5 < h<sub>i</sub> / b<sub>i</sub> < 2.0 " & "<img src='" & clsPaths.GetResourcesPath & "Report\OK.png' height='20' alt='OK'> </td></tr>"
                     End If
                     ' The d91 bound for brace 4. It feeds only the summary row.
