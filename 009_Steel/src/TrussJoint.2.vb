@@ -1588,8 +1588,8 @@ Partial Public Class TrussJoint
             End If
 
             ' Each diagonal is compared with vertical brace 3 as smaller over larger, and the
-            ' larger of the two ratios is kept in d91. Example: b1 = 0.10, b2 = 0.08, b3 = 0.09
-            ' give 0.90 and 0.889, so d91 = 0.90.
+            ' smaller of the two ratios is kept in d91. Example: b1 = 0.10, b2 = 0.08, b3 = 0.09
+            ' give 0.90 and 0.889, so d91 = 0.889.
             Dim tempb1 As Double
             Dim tempb2 As Double
             If b1 > b3 Then
@@ -1604,7 +1604,7 @@ Partial Public Class TrussJoint
                 tempb2 = b2 / b3
             End If
 
-            If tempb1 > tempb2 Then
+            If tempb1 < tempb2 Then
                 d91 = tempb1
             Else
                 d91 = tempb2
