@@ -95,4 +95,54 @@ Public Class SteelTests
         Assert.True(IO.File.Exists(oJoint.SimpleReportPath))
     End Sub
 
+    <Fact>
+    Public Sub WeldedISectionBucklesOnWeldedCurves()
+        ' EN 1993-1-1 Table 6.2: a welded I section with tf <= 40 mm buckles about z on curve c, a
+        ' rolled one with h / b > 1.2 on curve b. The same IPE 300 geometry, welded, pinned over 6 m
+        ' under N = -300 kN: lambda_z = 2.344, chi_c = 0.1486 against chi_b = 0.1572.
+        Dim oRolled As Steel.SteelMember = Design(-300000.0, 0)
+        Dim oBeam As clsBeamSteel = NewBeam("IPE", "IPE 300", 0, 0, 6, 0)
+        oBeam.Section.SectionType = clsSection.SectionTypes.IWelded
+        oBeam.BucklingLenghtY = 1 : oBeam.BucklingLenghtz = 1
+        oBeam.LTBucklingTypeUpper = 1 : oBeam.LTBucklingTypeLower = 1
+        oBeam.Results.Add(NewResult(6, -300000.0, 0))
+        Dim oWelded As New Steel.SteelMember(oBeam, NewCode(), IO.Path.GetTempPath) With {.LDB = New LanguageDataBase(LanguageDataBase.Report.Steel)}
+        oWelded.Design(False)
+        Assert.Equal(0.1572 / 0.1486, oWelded.URBucklingZ / oRolled.URBucklingZ, 2)
+    End Sub
+
+    ' The K joint of RhsKJointGetsFailureModeRatiosAndReport with the given brace steel and gap, its report printed.
+    Private Shared Function KJointReport(sBraceSteel As String, nGap As Double) As String
+        Dim oChord As clsBeamSteel = NewBeam("Ruukki Rectangular Hollow Sections", "RHS 150x100x5", 0, 0, 4, 0)
+        Dim oDiagonal1 As clsBeamSteel = NewBeam("Ruukki Rectangular Hollow Sections", "RHS 100x50x4", 2, 0, 1.5, 0.5)
+        Dim oDiagonal2 As clsBeamSteel = NewBeam("Ruukki Rectangular Hollow Sections", "RHS 100x50x4", 2, 0, 2.5, 0.5)
+        oDiagonal1.Material = New clsMaterial(clsMaterial.MaterialTypes.Steel, sBraceSteel)
+        oDiagonal2.Material = New clsMaterial(clsMaterial.MaterialTypes.Steel, sBraceSteel)
+        oChord.Results.Add(NewResult(4, -200000.0, 0))
+        oDiagonal1.Results.Add(NewResult(0.7071, -100000.0, 0))
+        oDiagonal2.Results.Add(NewResult(0.7071, 100000.0, 0))
+        Dim oJoint As New Steel.TrussJoint With {.oDesignCode = NewCode(), .Chord = oChord, .Diagonal1 = oDiagonal1, .Diagonal2 = oDiagonal2,
+            .JointNode = oDiagonal1.StartNode, .g = nGap, .a = 5, .Name = "J1", .ReportFolder = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString)}
+        oJoint.LDB = New LanguageDataBase(LanguageDataBase.Report.Steel)
+        oJoint.Calculate(True)
+        Return IO.File.ReadAllText(oJoint.ReportPath)
+    End Function
+
+    <Fact>
+    Public Sub WeldOfS235BracesOnS355ChordUsesTheBraceUltimateStrength()
+        ' EN 1993-1-8 4.5.3.2: f_u is that of the weaker part joined, here the S235 braces (360 MPa)
+        ' on an S355 chord (490 MPa).
+        Dim sReport As String = KJointReport("S235", 20)
+        Assert.Contains("&fnof;<sub>u</sub> = 360 MPa", sReport)
+        Assert.DoesNotContain("&fnof;<sub>u</sub> = 490 MPa", sReport)
+    End Sub
+
+    <Fact>
+    Public Sub GapBelowTheSummedBraceWallsFailsTheGapLimit()
+        ' EN 1993-1-8 Table 7.8: g >= t1 + t2. A 5 mm gap between 4 mm brace walls is too small.
+        Dim sReport As String = KJointReport("S355", 5)
+        Dim k As Integer = sReport.IndexOf("g > t<sub>1</sub> + t<sub>2</sub>")
+        Assert.Contains("alt='NOTOK'", sReport.Substring(k, sReport.IndexOf("</tr>", k) - k))
+    End Sub
+
 End Class
