@@ -168,11 +168,12 @@ Public Class PropertiesColumnFooting
     End Sub
 
     ''' <summary>
-    ''' Enter writes the name to every selected footing, changed or not, and calls UpdateModel with
-    ''' True, unlike the Leave path.
+    ''' Enter saves an undo step and writes the name to every selected footing, changed or not,
+    ''' unlike the Leave path.
     ''' </summary>
     Private Sub OnKeyDownName(ByVal sender As Object, ByVal e As KeyEventArgs) Handles TextBoxName.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            UIControl.SaveUndoModel()
 
             For Each oSelObj As clsUIColumnFooting In Me.SelectedUIObjects
 
@@ -184,7 +185,7 @@ Public Class PropertiesColumnFooting
 
             Next
 
-            UIControl.UpdateModel(True)
+            UIControl.UpdateModel(False)
 
         End If
     End Sub

@@ -255,11 +255,12 @@ Public Class PropertiesForceOnMember
     End Sub
 
     ''' <summary>
-    ''' Enter applies the value without checking AllowUpdate and calls UpdateModel(True). Leave
-    ''' calls UpdateModel(False).
+    ''' Enter saves an undo step and applies the value without checking AllowUpdate. Leave saves
+    ''' no undo step.
     ''' </summary>
     Private Sub OnKeyDownName(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_Name.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            Me.UIControl.SaveUndoModel()
             Dim oLoad As clsUIForceOnMember
             For Each oObject As clsUIObject In Me.SelectedUIObjects
                 oLoad = oObject
@@ -267,7 +268,7 @@ Public Class PropertiesForceOnMember
                     oObject.Name = Me.TextBox_Name.Text
                 End If
             Next
-            Me.UIControl.UpdateModel(True)
+            Me.UIControl.UpdateModel(False)
         End If
     End Sub
 
@@ -286,6 +287,7 @@ Public Class PropertiesForceOnMember
 
     Private Sub OnKeyDownFx(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_Fx.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            Me.UIControl.SaveUndoModel()
             Dim oLoad As clsUIForceOnMember
             For Each oObject As clsUIObject In Me.SelectedUIObjects
                 oLoad = oObject
@@ -293,7 +295,7 @@ Public Class PropertiesForceOnMember
                     oLoad.FX = clsTextConversion.StringToDouble(Me.TextBox_Fx.Text)
                 End If
             Next
-            Me.UIControl.UpdateModel(True)
+            Me.UIControl.UpdateModel(False)
         End If
     End Sub
 
@@ -312,6 +314,7 @@ Public Class PropertiesForceOnMember
 
     Private Sub OnKeyDownFy(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_Fy.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            Me.UIControl.SaveUndoModel()
             Dim oLoad As clsUIForceOnMember
             For Each oObject As clsUIObject In Me.SelectedUIObjects
                 oLoad = oObject
@@ -319,7 +322,7 @@ Public Class PropertiesForceOnMember
                     oLoad.FY = clsTextConversion.StringToDouble(Me.TextBox_Fy.Text)
                 End If
             Next
-            Me.UIControl.UpdateModel(True)
+            Me.UIControl.UpdateModel(False)
         End If
 
     End Sub
@@ -340,6 +343,7 @@ Public Class PropertiesForceOnMember
 
     Private Sub OnKeyDownFz(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_Fz.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            Me.UIControl.SaveUndoModel()
             Dim oLoad As clsUIForceOnMember
             For Each oObject As clsUIObject In Me.SelectedUIObjects
                 oLoad = oObject
@@ -347,7 +351,7 @@ Public Class PropertiesForceOnMember
                     oLoad.FZ = clsTextConversion.StringToDouble(Me.TextBox_Fz.Text)
                 End If
             Next
-            Me.UIControl.UpdateModel(True)
+            Me.UIControl.UpdateModel(False)
         End If
     End Sub
 
@@ -366,6 +370,7 @@ Public Class PropertiesForceOnMember
 
     Private Sub OnKeyDownMx(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_Mx.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            Me.UIControl.SaveUndoModel()
             Dim oLoad As clsUIForceOnMember
             For Each oObject As clsUIObject In Me.SelectedUIObjects
                 oLoad = oObject
@@ -373,7 +378,7 @@ Public Class PropertiesForceOnMember
                     oLoad.MX = clsTextConversion.StringToDouble(Me.TextBox_Mx.Text)
                 End If
             Next
-            Me.UIControl.UpdateModel(True)
+            Me.UIControl.UpdateModel(False)
         End If
     End Sub
 
@@ -392,6 +397,7 @@ Public Class PropertiesForceOnMember
 
     Private Sub OnKeyDownMy(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_My.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            Me.UIControl.SaveUndoModel()
             Dim oLoad As clsUIForceOnMember
             For Each oObject As clsUIObject In Me.SelectedUIObjects
                 oLoad = oObject
@@ -399,7 +405,7 @@ Public Class PropertiesForceOnMember
                     oLoad.MY = clsTextConversion.StringToDouble(Me.TextBox_My.Text)
                 End If
             Next
-            Me.UIControl.UpdateModel(True)
+            Me.UIControl.UpdateModel(False)
         End If
     End Sub
 
@@ -418,6 +424,7 @@ Public Class PropertiesForceOnMember
 
     Private Sub OnKeyDownMz(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_Mz.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            Me.UIControl.SaveUndoModel()
             Dim oLoad As clsUIForceOnMember
             For Each oObject As clsUIObject In Me.SelectedUIObjects
                 oLoad = oObject
@@ -425,7 +432,7 @@ Public Class PropertiesForceOnMember
                     oLoad.MZ = clsTextConversion.StringToDouble(Me.TextBox_Mz.Text)
                 End If
             Next
-            Me.UIControl.UpdateModel(True)
+            Me.UIControl.UpdateModel(False)
         End If
     End Sub
 

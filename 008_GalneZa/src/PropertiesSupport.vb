@@ -369,6 +369,7 @@ Public Class PropertiesSupport
     ''' <remarks></remarks>
     Private Sub OnKeyDownName(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBoxName.KeyDown
         If e.KeyCode = 13 Or e.KeyCode = Keys.Enter Then
+            Me.UIControl.SaveUndoModel()
 
             ' Unlike the Leave handler, this one ignores AllowUpdate and does not compare the old
             ' name or touch the TreeNode.
@@ -378,7 +379,7 @@ Public Class PropertiesSupport
                 End If
             Next
 
-            Me.UIControl.UpdateModel(True)
+            Me.UIControl.UpdateModel(False)
         End If
 
     End Sub

@@ -300,22 +300,23 @@ Public Class PropertiesTrapezoidalLoad
     End Sub
 
     Private Sub OnKeyDownName(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_Name.KeyDown
-        ' Enter commits at once, even while AllowUpdate is False, and passes True to UpdateModel
-        ' where Leave passes False.
+        ' Enter commits at once, even while AllowUpdate is False, and saves an undo step first
+        ' where Leave saves none.
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            UIControl.SaveUndoModel()
             For Each oUIObject As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIObject Is Nothing Then
                     oUIObject.Name = TextBox_Name.Text
                 End If
             Next
 
-            UIControl.UpdateModel(True)
+            UIControl.UpdateModel(False)
         End If
     End Sub
 
     ''' <summary>
     ''' The force and location boxes all follow one pattern. Leave commits with UpdateModel(False)
-    ''' when AllowUpdate is True, and Enter commits with UpdateModel(True). Text is parsed by
+    ''' when AllowUpdate is True, and Enter saves an undo step and commits. Text is parsed by
     ''' clsTextConversion.StringToDouble.
     ''' </summary>
     Private Sub TextBox_Fxs_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_FxS.Leave
@@ -331,13 +332,14 @@ Public Class PropertiesTrapezoidalLoad
 
     Private Sub OnKeyDownFxs(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_FxS.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            UIControl.SaveUndoModel()
             For Each oUIContinuousTrapezoidalLoad As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIContinuousTrapezoidalLoad Is Nothing Then
                     oUIContinuousTrapezoidalLoad.XDirectionStart = clsTextConversion.StringToDouble(TextBox_FxS.Text)
                 End If
             Next
 
-            UIControl.UpdateModel(True)
+            UIControl.UpdateModel(False)
         End If
     End Sub
 
@@ -354,13 +356,14 @@ Public Class PropertiesTrapezoidalLoad
 
     Private Sub OnKeyDownFys(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_FyS.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            UIControl.SaveUndoModel()
             For Each oUIContinuousTrapezoidalLoad As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIContinuousTrapezoidalLoad Is Nothing Then
                     oUIContinuousTrapezoidalLoad.YDirectionStart = clsTextConversion.StringToDouble(TextBox_FyS.Text)
                 End If
             Next
 
-            UIControl.UpdateModel(True)
+            UIControl.UpdateModel(False)
         End If
     End Sub
 
@@ -377,13 +380,14 @@ Public Class PropertiesTrapezoidalLoad
 
     Private Sub OnKeyDownFzs(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_FzS.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            UIControl.SaveUndoModel()
             For Each oUIContinuousTrapezoidalLoad As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIContinuousTrapezoidalLoad Is Nothing Then
                     oUIContinuousTrapezoidalLoad.ZDirectionStart = clsTextConversion.StringToDouble(TextBox_FzS.Text)
                 End If
             Next
 
-            UIControl.UpdateModel(True)
+            UIControl.UpdateModel(False)
         End If
     End Sub
 
@@ -401,13 +405,14 @@ Public Class PropertiesTrapezoidalLoad
 
     Private Sub OnKeyDownFxe(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_FxE.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            UIControl.SaveUndoModel()
             For Each oUIContinuousTrapezoidalLoad As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIContinuousTrapezoidalLoad Is Nothing Then
                     oUIContinuousTrapezoidalLoad.XDirectionEnd = clsTextConversion.StringToDouble(TextBox_FxE.Text)
 
                 End If
             Next
-            UIControl.UpdateModel(True)
+            UIControl.UpdateModel(False)
         End If
     End Sub
 
@@ -425,13 +430,14 @@ Public Class PropertiesTrapezoidalLoad
 
     Private Sub OnKeyDownFye(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_FyE.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            UIControl.SaveUndoModel()
             For Each oUIContinuousTrapezoidalLoad As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIContinuousTrapezoidalLoad Is Nothing Then
                     oUIContinuousTrapezoidalLoad.YDirectionEnd = clsTextConversion.StringToDouble(TextBox_FyE.Text)
 
                 End If
             Next
-            UIControl.UpdateModel(True)
+            UIControl.UpdateModel(False)
         End If
     End Sub
 
@@ -449,6 +455,7 @@ Public Class PropertiesTrapezoidalLoad
 
     Private Sub OnKeyDownFze(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_FzE.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            UIControl.SaveUndoModel()
             For Each oUIContinuousTrapezoidalLoad As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIContinuousTrapezoidalLoad Is Nothing Then
                     oUIContinuousTrapezoidalLoad.ZDirectionEnd = clsTextConversion.StringToDouble(TextBox_FzE.Text)
@@ -456,7 +463,7 @@ Public Class PropertiesTrapezoidalLoad
                 End If
             Next
 
-            UIControl.UpdateModel(True)
+            UIControl.UpdateModel(False)
         End If
     End Sub
 
@@ -505,13 +512,14 @@ Public Class PropertiesTrapezoidalLoad
 
     Private Sub OnKeyDownStartLocation(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_StartLocation.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            UIControl.SaveUndoModel()
             For Each oUIContinuousTrapezoidalLoad As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIContinuousTrapezoidalLoad Is Nothing Then
                     oUIContinuousTrapezoidalLoad.StartPosition = clsTextConversion.StringToDouble(TextBox_StartLocation.Text)
 
                 End If
             Next
-            UIControl.UpdateModel(True)
+            UIControl.UpdateModel(False)
         End If
     End Sub
 
@@ -531,12 +539,13 @@ Public Class PropertiesTrapezoidalLoad
 
     Private Sub OnKeyDownEndLocation(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_EndLocation.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
+            UIControl.SaveUndoModel()
             For Each oUIContinuousTrapezoidalLoad As clsUIContinuousTrapezoidalLoad In _oSelectedUIObjects
                 If Not oUIContinuousTrapezoidalLoad Is Nothing Then
                     oUIContinuousTrapezoidalLoad.EndPosition = clsTextConversion.StringToDouble(TextBox_EndLocation.Text)
                 End If
             Next
-            UIControl.UpdateModel(True)
+            UIControl.UpdateModel(False)
         End If
     End Sub
 
