@@ -78,4 +78,14 @@ Public Class GalneZaPropertiesTests
         Assert.Equal(1, MessageBoxesDuring(Sub() Click(oAddFooting, "btnOK")))
         Assert.Empty(oUI.oGDIView.SnapRequests)
     End Sub
+
+    <Fact>
+    Public Sub OneUndoAfterANameEnteredInThePanelBringsTheOldNameBack()
+        Dim oUI = BeamOnTwoSupports()
+        Dim oBox As TextBox = Member(SelectAll(oUI, {oUI.DataModel.SupportList(0)}), "TextBoxName")
+        oBox.Text = "Pinned"
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(oBox, {New KeyEventArgs(Keys.Enter)})
+        Click(oUI, "UndoToolStripMenuItem")
+        Assert.Equal({"Left", "Right"}, oUI.DataModel.SupportList.Select(Function(s) s.Name))
+    End Sub
 End Class
