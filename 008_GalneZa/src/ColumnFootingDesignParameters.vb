@@ -183,6 +183,7 @@ Public Class ColumnFootingDesignParameters
     End Sub
     Private Sub SetRebarMaterial()
         'Update combo with available materials
+        ComboBox_RebarMaterial.Items.Clear()
         For Each szMaterialName In clsMaterial.GetAvailableMaterials(clsMaterial.MaterialTypes.Reinforcing)
             ComboBox_RebarMaterial.Items.Add(szMaterialName)
         Next
