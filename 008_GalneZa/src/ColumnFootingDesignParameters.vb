@@ -12,7 +12,7 @@ Public Class ColumnFootingDesignParameters
 
         ' Add any initialization after the InitializeComponent() call.
         _oUIObject = oUIObject
-        UpdateLanguage()
+        If UIControl IsNot Nothing Then UpdateLanguage()
 
     End Sub
     ''' <summary>
