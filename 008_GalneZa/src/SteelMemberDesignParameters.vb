@@ -101,7 +101,7 @@ Public Class SteelMemberDesignParameters
 
     Private Sub RadioButton_Plastic_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton_Plastic.CheckedChanged
 
-        If AllowModelUpdate = True Then
+        If AllowModelUpdate = True AndAlso RadioButton_Plastic.Checked Then
             _oUIObject.UsePlasticTheory = True
             UpdateModel()
         End If
@@ -110,7 +110,7 @@ Public Class SteelMemberDesignParameters
 
     Private Sub RadioButton_Elastic_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton_Elastic.CheckedChanged
 
-        If AllowModelUpdate = True Then
+        If AllowModelUpdate = True AndAlso RadioButton_Elastic.Checked Then
             _oUIObject.UsePlasticTheory = False
             UpdateModel()
         End If
