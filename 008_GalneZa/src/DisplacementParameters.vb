@@ -187,11 +187,10 @@ Public Class DisplacementParameters
 
     ''' <summary>
     ''' This event is raised for the button being unchecked as well as for the one being checked,
-    ''' and Checked is not tested. One click in a group therefore stores a type and reruns the check
-    ''' twice.
+    ''' so only the button that becomes checked stores its type and reruns the check.
     ''' </summary>
     Private Sub RadioButtonZLnone_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonZLnone.CheckedChanged
-        If AllowModelUpdate = False Then Exit Sub
+        If AllowModelUpdate = False OrElse RadioButtonZLnone.Checked = False Then Exit Sub
         If UIObject Is Nothing Then Exit Sub
         If TypeOf UIObject Is JalmeTra.clsUIMember = False Then Exit Sub
         CType(UIObject, JalmeTra.clsUIMember).DisplacementLimitZLocalType = 1
@@ -199,77 +198,77 @@ Public Class DisplacementParameters
 
     End Sub
     Private Sub RadioButtonZLDiv_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonZLDiv.CheckedChanged
-        If AllowModelUpdate = False Then Exit Sub
+        If AllowModelUpdate = False OrElse RadioButtonZLDiv.Checked = False Then Exit Sub
         If UIObject Is Nothing Then Exit Sub
         If TypeOf UIObject Is JalmeTra.clsUIMember = False Then Exit Sub
         CType(UIObject, JalmeTra.clsUIMember).DisplacementLimitZLocalType = 2
         UpdateModel()
     End Sub
     Private Sub RadioButtonZLVal_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonZLVal.CheckedChanged
-        If AllowModelUpdate = False Then Exit Sub
+        If AllowModelUpdate = False OrElse RadioButtonZLVal.Checked = False Then Exit Sub
         If UIObject Is Nothing Then Exit Sub
         If TypeOf UIObject Is JalmeTra.clsUIMember = False Then Exit Sub
         CType(UIObject, JalmeTra.clsUIMember).DisplacementLimitZLocalType = 3
         UpdateModel()
     End Sub
     Private Sub RadioButtonZGNone_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonZGNone.CheckedChanged
-        If AllowModelUpdate = False Then Exit Sub
+        If AllowModelUpdate = False OrElse RadioButtonZGNone.Checked = False Then Exit Sub
         If UIObject Is Nothing Then Exit Sub
         If TypeOf UIObject Is JalmeTra.clsUIMember = False Then Exit Sub
         CType(UIObject, JalmeTra.clsUIMember).DisplacementLimitZGlobalType = 1
         UpdateModel()
     End Sub
     Private Sub RadioButtonZGDiv_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonZGDiv.CheckedChanged
-        If AllowModelUpdate = False Then Exit Sub
+        If AllowModelUpdate = False OrElse RadioButtonZGDiv.Checked = False Then Exit Sub
         If UIObject Is Nothing Then Exit Sub
         If TypeOf UIObject Is JalmeTra.clsUIMember = False Then Exit Sub
         CType(UIObject, JalmeTra.clsUIMember).DisplacementLimitZGlobalType = 2
         UpdateModel()
     End Sub
     Private Sub RadioButtonZGVal_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonZGVal.CheckedChanged
-        If AllowModelUpdate = False Then Exit Sub
+        If AllowModelUpdate = False OrElse RadioButtonZGVal.Checked = False Then Exit Sub
         If UIObject Is Nothing Then Exit Sub
         If TypeOf UIObject Is JalmeTra.clsUIMember = False Then Exit Sub
         CType(UIObject, JalmeTra.clsUIMember).DisplacementLimitZGlobalType = 3
         UpdateModel()
     End Sub
     Private Sub RadioButtonYLNone_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonYLNone.CheckedChanged
-        If AllowModelUpdate = False Then Exit Sub
+        If AllowModelUpdate = False OrElse RadioButtonYLNone.Checked = False Then Exit Sub
         If UIObject Is Nothing Then Exit Sub
         If TypeOf UIObject Is JalmeTra.clsUIMember = False Then Exit Sub
         CType(UIObject, JalmeTra.clsUIMember).DisplacementLimitYLocalType = 1
         UpdateModel()
     End Sub
     Private Sub RadioButtonYLDiv_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonYLDiv.CheckedChanged
-        If AllowModelUpdate = False Then Exit Sub
+        If AllowModelUpdate = False OrElse RadioButtonYLDiv.Checked = False Then Exit Sub
         If UIObject Is Nothing Then Exit Sub
         If TypeOf UIObject Is JalmeTra.clsUIMember = False Then Exit Sub
         CType(UIObject, JalmeTra.clsUIMember).DisplacementLimitYLocalType = 2
         UpdateModel()
     End Sub
     Private Sub RadioButtonYLVal_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonYLVal.CheckedChanged
-        If AllowModelUpdate = False Then Exit Sub
+        If AllowModelUpdate = False OrElse RadioButtonYLVal.Checked = False Then Exit Sub
         If UIObject Is Nothing Then Exit Sub
         If TypeOf UIObject Is JalmeTra.clsUIMember = False Then Exit Sub
         CType(UIObject, JalmeTra.clsUIMember).DisplacementLimitYLocalType = 3
         UpdateModel()
     End Sub
     Private Sub RadioButtonYGNone_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonYGNone.CheckedChanged
-        If AllowModelUpdate = False Then Exit Sub
+        If AllowModelUpdate = False OrElse RadioButtonYGNone.Checked = False Then Exit Sub
         If UIObject Is Nothing Then Exit Sub
         If TypeOf UIObject Is JalmeTra.clsUIMember = False Then Exit Sub
         CType(UIObject, JalmeTra.clsUIMember).DisplacementLimitYGlobalType = 1
         UpdateModel()
     End Sub
     Private Sub RadioButtonYGDiv_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonYGDiv.CheckedChanged
-        If AllowModelUpdate = False Then Exit Sub
+        If AllowModelUpdate = False OrElse RadioButtonYGDiv.Checked = False Then Exit Sub
         If UIObject Is Nothing Then Exit Sub
         If TypeOf UIObject Is JalmeTra.clsUIMember = False Then Exit Sub
         CType(UIObject, JalmeTra.clsUIMember).DisplacementLimitYGlobalType = 2
         UpdateModel()
     End Sub
     Private Sub RadioButtonYGVal_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonYGVal.CheckedChanged
-        If AllowModelUpdate = False Then Exit Sub
+        If AllowModelUpdate = False OrElse RadioButtonYGVal.Checked = False Then Exit Sub
         If UIObject Is Nothing Then Exit Sub
         If TypeOf UIObject Is JalmeTra.clsUIMember = False Then Exit Sub
         CType(UIObject, JalmeTra.clsUIMember).DisplacementLimitYGlobalType = 3
