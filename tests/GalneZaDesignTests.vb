@@ -296,4 +296,15 @@ Public Class GalneZaDesignTests
         Assert.Equal(oForm.oLanguage.GiveLine(743) & " 3", CType(Member(oForm, "LabelDiagonal3"), Label).Text)
         Assert.Equal(oForm.oLanguage.GiveLine(743) & " 4", CType(Member(oForm, "LabelDiagonal4"), Label).Text)
     End Sub
+
+    <Fact>
+    Public Sub FootingRebarMaterialsAreListedOnceAfterShowingTheFootingAgain()
+        Dim oUI = AnalysedFrame()
+        Dim oFooting As clsUIColumnFooting = oUI.DataModel.ColumnFootingList(0)
+        oUI.SelectObject(oFooting.TreeNode, False)
+        oUI.SelectObject(oUI.DataModel.MemberList(0).TreeNode, False)
+        oUI.SelectObject(oFooting.TreeNode, False)
+        Dim oRebar As ComboBox = Member(Member(oUI, "oColumnFootingDesignParameters"), "ComboBox_RebarMaterial")
+        Assert.Equal(clsMaterial.GetAvailableMaterials(clsMaterial.MaterialTypes.Reinforcing).Length, oRebar.Items.Count)
+    End Sub
 End Class
