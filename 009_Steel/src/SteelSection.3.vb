@@ -46,7 +46,7 @@ Partial Public Class SteelSection
                 ' Together with the Z line above, the two shares always sum to A. For w = 100 mm
                 ' and h = 50 mm, Z gets A/3 and Y gets 2A/3.
                 If axis = "Y" Then Av = Section.Area * Section.w / (Section.w + Section.h)
-            Case JalmeTra.clsSection.SectionTypes.O_section, JalmeTra.clsSection.SectionTypes.tube
+            Case JalmeTra.clsSection.SectionTypes.O_section, JalmeTra.clsSection.SectionTypes.tube, JalmeTra.clsSection.SectionTypes.tube_carre_mince
                 ' The same area is used for either axis, and axis is not checked. Example: A =
                 ' 1000 mm² gives 636.6 mm².
                 Av = 2 * Section.Area / Math.PI
@@ -202,7 +202,7 @@ Partial Public Class SteelSection
                 If axis = "Y" Then tauEd = ShearY * Sy_flange_mid / (Section.Iz * Section.tf)
                 If axis = "Y" Then tauf_Ed_mid2 = ShearY * Sy_flange_mid2 / (Section.Iz * Section.h)
                 If axis = "Y" Then tauf_ed_mid = ShearY * Sy_flange_mid2 / (Section.Iz * (Section.tf + Section.ri))
-            Case JalmeTra.clsSection.SectionTypes.O_section, JalmeTra.clsSection.SectionTypes.tube
+            Case JalmeTra.clsSection.SectionTypes.O_section, JalmeTra.clsSection.SectionTypes.tube, JalmeTra.clsSection.SectionTypes.tube_carre_mince
                 ' 2 tw (w/2)² is the first moment of half a thin ring about a diameter. Both walls
                 ' are cut, hence the 2 tw divisor. Example: w = 0.1 and tw = 0.005 give 2.5e-5 m³.
                 Sy_flange_mid = 2 * Section.tw * (Section.w / 2) ^ 2
@@ -386,7 +386,7 @@ Partial Public Class SteelSection
                     Case JalmeTra.clsSection.SectionTypes.L_section, JalmeTra.clsSection.SectionTypes.L_section_bent, JalmeTra.clsSection.SectionTypes.FL_section, JalmeTra.clsSection.SectionTypes.L_section_inv
                         If axis = "Z" Then WriteToReport("<tr><td height='" & LineHeight & "'>A<sub>v</sub> = A<sub>x</sub> h / (w + h) = " & String.Format("{0:0.0}", Av * 10 ^ 6) & " mm<sup>2</sup><td align='right'>" & LDB.GiveLine(89) & "</td></tr>") 'EN1993-1-1
                         If axis = "Y" Then WriteToReport("<tr><td height='" & LineHeight & "'>A<sub>v</sub> = A<sub>x</sub> w / (w + h) = " & String.Format("{0:0.0}", Av * 10 ^ 6) & " mm<sup>2</sup><td align='right'>" & LDB.GiveLine(89) & "</td></tr>") 'EN1993-1-1
-                    Case JalmeTra.clsSection.SectionTypes.O_section, JalmeTra.clsSection.SectionTypes.tube
+                    Case JalmeTra.clsSection.SectionTypes.O_section, JalmeTra.clsSection.SectionTypes.tube, JalmeTra.clsSection.SectionTypes.tube_carre_mince
                         WriteToReport("<tr><td height='" & LineHeight & "'>A<sub>v</sub> = 2A<sub>x</sub> / &pi; = " & String.Format("{0:0.0}", Av * 10 ^ 6) & " mm<sup>2</sup><td align='right'>" & LDB.GiveLine(89) & "</td></tr>") 'EN1993-1-1
                     Case JalmeTra.clsSection.SectionTypes.Box, JalmeTra.clsSection.SectionTypes.RHSCold, JalmeTra.clsSection.SectionTypes.SHSCold
                         If axis = "Z" Then WriteToReport("<tr><td height='" & LineHeight & "'>A<sub>v</sub> = A<sub>x</sub> - (w t<sub>f</sub>) + (t<sub>w</sub> t<sub>f</sub>) = " & String.Format("{0:0.0}", Av * 10 ^ 6) & " mm<sup>2</sup><td align='right'>" & LDB.GiveLine(89) & "</td></tr>") 'EN1993-1-1
@@ -444,7 +444,7 @@ Partial Public Class SteelSection
                         If axis = "Y" Then WriteToReport("<tr><td height='" & LineHeight & "'>S = (w / 2 - t<sub>w</sub> - r<sub>i</sub>) t<sub>f</sub> (w / 2  + t<sub>w</sub> + r<sub>i</sub>) / 2 = " & String.Format("{0:0.00000000}", Sy_flange_mid) & " m<sup>3</sup><td align='right'>" & LDB.GiveLine(154) & "</td></tr>") 'EN1993-1-1
                         If axis = "Z" Then WriteToReport("<tr><td height='" & LineHeight & "'>&tau;<sub>Ed</sub> = V<sub>Ed</sub> S / (I<sub>y</sub> t<sub>w</sub>) = " & String.Format("{0:0.0}", tauEd / 10 ^ 6) & " MPa<td align='right'>EN 1993-1-1 / (6.20)</td></tr>") 'EN1993-1-1
                         If axis = "Y" Then WriteToReport("<tr><td height='" & LineHeight & "'>&tau;<sub>Ed</sub> = V<sub>Ed</sub> S / (I<sub>z</sub> t<sub>f</sub>) = " & String.Format("{0:0.0}", tauEd / 10 ^ 6) & " MPa<td align='right'>EN 1993-1-1 / (6.20)</td></tr>") 'EN1993-1-1
-                    Case JalmeTra.clsSection.SectionTypes.tube, JalmeTra.clsSection.SectionTypes.O_section
+                    Case JalmeTra.clsSection.SectionTypes.tube, JalmeTra.clsSection.SectionTypes.O_section, JalmeTra.clsSection.SectionTypes.tube_carre_mince
                         WriteToReport("<tr><td height='" & LineHeight & "'>S = 2 t<sub>w</sub> (w / 2) <sup>2</sup> = " & String.Format("{0:0.0000000}", Sy_flange_mid) & " m<sup>3</sup><td align='right'>" & LDB.GiveLine(154) & "</td></tr>") 'EN1993-1-1
                         If axis = "Z" Then WriteToReport("<tr><td height='" & LineHeight & "'>&tau;<sub>Ed</sub> = V<sub>Ed</sub> S / (2 I<sub>y</sub> t<sub>w</sub>) = " & String.Format("{0:0.0}", tauEd / 10 ^ 6) & " MPa<td align='right'>EN 1993-1-1 / (6.20)</td></tr>") 'EN1993-1-1
                         If axis = "Y" Then WriteToReport("<tr><td height='" & LineHeight & "'>&tau;<sub>Ed</sub> = V<sub>Ed</sub> S / (2 I<sub>z</sub> t<sub>f</sub>) = " & String.Format("{0:0.0}", tauEd / 10 ^ 6) & " MPa<td align='right'>EN 1993-1-1 / (6.20)</td></tr>") 'EN1993-1-1

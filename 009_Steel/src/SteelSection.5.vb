@@ -178,7 +178,7 @@ Partial Public Class SteelSection
                                 End If
                             End If
 
-                        Case SectionTypes.Box, SectionTypes.RHS, SectionTypes.SHS, SectionTypes.RHSCold, SectionTypes.SHSCold, SectionTypes.CHS, SectionTypes.RSGR
+                        Case SectionTypes.Box, SectionTypes.RHS, SectionTypes.SHS, SectionTypes.RHSCold, SectionTypes.SHSCold, SectionTypes.CHS, SectionTypes.tube_carre_mince, SectionTypes.RSGR
                             If Axis = "Y" Then
                                 ' Hollow and box sections take a from 2 w tw. An RSGR section
                                 ' whose W2 is at least w uses 2 W2 tf instead.
@@ -447,8 +447,8 @@ Partial Public Class SteelSection
                                 End If
                             End If
                         End If
-                    Case SectionTypes.Box, SectionTypes.RHS, SectionTypes.SHS, SectionTypes.RHSCold, SectionTypes.SHSCold, SectionTypes.CHS
-                        If (Section.SectionType = SectionTypes.CHS) Or (Section.SectionType = SectionTypes.Box) Then
+                    Case SectionTypes.Box, SectionTypes.RHS, SectionTypes.SHS, SectionTypes.RHSCold, SectionTypes.SHSCold, SectionTypes.CHS, SectionTypes.tube_carre_mince
+                        If (Section.SectionType = SectionTypes.CHS) Or (Section.SectionType = SectionTypes.tube_carre_mince) Or (Section.SectionType = SectionTypes.Box) Then
                             If Axis = "Y" Then
                                 WriteToReport("<tr><td height='" & LineHeight & "'>a = (A<sub>x</sub> - 2 w t<sub>f</sub>) / A<sub>x</sub> = " & _
                                                   String.Format("{0:0.0000}", ReductionFactor) & " <td align='right'>" & LDB.GiveLine(134) & "</td></tr>")

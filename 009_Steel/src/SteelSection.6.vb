@@ -1491,7 +1491,7 @@ Partial Public Class SteelSection
             ' Tubes are sampled at dCount points round the mean wall. A larger dCount gives a
             ' finer angle step of 360 / dCount degrees.
             Case JalmeTra.clsSection.SectionTypes.CircularHSS, _
-            JalmeTra.clsSection.SectionTypes.CastIron
+            JalmeTra.clsSection.SectionTypes.CastIron, JalmeTra.clsSection.SectionTypes.tube_carre_mince
                 ' calculate 16 points
 
                 Dim dCount As Integer = 16
@@ -1596,7 +1596,7 @@ Partial Public Class SteelSection
 
                 ' Circular tubes use fixed alpha = beta = 2, independent of n.
                 Case JalmeTra.clsSection.SectionTypes.CastIron, _
-                    JalmeTra.clsSection.SectionTypes.CircularHSS
+                    JalmeTra.clsSection.SectionTypes.CircularHSS, JalmeTra.clsSection.SectionTypes.tube_carre_mince
 
                     alfa = 2
                     beta = 2
@@ -1677,7 +1677,7 @@ Partial Public Class SteelSection
                 Me.WriteToReport("<tr><td height='" & Me.LineHeight & "'>&tau;<sub>T</sub> = T<sub>Ed</sub> / (2 A<sub>P</sub> t<sub>f</sub>)</td><td></td><td></td><td align='right'></td></tr>")
             Case JalmeTra.clsSection.SectionTypes.Round,
                 JalmeTra.clsSection.SectionTypes.CircularHSS,
-                JalmeTra.clsSection.SectionTypes.CastIron
+                JalmeTra.clsSection.SectionTypes.CastIron, JalmeTra.clsSection.SectionTypes.tube_carre_mince
                 Me.WriteToReport("<tr><td height='" & Me.LineHeight & "'>&tau;<sub>T</sub> = T<sub>Ed</sub> (0,5w) / I<sub>t</sub></td><td></td><td></td><td align='right'></td></tr>")
             Case Else
                 Me.WriteToReport("<tr><td height='" & Me.LineHeight & "'>&tau;<sub>T</sub> = T<sub>Ed</sub> t / I<sub>t</sub></td><td></td><td></td><td align='right'></td></tr>")
@@ -1708,7 +1708,7 @@ Partial Public Class SteelSection
                 sByN = "Report\sT.png"
 
             Case JalmeTra.clsSection.SectionTypes.CircularHSS,
-                JalmeTra.clsSection.SectionTypes.CastIron
+                JalmeTra.clsSection.SectionTypes.CastIron, JalmeTra.clsSection.SectionTypes.tube_carre_mince
 
                 sByN = "Report\sCHS.png"
 

@@ -83,7 +83,7 @@ Partial Public Class SteelSection
                 ' For a solid round bar, It1 is the polar moment of a circle of diameter w.
                 It1 = Math.PI * Section.w ^ 4 / 32
                 Iw = 0 ' not defined
-            Case clsSection.SectionTypes.Tube_curve, clsSection.SectionTypes.Tube_rond_ALVE
+            Case clsSection.SectionTypes.Tube_curve, clsSection.SectionTypes.Tube_rond_ALVE, clsSection.SectionTypes.tube_carre_mince
                 ' powerOfk is the inner over the outer diameter. Example: w = 0.1 and tw = 0.005
                 ' give 0.9 and 1 - 0.9^4 = 0.344, so It1 = pi x 1e-4 x 0.344 / 32 = 3.38e-6 m^4.
                 powerOfk = 1 - 2 * Section.tw / Section.w
@@ -180,7 +180,7 @@ Partial Public Class SteelSection
 
         Select Case Section.SectionType
             ' EN 1993-1-1 6.2.7 ( (6.23) - (6.25) )
-            Case clsSection.SectionTypes.Tube_rond, clsSection.SectionTypes.Tube_curve, clsSection.SectionTypes.Tube_rond_ALVE
+            Case clsSection.SectionTypes.Tube_rond, clsSection.SectionTypes.Tube_curve, clsSection.SectionTypes.Tube_rond_ALVE, clsSection.SectionTypes.tube_carre_mince
                 ' The torsion stress peaks at the outer radius 0.5 w, and the same stress is used
                 ' for y and z.
                 TTrd = TauTEdLimit * ItU / (Section.w * 0.5)
@@ -336,7 +336,7 @@ Partial Public Class SteelSection
             taut_round = TauVyEd
         End If
         Dim ResTauMom As Double
-        If Section.SectionType = clsSection.SectionTypes.Tube_rond Or Section.SectionType = clsSection.SectionTypes.Tube_curve Or Section.SectionType = clsSection.SectionTypes.Tube_rond_ALVE Then
+        If Section.SectionType = clsSection.SectionTypes.Tube_rond Or Section.SectionType = clsSection.SectionTypes.Tube_curve Or Section.SectionType = clsSection.SectionTypes.Tube_rond_ALVE Or Section.SectionType = clsSection.SectionTypes.tube_carre_mince Then
             ' A resistance reduced to zero gives a ratio of 2, so the overall check fails instead
             ' of dividing by zero. Round sections compare the resultant of both shear forces with
             ' the y resistance alone.
@@ -393,7 +393,7 @@ Partial Public Class SteelSection
                     WriteToReport("<tr><td height='" & LineHeight & "'>I<sub>w</sub> = " & Iw & " m<sup>6</sup></td><td align='right'> " & LDB.GiveLine(235) & " </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'>&tau;<sub>v,Ed</sub> = T<sub>Ed</sub> (0,5w) / I<sub>t</sub>  = " & String.Format("{0:0}", TauVyEd / 1000000.0) & " MPa</td><td align='right'> " & LDB.GiveLine(238) & " </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'>V<sub>pl,T,Rd</sub> = V<sub>pl,Rd</sub> [1-&tau;<sub>v,Ed</sub> / (f<sub>y</sub> / (&gamma;<sub>M0</sub> &radic;3))] = " & String.Format("{0:0.00}", VplyRd_T / 1000) & " kN</td><td align='right'> " & LDB.GiveLine(242) & " </td></tr>")
-                Case clsSection.SectionTypes.Tube_curve, clsSection.SectionTypes.Tube_rond_ALVE
+                Case clsSection.SectionTypes.Tube_curve, clsSection.SectionTypes.Tube_rond_ALVE, clsSection.SectionTypes.tube_carre_mince
                     WriteToReport("<tr><td height='" & LineHeight & "'>T<sub>Rd</sub> = &tau;<sub>Rd</sub> I<sub>t</sub> / (0,5w) = " & String.Format("{0:0.00}", TTrd / 1000) & " kNm</td><td align='right'> " & LDB.GiveLine(232) & " </td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'>&alpha; = 1 - 2t<sub>w</sub> / w</td><td align='right'></td></tr>")
                     WriteToReport("<tr><td height='" & LineHeight & "'>I<sub>t</sub> = &pi; w<sup>4</sup>(1 - &alpha;<sup>4</sup>) / 32= " & ItU & " m<sup>4</sup></td><td align='right'> " & LDB.GiveLine(234) & " </td></tr>")
@@ -479,7 +479,7 @@ Partial Public Class SteelSection
             WriteToReport("<tr><td height='" & LineHeight & "'><h3>" & LDB.GiveLine(228) & "</h3><td align='right'></td></tr>")
             WriteToReport("<tr><td height='" & LineHeight & "'></td><td></td></tr>")
             WriteToReport("<tr><td height='" & LineHeight & "'>T<sub>Ed</sub> / T<sub>Rd</sub> = " & String.Format("{0:0.00}", ResTauMom) & "</td><td align='right'>EN 1993-1-1 (6.23)</td></tr>")
-            If Section.SectionType = clsSection.SectionTypes.Tube_rond Or Section.SectionType = clsSection.SectionTypes.Tube_curve Or Section.SectionType = clsSection.SectionTypes.Tube_rond_ALVE Then
+            If Section.SectionType = clsSection.SectionTypes.Tube_rond Or Section.SectionType = clsSection.SectionTypes.Tube_curve Or Section.SectionType = clsSection.SectionTypes.Tube_rond_ALVE Or Section.SectionType = clsSection.SectionTypes.tube_carre_mince Then
                 WriteToReport("<tr><td height='" & LineHeight & "'>V<sub>Ed</sub> / V<sub>pl,T,Rd</sub> = " & String.Format("{0:0.00}", ResTauT) & "</td><td align='right'>EN 1993-1-1 (6.25)</td></tr>")
             Else
                 WriteToReport("<tr><td height='" & LineHeight & "'>V<sub>y,Ed</sub> / V<sub>pl,T,Rd,Y</sub> = " & String.Format("{0:0.00}", ResTauVy) & "</td><td align='right'>EN 1993-1-1 (6.25)</td></tr>")

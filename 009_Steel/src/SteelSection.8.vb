@@ -189,7 +189,7 @@ Partial Public Class SteelSection
             Case JalmeTra.clsSection.SectionTypes.C_Section
                 UsedBucklingCurveY = "c"
                 UsedBucklingCurveZ = "c"
-            Case JalmeTra.clsSection.SectionTypes.Circular_Hollow_Section, JalmeTra.clsSection.SectionTypes.Round_Bar, JalmeTra.clsSection.SectionTypes.Tubular_section, JalmeTra.clsSection.SectionTypes.Square_hollow_section, JalmeTra.clsSection.SectionTypes.RHSCold, JalmeTra.clsSection.SectionTypes.SHSCold, JalmeTra.clsSection.SectionTypes.Square_Bar, JalmeTra.clsSection.SectionTypes.Rectangular_Bar, JalmeTra.clsSection.SectionTypes.Flat_Bar
+            Case JalmeTra.clsSection.SectionTypes.Circular_Hollow_Section, JalmeTra.clsSection.SectionTypes.Round_Bar, JalmeTra.clsSection.SectionTypes.Tubular_section, JalmeTra.clsSection.SectionTypes.Square_hollow_section, JalmeTra.clsSection.SectionTypes.RHSCold, JalmeTra.clsSection.SectionTypes.SHSCold, JalmeTra.clsSection.SectionTypes.tube_carre_mince, JalmeTra.clsSection.SectionTypes.Square_Bar, JalmeTra.clsSection.SectionTypes.Rectangular_Bar, JalmeTra.clsSection.SectionTypes.Flat_Bar
                 UsedBucklingCurveY = "c"
                 UsedBucklingCurveZ = "c"
             Case JalmeTra.clsSection.SectionTypes.User_Defined_Section
