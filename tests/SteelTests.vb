@@ -36,8 +36,8 @@ Public Class SteelTests
         Return oResult
     End Function
 
-    Private Shared Function Design(N As Double, My As Double) As Steel.SteelMember
-        Dim oBeam As clsBeamSteel = NewBeam("IPE", "IPE 300", 0, 0, 6, 0)
+    Private Shared Function Design(N As Double, My As Double, Optional sGroup As String = "IPE", Optional sSection As String = "IPE 300") As Steel.SteelMember
+        Dim oBeam As clsBeamSteel = NewBeam(sGroup, sSection, 0, 0, 6, 0)
         oBeam.BucklingLenghtY = 1 : oBeam.BucklingLenghtz = 1
         oBeam.LTBucklingTypeUpper = 1 : oBeam.LTBucklingTypeLower = 1
         oBeam.Results.Add(NewResult(6, N, My))
@@ -109,6 +109,30 @@ Public Class SteelTests
         Dim oWelded As New Steel.SteelMember(oBeam, NewCode(), IO.Path.GetTempPath) With {.LDB = New LanguageDataBase(LanguageDataBase.Report.Steel)}
         oWelded.Design(False)
         Assert.Equal(0.1572 / 0.1486, oWelded.URBucklingZ / oRolled.URBucklingZ, 2)
+    End Sub
+
+    <Fact>
+    Public Sub UserCircularTubeDesignsAsTheSameCircularHollowSection()
+        ' A tube added with the section dialog is cold formed; it takes the CHS checks, with no message box.
+        Dim sFile As String = BrimevioFileIO.clsPaths.GetUserRoamingApplicationDataFolder() & "UserSteelSections.txt"
+        If Not IO.File.Exists(sFile) Then IO.File.Copy(BrimevioFileIO.clsPaths.GetResourcesPath() & "UserSteelSections.txt", sFile)
+        Dim aKept As Byte() = IO.File.ReadAllBytes(sFile)
+        Try
+            Using oForm As New frmAddSection With {.SectionType = frmSectionDatabase.MaterialTypes.Steel, .oLanguage = Language()}
+                oForm.Show()
+                CType(Member(oForm, "ComboBox_SubType"), ComboBox).SelectedIndex = frmAddSection.AvailableSectionSubTypesSteel.ColdFormedTube
+                CType(Member(oForm, "TextBox_SectionName"), TextBox).Text = "Tube 114.3x5"
+                CType(Member(oForm, "TextBox_CircWidth"), TextBox).Text = "114.3"
+                CType(Member(oForm, "TextBox_Circtw"), TextBox).Text = "5"
+                Click(oForm, "btnOK")
+            End Using
+            Dim oTube As Steel.SteelMember = Nothing
+            Assert.Equal(0, MessageBoxesDuring(Sub() oTube = Design(-100000.0, 5000.0, "User Circular Hollow Sections", "Tube 114.3x5")))
+            Dim oChs As Steel.SteelMember = Design(-100000.0, 5000.0, "Circular Hollow Sections", "CHS 114.3x5")
+            Assert.Equal(oChs.URInteraction, oTube.URInteraction, 3)
+        Finally
+            IO.File.WriteAllBytes(sFile, aKept)
+        End Try
     End Sub
 
     ' The K joint of RhsKJointGetsFailureModeRatiosAndReport with the given brace steel and gap, its report printed.
