@@ -582,7 +582,7 @@ Partial Public Class SteelSection
             Case JalmeTra.clsSection.SectionTypes.RectangularHSS,
             JalmeTra.clsSection.SectionTypes.SquareHSS,
             JalmeTra.clsSection.SectionTypes.RectangularHSS_Reinforced,
-            JalmeTra.clsSection.SectionTypes.SquareHSS_Reinforced
+            JalmeTra.clsSection.SectionTypes.SquareHSS_Reinforced, JalmeTra.clsSection.SectionTypes.RHSCold, JalmeTra.clsSection.SectionTypes.SHSCold
 
                 ' Flange upper left
                 Point = New VonMisesPoints
@@ -1606,7 +1606,7 @@ Partial Public Class SteelSection
                     JalmeTra.clsSection.SectionTypes.SquareHSS, _
                     JalmeTra.clsSection.SectionTypes.RectangularHSS_Reinforced, _
                     JalmeTra.clsSection.SectionTypes.SquareHSS_Reinforced, _
-                    JalmeTra.clsSection.SectionTypes.Box_welded
+                    JalmeTra.clsSection.SectionTypes.Box_welded, JalmeTra.clsSection.SectionTypes.RHSCold, JalmeTra.clsSection.SectionTypes.SHSCold
 
                     ' Alpha for hollow and box sections is 1.66 / (1 - 1.13 n²), and beta is set
                     ' equal to it. Because n is squared, the sign of the axial force does not
@@ -1672,7 +1672,7 @@ Partial Public Class SteelSection
                  JalmeTra.clsSection.SectionTypes.SquareHSS,
                  JalmeTra.clsSection.SectionTypes.RectangularHSS_Reinforced,
                  JalmeTra.clsSection.SectionTypes.SquareHSS_Reinforced,
-                 JalmeTra.clsSection.SectionTypes.Box_welded
+                 JalmeTra.clsSection.SectionTypes.Box_welded, JalmeTra.clsSection.SectionTypes.RHSCold, JalmeTra.clsSection.SectionTypes.SHSCold
 
                 Me.WriteToReport("<tr><td height='" & Me.LineHeight & "'>&tau;<sub>T</sub> = T<sub>Ed</sub> / (2 A<sub>P</sub> t<sub>f</sub>)</td><td></td><td></td><td align='right'></td></tr>")
             Case JalmeTra.clsSection.SectionTypes.Round,
@@ -1724,7 +1724,7 @@ Partial Public Class SteelSection
             Case JalmeTra.clsSection.SectionTypes.RectangularHSS,
                 JalmeTra.clsSection.SectionTypes.RectangularHSS_Reinforced,
                 JalmeTra.clsSection.SectionTypes.SquareHSS,
-                JalmeTra.clsSection.SectionTypes.SquareHSS_Reinforced
+                JalmeTra.clsSection.SectionTypes.SquareHSS_Reinforced, JalmeTra.clsSection.SectionTypes.RHSCold, JalmeTra.clsSection.SectionTypes.SHSCold
                 sByN = "Report\sRHS.png"
 
             Case JalmeTra.clsSection.SectionTypes.Box_welded
@@ -1796,7 +1796,7 @@ Partial Public Class SteelSection
                         JalmeTra.clsSection.SectionTypes.SquareHSS, _
                         JalmeTra.clsSection.SectionTypes.RectangularHSS_Reinforced, _
                         JalmeTra.clsSection.SectionTypes.SquareHSS_Reinforced, _
-                        JalmeTra.clsSection.SectionTypes.Box_welded
+                        JalmeTra.clsSection.SectionTypes.Box_welded, JalmeTra.clsSection.SectionTypes.RHSCold, JalmeTra.clsSection.SectionTypes.SHSCold
 
                         ' Below 6 the formula result is shown. At 6 the value was capped, so it is
                         ' printed without the formula.
