@@ -24,23 +24,23 @@ Public Class SteelTests
         Return oBeam
     End Function
 
-    ' One combination's result: constant axial force N and moment My at 11 points along length L.
-    Private Shared Function NewResult(L As Double, N As Double, My As Double) As clsBeamResults
+    ' One combination's result: constant axial force N and moments My, Mz at 11 points along length L.
+    Private Shared Function NewResult(L As Double, N As Double, My As Double, Optional Mz As Double = 0) As clsBeamResults
         Dim oResult As New clsBeamResults
         For i As Integer = 0 To 10
             oResult.ForcePoints.Add(New clsResultVector(L * i / 10, New clsVector3D(N, 0, 0)))
-            oResult.MomentPoints.Add(New clsResultVector(L * i / 10, New clsVector3D(0, My, 0)))
+            oResult.MomentPoints.Add(New clsResultVector(L * i / 10, New clsVector3D(0, My, Mz)))
             oResult.TiltedDeformations.Add(New clsResultVector(L * i / 10, New clsVector3D()))
             oResult.GlobalDeformations.Add(New clsResultVector(L * i / 10, New clsVector3D()))
         Next
         Return oResult
     End Function
 
-    Private Shared Function Design(N As Double, My As Double, Optional sGroup As String = "IPE", Optional sSection As String = "IPE 300") As Steel.SteelMember
+    Private Shared Function Design(N As Double, My As Double, Optional sGroup As String = "IPE", Optional sSection As String = "IPE 300", Optional Mz As Double = 0) As Steel.SteelMember
         Dim oBeam As clsBeamSteel = NewBeam(sGroup, sSection, 0, 0, 6, 0)
         oBeam.BucklingLenghtY = 1 : oBeam.BucklingLenghtz = 1
         oBeam.LTBucklingTypeUpper = 1 : oBeam.LTBucklingTypeLower = 1
-        oBeam.Results.Add(NewResult(6, N, My))
+        oBeam.Results.Add(NewResult(6, N, My, Mz))
         Dim oMember As New Steel.SteelMember(oBeam, NewCode(), IO.Path.GetTempPath) With {.LDB = New LanguageDataBase(LanguageDataBase.Report.Steel)}
         oMember.Design(False)
         Return oMember
@@ -167,6 +167,14 @@ Public Class SteelTests
         Dim sReport As String = KJointReport("S355", 5)
         Dim k As Integer = sReport.IndexOf("g > t<sub>1</sub> + t<sub>2</sub>")
         Assert.Contains("alt='NOTOK'", sReport.Substring(k, sReport.IndexOf("</tr>", k) - k))
+    End Sub
+
+    <Fact>
+    Public Sub SlenderColdFormedRhsGetsTheVonMisesStressRatio()
+        ' RHS 110x50x3 (cold formed, class 3) under N = -150 kN, My = 4 kNm, Mz = 2 kNm: at the web corner
+        ' point (y = 25 mm, z = 49 mm) sigma = 166.5 + 144.9 + 127.0 = 438.4 MPa, 438.4 / 355 = 1.235.
+        Dim oMember As Steel.SteelMember = Design(-150000.0, 4000.0, "Ruukki Rectangular Hollow Sections", "RHS 110x50x3", 2000.0)
+        Assert.Equal(1.235, oMember.MaxURBiAxialValue, 3)
     End Sub
 
 End Class
