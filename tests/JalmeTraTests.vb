@@ -181,7 +181,7 @@ Public Class JalmeTraTests
     End Sub
 End Class
 
-' Section and material dialogs (helper h3).
+' Section and material dialogs.
 Public Class JalmeTraSectionFormTests
     ' A new name that begins an existing one ("Tube 10" beside "Tube 100") is a new section.
     <Fact>
