@@ -111,7 +111,7 @@ Public Class ConcreteTests
         ' A concrete column (0,0,0)-(0,0,3) on a support with a column footing, as a user draws them.
         Dim oUI = NewStatics()
         Dim oAddMember = Dialog(oUI, "ofrmAddMember")
-        CType(Member(oAddMember, "ComboBox_MemberType"), ComboBox).SelectedIndex = 2
+        CType(Member(oAddMember, "ComboBox_MemberType"), ComboBox).SelectedIndex = GalneZa.frmAddMember.MemberTypes.Concrete
         Click(oAddMember, "Button_Draw")
         Snap(oUI, New clsPoint3D(0, 0, 0), New clsPoint3D(0, 0, 3))
         Click(Dialog(oUI, "ofrmAddSupport"), "Button_Draw")
