@@ -401,24 +401,24 @@ Partial Public Class DesignCode
         oLeadingCases.AddRange(oVariable)
         oLeadingCases.AddRange(oWind)
 
-        Dim d As Double = KFI
-        If NationalAnnex = NationalAnnexes.Sweden Then d = gammayd
+        Dim dReliabilityFactor As Double = KFI
+        If NationalAnnex = NationalAnnexes.Sweden Then dReliabilityFactor = gammayd
         Dim dGammaGInf As Double = 1.0
         If NationalAnnex = NationalAnnexes.Finland Then dGammaGInf = 0.9
 
         ' ULS 6.10a (Finland, Sweden)
         If NationalAnnex = NationalAnnexes.Finland Then
-            AddLoadCombination(clsLoadCombination.CombinationTypes.ULS, "ULS 6.10a", Nothing, Nothing, 1.35 * d, 0, 0)
+            AddLoadCombination(clsLoadCombination.CombinationTypes.ULS, "ULS 6.10a", Nothing, Nothing, 1.35 * dReliabilityFactor, 0, 0)
         ElseIf NationalAnnex = NationalAnnexes.Sweden Then
             For Each oWindCase In oWindAlternatives
-                AddLoadCombination(clsLoadCombination.CombinationTypes.ULS, "ULS 6.10a", Nothing, oWindCase, 1.35 * d, 0, 1.5 * d)
+                AddLoadCombination(clsLoadCombination.CombinationTypes.ULS, "ULS 6.10a", Nothing, oWindCase, 1.35 * dReliabilityFactor, 0, 1.5 * dReliabilityFactor)
             Next
         End If
         ' ULS 6.10b (Finland, Sweden) or 6.10 (General), with each variable case leading
-        Dim dGammaGSup As Double = 1.35 * d
+        Dim dGammaGSup As Double = 1.35 * dReliabilityFactor
         Dim sULS As String = "ULS 6.10"
-        If NationalAnnex = NationalAnnexes.Finland Then dGammaGSup = 1.15 * d : sULS = "ULS 6.10b"
-        If NationalAnnex = NationalAnnexes.Sweden Then dGammaGSup = 1.2 * d : sULS = "ULS 6.10b"
+        If NationalAnnex = NationalAnnexes.Finland Then dGammaGSup = 1.15 * dReliabilityFactor : sULS = "ULS 6.10b"
+        If NationalAnnex = NationalAnnexes.Sweden Then dGammaGSup = 1.2 * dReliabilityFactor : sULS = "ULS 6.10b"
         If oLeadingCases.Count = 0 And NationalAnnex <> NationalAnnexes.Finland And NationalAnnex <> NationalAnnexes.Sweden Then
             AddLoadCombination(clsLoadCombination.CombinationTypes.ULS, sULS, Nothing, Nothing, dGammaGSup, 0, 0)
         End If
@@ -426,7 +426,7 @@ Partial Public Class DesignCode
             If dGammaG = dGammaGInf And Not bPermanent Then Exit For
             For Each oLeading In oLeadingCases
                 For Each oWindCase In AccompanyingWind(oLeading, oWindAlternatives)
-                    AddLoadCombination(clsLoadCombination.CombinationTypes.ULS, sULS, oLeading, oWindCase, dGammaG, 1.5 * d, 1.5 * d)
+                    AddLoadCombination(clsLoadCombination.CombinationTypes.ULS, sULS, oLeading, oWindCase, dGammaG, 1.5 * dReliabilityFactor, 1.5 * dReliabilityFactor)
                 Next
             Next
         Next
