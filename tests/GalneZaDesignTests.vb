@@ -241,7 +241,7 @@ Public Class GalneZaDesignTests
         Dim oUI = AnalysedFrame()
         ' A second steel column (3,0,0)-(3,0,3).
         Dim oAddMember = Dialog(oUI, "ofrmAddMember")
-        CType(Member(oAddMember, "ComboBox_MemberType"), ComboBox).SelectedIndex = 0
+        CType(Member(oAddMember, "ComboBox_MemberType"), ComboBox).SelectedIndex = frmAddMember.MemberTypes.Steel
         Click(oAddMember, "Button_Draw")
         Snap(oUI, New clsPoint3D(3, 0, 0), New clsPoint3D(3, 0, 3))
         Dim oFirst As clsUIMember = oUI.DataModel.MemberList(0), oSecond As clsUIMember = oUI.DataModel.MemberList(3)
