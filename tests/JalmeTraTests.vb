@@ -197,25 +197,11 @@ Public Class JalmeTraSectionFormTests
     ' A cold-formed RHS added with the dialog is read back with its plastic modulus.
     <Fact>
     Public Sub AddedColdFormedRhsHasItsFullPlasticModulus()
-        Dim sFile As String = BrimevioFileIO.clsPaths.GetUserRoamingApplicationDataFolder() & "UserSteelSections.txt"
-        If Not IO.File.Exists(sFile) Then IO.File.Copy(BrimevioFileIO.clsPaths.GetResourcesPath() & "UserSteelSections.txt", sFile)
-        Dim aKept As Byte() = IO.File.ReadAllBytes(sFile)
-        Try
-            Using oForm As New frmAddSection With {.SectionType = frmSectionDatabase.MaterialTypes.Steel, .oLanguage = Language()}
-                oForm.Show()
-                CType(Member(oForm, "ComboBox_SubType"), ComboBox).SelectedIndex = frmAddSection.AvailableSectionSubTypesSteel.ColdformedRHS
-                CType(Member(oForm, "TextBox_SectionName"), TextBox).Text = "RHS 300x200x5"
-                CType(Member(oForm, "TextBox_RHS_h"), TextBox).Text = "300"
-                CType(Member(oForm, "TextBox_RHS_w"), TextBox).Text = "200"
-                CType(Member(oForm, "TextBox_RHS_r"), TextBox).Text = "5"
-                CType(Member(oForm, "TextBox_RHS_tw"), TextBox).Text = "5"
-                Click(oForm, "btnOK")
-            End Using
-            Dim oSection As New clsSection(frmSectionDatabase.MaterialTypes.Steel, "RHS, ColdFormed", "RHS 300x200x5", "")
-            ' Wpl,y = (w h^2 - (w - 2t)(h - 2t)^2) / 4 = 5.0525e-4 m3 for the wall's straight parts.
-            Assert.Equal(0.00050525, oSection.WplY, 9)
-        Finally
-            IO.File.WriteAllBytes(sFile, aKept)
-        End Try
+        WithUserSteelSection(frmAddSection.AvailableSectionSubTypesSteel.ColdformedRHS, "RHS 300x200x5",
+            Sub()
+                Dim oSection As New clsSection(frmSectionDatabase.MaterialTypes.Steel, "RHS, ColdFormed", "RHS 300x200x5", "")
+                ' Wpl,y = (w h^2 - (w - 2t)(h - 2t)^2) / 4 = 5.0525e-4 m3 for the wall's straight parts.
+                Assert.Equal(0.00050525, oSection.WplY, 9)
+            End Sub, "TextBox_RHS_h", "300", "TextBox_RHS_w", "200", "TextBox_RHS_r", "5", "TextBox_RHS_tw", "5")
     End Sub
 End Class

@@ -3,7 +3,7 @@ Imports GalneZa
 Imports JalmeTra
 Imports ZenneVan
 
-' Shared by GalneZaStaticsTests and GalneZaDesignTests: the statics tab as frmMain builds it, and
+' Shared by the test classes: the statics tab as frmMain builds it, and
 ' reflection helpers to reach the program's private fields, buttons and dialogs.
 Friend Module StaticsHarness
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
@@ -119,4 +119,26 @@ Friend Module StaticsHarness
         Next
         Return Nothing
     End Function
+
+    ' Adds a steel section with the section dialog (its text boxes given as name, value pairs), runs
+    ' the check and puts the user's steel section file back as it was.
+    Public Sub WithUserSteelSection(ByVal nSubType As frmAddSection.AvailableSectionSubTypesSteel, ByVal sName As String, ByVal oCheck As Action, ByVal ParamArray aBoxes() As String)
+        Dim sFile As String = BrimevioFileIO.clsPaths.GetUserRoamingApplicationDataFolder() & "UserSteelSections.txt"
+        If Not IO.File.Exists(sFile) Then IO.File.Copy(BrimevioFileIO.clsPaths.GetResourcesPath() & "UserSteelSections.txt", sFile)
+        Dim aKept As Byte() = IO.File.ReadAllBytes(sFile)
+        Try
+            Using oForm As New frmAddSection With {.SectionType = frmSectionDatabase.MaterialTypes.Steel, .oLanguage = Language()}
+                oForm.Show()
+                CType(Member(oForm, "ComboBox_SubType"), ComboBox).SelectedIndex = nSubType
+                CType(Member(oForm, "TextBox_SectionName"), TextBox).Text = sName
+                For i As Integer = 0 To aBoxes.Length - 2 Step 2
+                    CType(Member(oForm, aBoxes(i)), TextBox).Text = aBoxes(i + 1)
+                Next
+                Click(oForm, "btnOK")
+            End Using
+            oCheck()
+        Finally
+            IO.File.WriteAllBytes(sFile, aKept)
+        End Try
+    End Sub
 End Module

@@ -114,25 +114,13 @@ Public Class SteelTests
     <Fact>
     Public Sub UserCircularTubeDesignsAsTheSameCircularHollowSection()
         ' A tube added with the section dialog is cold formed; it takes the CHS checks, with no message box.
-        Dim sFile As String = BrimevioFileIO.clsPaths.GetUserRoamingApplicationDataFolder() & "UserSteelSections.txt"
-        If Not IO.File.Exists(sFile) Then IO.File.Copy(BrimevioFileIO.clsPaths.GetResourcesPath() & "UserSteelSections.txt", sFile)
-        Dim aKept As Byte() = IO.File.ReadAllBytes(sFile)
-        Try
-            Using oForm As New frmAddSection With {.SectionType = frmSectionDatabase.MaterialTypes.Steel, .oLanguage = Language()}
-                oForm.Show()
-                CType(Member(oForm, "ComboBox_SubType"), ComboBox).SelectedIndex = frmAddSection.AvailableSectionSubTypesSteel.ColdFormedTube
-                CType(Member(oForm, "TextBox_SectionName"), TextBox).Text = "Tube 114.3x5"
-                CType(Member(oForm, "TextBox_CircWidth"), TextBox).Text = "114.3"
-                CType(Member(oForm, "TextBox_Circtw"), TextBox).Text = "5"
-                Click(oForm, "btnOK")
-            End Using
-            Dim oTube As Steel.SteelMember = Nothing
-            Assert.Equal(0, MessageBoxesDuring(Sub() oTube = Design(-100000.0, 5000.0, "User Circular Hollow Sections", "Tube 114.3x5")))
-            Dim oChs As Steel.SteelMember = Design(-100000.0, 5000.0, "Circular Hollow Sections", "CHS 114.3x5")
-            Assert.Equal(oChs.URInteraction, oTube.URInteraction, 3)
-        Finally
-            IO.File.WriteAllBytes(sFile, aKept)
-        End Try
+        WithUserSteelSection(frmAddSection.AvailableSectionSubTypesSteel.ColdFormedTube, "Tube 114.3x5",
+            Sub()
+                Dim oTube As Steel.SteelMember = Nothing
+                Assert.Equal(0, MessageBoxesDuring(Sub() oTube = Design(-100000.0, 5000.0, "User Circular Hollow Sections", "Tube 114.3x5")))
+                Dim oChs As Steel.SteelMember = Design(-100000.0, 5000.0, "Circular Hollow Sections", "CHS 114.3x5")
+                Assert.Equal(oChs.URInteraction, oTube.URInteraction, 3)
+            End Sub, "TextBox_CircWidth", "114.3", "TextBox_Circtw", "5")
     End Sub
 
     ' The K joint of RhsKJointGetsFailureModeRatiosAndReport with the given brace steel and gap, its report printed.
