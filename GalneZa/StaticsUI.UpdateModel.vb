@@ -156,22 +156,21 @@ Partial Public Class StaticsUI
 
                             ' Start and end are each snapped, reused or given a hidden node, the
                             ' same way as point loads.
+                            ' Positions are measured from FromNode; the member's other end is OtherNode.
+                            Dim FromNode As clsNode = StartNode
+                            Dim OtherNode As clsNode = EndNode
+                            If UIContinuousLoad.PositionFrom <> clsMember.MemberEnds.Start Then
+                                FromNode = EndNode
+                                OtherNode = StartNode
+                            End If
                             Dim startLoadPoint As clsPoint3D =
                                 GetLoadPoint(StartNodePoint, EndNodePoint, normal, UIContinuousLoad.StartPosition, UIContinuousLoad.PositionFrom)
 
                             If UIContinuousLoad.StartPosition < DesignCode.GeometryTolerance Then
-                                If UIContinuousLoad.PositionFrom = clsMember.MemberEnds.Start Then
-                                    UIContinuousLoad.StartNode = StartNode
-                                Else
-                                    UIContinuousLoad.StartNode = EndNode
-                                End If
+                                UIContinuousLoad.StartNode = FromNode
 
                             ElseIf UIContinuousLoad.StartPosition > distance - DesignCode.GeometryTolerance Then
-                                If UIContinuousLoad.PositionFrom = clsMember.MemberEnds.Start Then
-                                    UIContinuousLoad.StartNode = EndNode
-                                Else
-                                    UIContinuousLoad.StartNode = StartNode
-                                End If
+                                UIContinuousLoad.StartNode = OtherNode
 
                             Else
                                 Dim nodeNearBy As clsNode = GetNodeCloseToDistance(
@@ -210,18 +209,10 @@ Partial Public Class StaticsUI
                                 GetLoadPoint(StartNodePoint, EndNodePoint, normal, UIContinuousLoad.EndPosition, UIContinuousLoad.PositionFrom)
 
                             If UIContinuousLoad.EndPosition < DesignCode.GeometryTolerance Then
-                                If UIContinuousLoad.PositionFrom = clsMember.MemberEnds.Start Then
-                                    UIContinuousLoad.EndNode = StartNode
-                                Else
-                                    UIContinuousLoad.EndNode = EndNode
-                                End If
+                                UIContinuousLoad.EndNode = FromNode
 
                             ElseIf UIContinuousLoad.EndPosition > distance - DesignCode.GeometryTolerance Then
-                                If UIContinuousLoad.PositionFrom = clsMember.MemberEnds.Start Then
-                                    UIContinuousLoad.EndNode = EndNode
-                                Else
-                                    UIContinuousLoad.EndNode = StartNode
-                                End If
+                                UIContinuousLoad.EndNode = OtherNode
 
                             Else
                                 Dim nodeNearBy As clsNode = GetNodeCloseToDistance(
