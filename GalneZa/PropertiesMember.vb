@@ -531,17 +531,21 @@ Public Class PropertiesMember
         sStartReleases = A_XS & ";" & A_YS & ";" & A_ZS & ";" & D_XS & ";" & D_YS & ";" & D_ZS
 
         For Each uiMember As clsUIMember In Me._oSelectedUIObjects
-            If MultipleSelected And uiMember.StartRelease.Contains(";") Then
-                ' With several members only the flag of the box that changed is written.
-                Dim s() As String = uiMember.StartRelease.Split(";")
-                s(iFlag) = sStartReleases.Split(";")(iFlag)
-                uiMember.StartRelease = String.Join(";", s)
-            Else
-                uiMember.StartRelease = sStartReleases
-            End If
+            uiMember.StartRelease = MergedReleases(uiMember.StartRelease, sStartReleases, iFlag)
         Next
         UIControl.UpdateModel(False)
     End Sub
+
+    ''' <summary>
+    ''' The shown releases, or with several members selected only flag iFlag of them written into
+    ''' the member's own releases.
+    ''' </summary>
+    Private Function MergedReleases(ByVal sReleases As String, ByVal sShown As String, ByVal iFlag As Integer) As String
+        If Not (MultipleSelected And sReleases.Contains(";")) Then Return sShown
+        Dim s() As String = sReleases.Split(";")
+        s(iFlag) = sShown.Split(";")(iFlag)
+        Return String.Join(";", s)
+    End Function
 
     Private Sub SetReleasesEnd(ByVal iFlag As Integer)
         'Ends
@@ -557,13 +561,7 @@ Public Class PropertiesMember
         sEndReleases = A_XE & ";" & A_YE & ";" & A_ZE & ";" & D_XE & ";" & D_YE & ";" & D_ZE
 
         For Each uiMember As clsUIMember In Me._oSelectedUIObjects
-            If MultipleSelected And uiMember.EndRelease.Contains(";") Then
-                Dim s() As String = uiMember.EndRelease.Split(";")
-                s(iFlag) = sEndReleases.Split(";")(iFlag)
-                uiMember.EndRelease = String.Join(";", s)
-            Else
-                uiMember.EndRelease = sEndReleases
-            End If
+            uiMember.EndRelease = MergedReleases(uiMember.EndRelease, sEndReleases, iFlag)
         Next
         UIControl.UpdateModel(False)
     End Sub
