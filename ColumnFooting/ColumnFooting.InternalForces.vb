@@ -759,6 +759,8 @@ Partial Public Class ColumnFooting
         ResultsSlabX.Clear()
         ResultsSlabY.Clear()
         ResultsPier.Clear()
+        ResultsXPres.Clear()
+        ResultsYPres.Clear()
 
         Dim s1 As Integer
         ' Every combination gets preallocated points so the calculators can write by index.

@@ -54,6 +54,15 @@ Public Class ColumnFootingTests
     End Sub
 
     <Fact>
+    Public Sub SecondRunKeepsOnePressureResultPerCombination()
+        Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.Characteristic, {0, 0, 500000.0, 0, 40000.0, 0})
+        oCalc.CalculateInternalForces()
+        oCalc.CalculateInternalForces()
+        Assert.Equal(1, oCalc.ResultsXPres.Count)
+        Assert.Equal(1, oCalc.ResultsYPres.Count)
+    End Sub
+
+    <Fact>
     Public Sub OneUlsCombinationDesignsAndWritesReportsInTheFolder()
         Dim sFolder As String = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString)
         Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.ULS, {20000.0, 20000.0, 1200000.0, 30000.0, 30000.0, 0}, sFolder)
