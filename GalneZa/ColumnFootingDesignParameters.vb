@@ -418,6 +418,8 @@ Public Class ColumnFootingDesignParameters
                 ' once for the new soil.
                 AllowModelUpdate = True
                 UpdateModel()
+            Else
+                AllowModelUpdate = True
             End If
         End If
     End Sub

@@ -1,5 +1,7 @@
 Imports Xunit
 Imports JalmeTra
+Imports GalneZa
+Imports ZenneVan
 
 Public Class ColumnFootingTests
 
@@ -122,5 +124,26 @@ Public Class ColumnFootingTests
         oCalc.Design(False)
         Assert.InRange(oCalc.MaxURXPierValue / (300.0 / 3203.0), 0.98, 1.02)
         Assert.InRange(oCalc.MaxURYPierValue / (300.0 / 3203.0), 0.98, 1.02)
+    End Sub
+
+    <Fact>
+    Public Sub PickingASoilWithoutTheSoilFileKeepsLaterEditsOfTheDesignParameters()
+        Dim oUI = NewStatics()
+        Click(Dialog(oUI, "ofrmAddSupport"), "Button_Draw")
+        Snap(oUI, New clsPoint3D(0, 0, 0))
+        Click(Dialog(oUI, "ofrmAddColumnFooting"), "btnOK")
+        Snap(oUI, oUI.oModel.GetElement(oUI.DataModel.SupportList(0).Name, "clsSupport"))
+        Dim oFooting As clsUIColumnFooting = oUI.DataModel.ColumnFootingList(0)
+        oUI.SelectObject(oFooting.TreeNode, False)
+        Dim oParameters = Member(oUI, "oColumnFootingDesignParameters")
+        Dim sSoils As String = BrimevioFileIO.clsPaths.GetResourcesPath() & "Soils.txt"
+        IO.File.Move(sSoils, sSoils & ".away")
+        Try
+            CType(Member(oParameters, "ComboBox_Soil"), ComboBox).SelectedIndex = clsUIColumnFooting.Soils.Clay
+            CType(Member(oParameters, "TextBox_FillHeight"), TextBox).Text = "1.2"
+        Finally
+            IO.File.Move(sSoils & ".away", sSoils)
+        End Try
+        Assert.Equal(1.2, oFooting.FillHeight)
     End Sub
 End Class
