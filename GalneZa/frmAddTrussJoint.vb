@@ -75,9 +75,9 @@ Public Class frmAddTrussJoint
         ComboBoxDiagonal2.DataSource = s
         ComboBoxVertical3.DataSource = s
         ComboBoxVertical4.DataSource = s
-        ' Whenever the model has at least one member, the chord is reset to the first member and
-        ' its previous selection is dropped.
-        If s.Length > 1 Then id1 = 1
+        ' A chord the user picked is kept. When none was picked, or it is no longer in the list,
+        ' and the model has at least one member, the chord is set to the first member.
+        If s.Length > 1 And (id1 < 1 Or id1 >= s.Length) Then id1 = 1
         If id1 > 0 And id1 < s.Length Then ComboBoxchord.SelectedIndex = id1 Else ComboBoxchord.SelectedIndex = 0
         If id2 > 0 And id2 < s.Length Then ComboBoxDiagonal1.SelectedIndex = id2 Else ComboBoxDiagonal1.SelectedIndex = 0
         If id3 > 0 And id3 < s.Length Then ComboBoxDiagonal2.SelectedIndex = id3 Else ComboBoxDiagonal2.SelectedIndex = 0

@@ -80,6 +80,25 @@ Public Class GalneZaPropertiesTests
     End Sub
 
     <Fact>
+    Public Sub DrawingAMemberKeepsTheChordPickedInTheTrussJointDialog()
+        Dim oUI = BeamOnTwoSupports()
+        Dim oAddMember = Dialog(oUI, "ofrmAddMember")
+        Click(oAddMember, "Button_Draw")
+        Snap(oUI, New clsPoint3D(4, 0, 0), New clsPoint3D(4, 0, 3))
+        ' Joint at the post foot: the post as chord, the beam as vertical.
+        Dim oAddJoint = Dialog(oUI, "ofrmAddTrussJoint")
+        CType(Member(oAddJoint, "ComboBoxchord"), ComboBox).SelectedIndex = 2
+        CType(Member(oAddJoint, "ComboBoxDiagonal1"), ComboBox).SelectedIndex = 0
+        CType(Member(oAddJoint, "ComboBoxDiagonal2"), ComboBox).SelectedIndex = 0
+        CType(Member(oAddJoint, "ComboBoxVertical3"), ComboBox).SelectedIndex = 1
+        ' A member drawn while the dialog is open refreshes its lists.
+        Click(oAddMember, "Button_Draw")
+        Snap(oUI, New clsPoint3D(4, 0, 3), New clsPoint3D(8, 0, 3))
+        Click(oAddJoint, "ButtonAddJoint")
+        Assert.Same(oUI.DataModel.MemberList(1), oUI.DataModel.JointList.OfType(Of clsUITrussJoint)().Single().Chord)
+    End Sub
+
+    <Fact>
     Public Sub OneUndoAfterANameEnteredInThePanelBringsTheOldNameBack()
         Dim oUI = BeamOnTwoSupports()
         Dim oBox As TextBox = Member(SelectAll(oUI, {oUI.DataModel.SupportList(0)}), "TextBoxName")
