@@ -207,12 +207,11 @@ Public Class frmImportModel
         FilePath = TextBox_File.Text
         Unit = CType(ComboBox_Units.SelectedIndex, frmImportModel.Units)
         ImportOriginLocation = CType(ComboBox_Location.SelectedIndex, frmImportModel.ImportOriginLocations)
-        ' Invariant culture means the offsets are read with a point as the decimal separator,
-        ' whatever the user's locale. Text that is not a number makes Parse throw here, before
-        ' Cancelled is cleared.
-        x = Double.Parse(TextBox_x.Text, CultureInfo.InvariantCulture())
-        y = Double.Parse(TextBox_y.Text, CultureInfo.InvariantCulture())
-        z = Double.Parse(TextBox_z.Text, CultureInfo.InvariantCulture())
+        ' The offsets take a comma or a point as the decimal separator, whatever the user's
+        ' locale. Text that is not a number reads as 0.
+        x = clsTextConversion.StringToDouble(TextBox_x.Text)
+        y = clsTextConversion.StringToDouble(TextBox_y.Text)
+        z = clsTextConversion.StringToDouble(TextBox_z.Text)
         If ComboBox_GravityDirection.SelectedIndex = 0 Then GravityDirection = "Z"
         If ComboBox_GravityDirection.SelectedIndex = 1 Then GravityDirection = "Y"
         If ComboBox_GravityDirection.SelectedIndex = 2 Then GravityDirection = "X"

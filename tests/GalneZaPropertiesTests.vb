@@ -99,6 +99,30 @@ Public Class GalneZaPropertiesTests
     End Sub
 
     <Fact>
+    Public Sub DxfOffsetWithADecimalCommaMovesTheImportedMemberByThatMuch()
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".dxf")
+        IO.File.WriteAllLines(sFile, {"0", "SECTION", "2", "ENTITIES",
+            "0", "LINE", "8", "0", "10", "0", "20", "0", "30", "0", "11", "3000", "21", "0", "31", "0",
+            "0", "ENDSEC", "0", "EOF"})
+        Dim oUI = NewStatics()
+        ' The import dialog is modal: fill it in (file, x offset 1,5 m) and press OK once it is up.
+        Dim oTimer = WhenShown(Of frmImportModel)(Sub(oForm)
+                                                     CType(Member(oForm, "TextBox_File"), TextBox).Text = sFile
+                                                     CType(Member(oForm, "TextBox_x"), TextBox).Text = "1,5"
+                                                     Click(oForm, "Button_OK")
+                                                 End Sub)
+        Try
+            Click(oUI, "ReadDXFToolStripMenuItem")
+            Dim oMember = oUI.DataModel.MemberList.Single()
+            Assert.Equal(1.5, oMember.StartNode.x, 6)
+            Assert.Equal(4.5, oMember.EndNode.x, 6)
+        Finally
+            oTimer.Dispose()
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OneUndoAfterANameEnteredInThePanelBringsTheOldNameBack()
         Dim oUI = BeamOnTwoSupports()
         Dim oBox As TextBox = Member(SelectAll(oUI, {oUI.DataModel.SupportList(0)}), "TextBoxName")
