@@ -431,13 +431,13 @@ Public Class ReportTable
                             DataGridView_Beams.Item(e.ColumnIndex, row.Index).Value = True
 
                             ' Kill the other radio button column
-                            If DataGridView_Beams.Columns(e.ColumnIndex).HeaderText = "Simple" Then
+                            If DataGridView_Beams.Columns(e.ColumnIndex).Name = "Column_Simple" Then
                                 For Each row_2 As DataGridViewRow In DataGridView_Beams.Rows '  NOTE: uses row_2 to prevent weird exit scenarios.
                                     If DataGridView_Beams.Item(0, row_2.Index).Value <> "All" Then
                                         DataGridView_Beams.Item(e.ColumnIndex + 1, row_2.Index).Value = False
                                     End If
                                 Next
-                            ElseIf DataGridView_Beams.Columns(e.ColumnIndex).HeaderText = "Full" Then
+                            ElseIf DataGridView_Beams.Columns(e.ColumnIndex).Name = "Column_Full" Then
                                 For Each row_2 As DataGridViewRow In DataGridView_Beams.Rows '  NOTE: uses row_2 to prevent weird exit scenarios.
                                     If DataGridView_Beams.Item(0, row_2.Index).Value <> "All" Then
                                         DataGridView_Beams.Item(e.ColumnIndex - 1, row_2.Index).Value = False

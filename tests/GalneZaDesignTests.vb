@@ -307,4 +307,28 @@ Public Class GalneZaDesignTests
         Dim oRebar As ComboBox = Member(Member(oUI, "oColumnFootingDesignParameters"), "ComboBox_RebarMaterial")
         Assert.Equal(clsMaterial.GetAvailableMaterials(clsMaterial.MaterialTypes.Reinforcing).Length, oRebar.Items.Count)
     End Sub
+
+    ' The report tool's member grid under Finnish headers: Simple or Full on the All row ticks that box on
+    ' each beam and clears its other one.
+    <Fact>
+    Public Sub SimpleOrFullOnTheAllRowClearsTheOtherBoxOfEachBeamInFinnish()
+        Dim oUI = NewStatics()
+        oUI.oLanguage = New LanguageDataBase With {.LanguageUI = LanguageDataBase.LanguageSelectionUI.Finnish}
+        oUI.oLanguage.InitializeArray()
+        Dim oTable As New ReportTable With {.oUIControl = oUI, .License = True}
+        oTable.Format()
+        oTable.AddBeam("All", 0)
+        oTable.AddBeam("B1", 0.5)
+        Dim oGrid As DataGridView = Member(oTable, "DataGridView_Beams")
+        Dim iSimple As Integer = oGrid.Columns("Column_Simple").Index, iFull As Integer = oGrid.Columns("Column_Full").Index
+        ' Ticking a box raises CellContentClick as a click on it does.
+        Dim Tick = Sub(iColumn As Integer, iRow As Integer) GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(oGrid, {New DataGridViewCellEventArgs(iColumn, iRow)})
+        Tick(iFull, 1)
+        Tick(iSimple, 0)
+        Assert.True(CBool(oGrid.Item(iSimple, 1).Value))
+        Assert.False(CBool(oGrid.Item(iFull, 1).Value))
+        Tick(iFull, 0)
+        Assert.False(CBool(oGrid.Item(iSimple, 1).Value))
+        Assert.True(CBool(oGrid.Item(iFull, 1).Value))
+    End Sub
 End Class
