@@ -556,7 +556,7 @@ Partial Public Class StaticsUI
                             ' the running distance Q. For example, Lenght 10 and d = 4 give
                             ' NewDivision 2.5. Cuts or nodes land at 2.5, 5 and 7.5, then Q
                             ' reaches 10 and the loop stops, leaving four pieces.
-                            Do
+                            Do Until Q >= OldLenght - DesignCode.GeometryTolerance
                                 If ofrmCopyMove.TrimMethod1RBSplit.Checked Then
                                     otMember = Me.TrimMember(otMember, NewDivision)
                                 Else
@@ -569,7 +569,7 @@ Partial Public Class StaticsUI
                                     End If
                                 End If
                                 Q = Q + NewDivision
-                            Loop Until Q >= OldLenght
+                            Loop
                         End If
                     End If
                 Next otObj

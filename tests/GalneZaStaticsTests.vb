@@ -222,6 +222,25 @@ Public Class GalneZaStaticsTests
     End Sub
 
     <Fact>
+    Public Sub TrimByDivisionCutsEachBeamIntoThatManyPieces()
+        Dim oUI = BuildFrame()
+        oUI.SelectObject(oUI.DataModel.MemberList(1).TreeNode, False)
+        Click(oUI, "CopyMoveToolStripMenuItem")
+        Dim oCopyMove As frmCopyMove = Member(oUI, "ofrmCopyMove")
+        CType(Member(oCopyMove, "TabControl_Methods"), TabControl).SelectedTab = Member(oCopyMove, "TabPage_Trim")
+        CType(Member(oCopyMove, "TrimMethod1RBDivision"), RadioButton).Checked = True
+        ' One division leaves the 4 m beam whole.
+        CType(Member(oCopyMove, "TrimMethod1TextBoxDiv"), TextBox).Text = "1"
+        Click(oCopyMove, "Button_TrimMethod1")
+        Assert.Equal(2, oUI.DataModel.MemberList.Count)
+        ' Ten divisions give ten 0.4 m pieces, though 0.4 added up ten times falls short of 4.
+        CType(Member(oCopyMove, "TrimMethod1TextBoxDiv"), TextBox).Text = "10"
+        Click(oCopyMove, "Button_TrimMethod1")
+        Assert.Equal(11, oUI.DataModel.MemberList.Count)
+        Assert.All(oUI.DataModel.MemberList.Skip(1), Sub(m) Assert.Equal(0.4, m.Lenght, 6))
+    End Sub
+
+    <Fact>
     Public Sub RemovingAUserSectionLeavesThePickerWorkingAndTheSectionGone()
         NewStatics() ' puts the user section files in place, as the program's start does
         WithWeldedI(Sub(oPicker)
