@@ -104,7 +104,6 @@ Partial Public Class StaticsUI
                     If ThisBeamIsHorizontal Or oBeamConcrete.AutomaticDistributions = False Then
                         oBeamConcrete.TopBars.Add(True)
                         oBeamConcrete.BottomBars.Add(True)
-                        oBeamConcrete.ShearReinforcementFactor.Add(1.0)
                     Else
                         Dim Negative As Boolean = False
                         Dim Positive As Boolean = False

@@ -306,6 +306,22 @@ Public Class GalneZaStaticsTests
     End Sub
 
     <Fact>
+    Public Sub ConcreteColumnGetsOneShearFactorPerResultPoint()
+        ' A 3 m concrete column, fixed at its base, under its self weight.
+        Dim oUI = NewStatics()
+        Dim oAddMember = Dialog(oUI, "ofrmAddMember")
+        CType(Member(oAddMember, "ComboBox_MemberType"), ComboBox).SelectedIndex = frmAddMember.MemberTypes.Concrete
+        Click(oAddMember, "Button_Draw")
+        Snap(oUI, New clsPoint3D(0, 0, 0), New clsPoint3D(0, 0, 3))
+        Dim oAddSupport = Dialog(oUI, "ofrmAddSupport")
+        Click(oAddSupport, "Button_Draw")
+        Snap(oUI, New clsPoint3D(0, 0, 0))
+        Click(oUI, "ToolStripButton_RunAnalysis")
+        Dim oColumn = oUI.oModel.Elements.OfType(Of clsBeamConcrete)().Single()
+        Assert.Equal(oColumn.Results(0).MomentPoints.Count, oColumn.ShearReinforcementFactor.Count)
+    End Sub
+
+    <Fact>
     Public Sub MomentFinderTakesTheMomentClosestToMidspan()
         ' A point load at midspan (triangle, 100 at 0.5) with unevenly spaced result points:
         ' the point at 0.49 is the closest to midspan, the one at 0.6 only the second closest.
