@@ -323,7 +323,7 @@ Public Class ReportDiagram
 
         If difY < difX_f Then
 
-            YV_s = difY / 2
+            YV_s = YV_min + difY / 2
             YV0 = YV_s + (difX_f * 0.5)
             YV_min = YV_s - (difX_f * 0.5)
 

@@ -135,6 +135,27 @@ Public Class LanlaRaTests
         Assert.InRange(nShare, 0.3, 0.85)
     End Sub
 
+    ' A series whose Y (or X) values differ by less than the diagram's smallest span is drawn
+    ' across the middle of the plot, on a range centred on its values.
+    <Theory>
+    <InlineData(False)>
+    Public Sub ReportDiagramCentresANearlyFlatSeries(bFlatX As Boolean)
+        Dim aFlat As New List(Of Double)({50.00001, 50.00002, 50.00003})
+        Dim aRise As New List(Of Double)({0.0, 1.0, 2.0})
+        Dim oDiagram As New ReportDiagram
+        oDiagram.XValues = {If(bFlatX, aFlat, aRise)}
+        oDiagram.YValues = {If(bFlatX, aRise, aFlat)}
+        oDiagram.ShowHorizontalOrigin = False
+        oDiagram.ShowVerticalOrigin = False
+        oDiagram.FilePath = TempPng("flat.png")
+        oDiagram.Draw()
+
+        ' The plot spans about x 160..760 and y 38..332, so its middle is near column 460, row 185;
+        ' the series runs diagonally through it.
+        Dim aDark As Integer() = DarkColumns(oDiagram.FilePath, 170, 200)
+        Assert.True(aDark.Skip(445).Take(31).Max() > 0, "series not drawn across the middle of the plot")
+    End Sub
+
     ' Every linear dimension (member and footing drawings) ends in a diagonal tick across each end.
     <Fact>
     Public Sub LinearDimensionDrawsItsEndTicks()
