@@ -310,7 +310,7 @@ Public Class ReportDiagram
         ' the maximum, is reset to exactly difX_f wide.
         If difX < difX_f Then
 
-            XV_s = difX / 2
+            XV_s = XV_min + difX / 2
 
 
             XV0 = XV_s + (difX_f * 0.5)

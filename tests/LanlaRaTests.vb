@@ -139,6 +139,7 @@ Public Class LanlaRaTests
     ' across the middle of the plot, on a range centred on its values.
     <Theory>
     <InlineData(False)>
+    <InlineData(True)>
     Public Sub ReportDiagramCentresANearlyFlatSeries(bFlatX As Boolean)
         Dim aFlat As New List(Of Double)({50.00001, 50.00002, 50.00003})
         Dim aRise As New List(Of Double)({0.0, 1.0, 2.0})
@@ -150,10 +151,10 @@ Public Class LanlaRaTests
         oDiagram.FilePath = TempPng("flat.png")
         oDiagram.Draw()
 
-        ' The plot spans about x 160..760 and y 38..332, so its middle is near column 460, row 185;
-        ' the series runs diagonally through it.
+        ' The plot's middle lies near row 185 and, as the Y labels' width shifts it, column 430 to
+        ' 460; the series runs diagonally through it.
         Dim aDark As Integer() = DarkColumns(oDiagram.FilePath, 170, 200)
-        Assert.True(aDark.Skip(445).Take(31).Max() > 0, "series not drawn across the middle of the plot")
+        Assert.True(aDark.Skip(420).Take(61).Max() > 0, "series not drawn across the middle of the plot")
     End Sub
 
     ' Every linear dimension (member and footing drawings) ends in a diagonal tick across each end.
