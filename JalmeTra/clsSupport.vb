@@ -33,11 +33,11 @@ Public Class clsSupport
     Public Sub New()
     End Sub
     ''' <summary>
-    ''' This constructor sets no location; assign TargetNode or Location before AddGDIDrawObjects,
-    ''' which reads _oLocation.
+    ''' The location is taken from oTargetNode through the TargetNode setter, so oTargetNode must
+    ''' not be Nothing.
     ''' </summary>
     Public Sub New(ByVal oTargetNode As clsNode, ByVal szName As String, ByVal oRelease As clsRelease)
-        _oTargetNode = oTargetNode
+        TargetNode = oTargetNode
         _oRelease = oRelease
         Name = szName
         '

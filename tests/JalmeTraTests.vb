@@ -124,6 +124,16 @@ Public Class JalmeTraTests
         Next
     End Sub
 
+    ' A support built on a node is drawn there: its marker and the four sides of its symbol.
+    <Fact>
+    Public Sub SupportBuiltOnANodeIsDrawnAtTheNode()
+        Dim oSupport As New clsSupport(New clsNode(2, 3, 4), "Support 1", New clsRelease(clsRelease.ReleaseType.Fixed))
+        Dim aObjects() As clsGDIDrawObject = Nothing
+        Assert.Equal(5, oSupport.AddGDIDrawObjects(aObjects, 0))
+        Dim oMarker As clsPoint3D = aObjects(0).Points(0)
+        Assert.Equal({2.0, 3.0, 4.0}, {oMarker.x, oMarker.y, oMarker.z})
+    End Sub
+
     <Fact>
     Public Sub MissingSectionTakesTypeAndShapeFromTheDefaultSection()
         Dim szReplacedBy As String = ""
