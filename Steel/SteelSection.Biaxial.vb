@@ -829,7 +829,6 @@ Partial Public Class SteelSection
                         .Point = New ZenneVan.clsPoint2D(0, +Me.Section.epZ - Me.Section.tf)
                     End If
 
-                    .Point = New ZenneVan.clsPoint2D(0, +Me.Section.epZ - Me.Section.tf)
                     .Name = LDB.GiveLine(314)
                     .Number = 6
                     .tauII = Me.tauy_mid

@@ -165,4 +165,19 @@ Public Class SteelTests
         Assert.Equal(1.235, oMember.MaxURBiAxialValue, 3)
     End Sub
 
+    <Fact>
+    Public Sub ReversedReinforcedISectionTakesItsTopFlangeUndersideAtTw()
+        ' The reversed reinforced I measures its flange inner faces with tw, as its web points do: point 6
+        ' (top flange underside, mid) lies at z = epZ - tw = 0.15 - 0.02 = 0.13 m, so My = 100 kNm over
+        ' Iy = 1e-4 m4 gives 130 MPa there (epZ - tf would give 140 MPa).
+        Dim oSection As New Steel.SteelSection With {.Section = New clsSection With {.SectionType = clsSection.SectionTypes.ReversedISection_Reinforced,
+            .h = 0.3, .epZ = 0.15, .enZ = 0.15, .enY = 0.05, .epY = 0.1, .tf = 0.01, .tw = 0.02, .Area = 0.01, .Iy = 0.0001, .Iz = 0.00001},
+            .Material = New clsMaterial(clsMaterial.MaterialTypes.Steel, "S355"), .DesignCode = NewCode(),
+            .LDB = New LanguageDataBase(LanguageDataBase.Report.Steel), .CrossSectionClass = 3, .MomentY = 100000.0, .PrintReport = True}
+        oSection.CalculateBiaxial()
+        Dim k As Integer = oSection.Report.IndexOf("solid;'>6</td>")
+        Dim aCells() As String = oSection.Report.Substring(k, oSection.Report.IndexOf("</tr>", k) - k).Split({"</td>"}, StringSplitOptions.None)
+        Assert.Equal(String.Format("{0:0.0}", 130.0), aCells(3).Substring(aCells(3).LastIndexOf(">") + 1))
+    End Sub
+
 End Class
