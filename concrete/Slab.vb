@@ -196,13 +196,14 @@ Public Class Slab
             End If
             ' Edge column. U1(4) gives the near edge (1 XN, 2 XP, 3 YN, 4 YP), U1(5) is u1*, U1(6)
             ' is the ratio for k and U1(7) is W1. A calculated beta needs both eccentricities
-            ' above 0.001 m and a moment sign that matches the edge code. Every other case,
-            ' including edge code 4, takes the fixed 1.4.
+            ' above 0.001 m and a moment sign that matches the edge code. Every other case takes
+            ' the fixed 1.4.
             If U1(2) = 2 Then
                 'calculate beta
                 If ex > 0.001 And ey > 0.001 Then
-                    ' Code 1 needs a positive ColumnMomentY and code 2 a negative one. Code 3 with
-                    ' any nonzero ColumnMomentX takes the second formula, which uses ex.
+                    ' Code 1 needs a positive ColumnMomentY and code 2 a negative one. Code 3 with a
+                    ' negative ColumnMomentX and code 4 with a positive one take the second formula,
+                    ' which uses ex.
                     If (U1(4) = 1 And Me.ColumnMomentY > 0) Or (U1(4) = 2 And Me.ColumnMomentY < 0) Then
                         ComDivisor = U1(6)
                         If ComDivisor <= 0.5 Then
@@ -234,7 +235,7 @@ Public Class Slab
                         ' BetaCalcWritten makes the report print the formula text. BetaWritten
                         ' makes it print only the fixed value with its source line.
                         BetaCalcWritten = True
-                    ElseIf (U1(4) = 3 And Me.ColumnMomentX < 0) Or (U1(4) = 3 And Me.ColumnMomentX > 0) Then
+                    ElseIf (U1(4) = 3 And Me.ColumnMomentX < 0) Or (U1(4) = 4 And Me.ColumnMomentX > 0) Then
                         ComDivisor = U1(6)
                         If ComDivisor <= 0.5 Then
                             k = 0.45

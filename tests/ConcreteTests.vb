@@ -234,4 +234,27 @@ Public Class ConcreteTests
         Assert.Equal(nFixedAtStart, GlobalDeflection(True), 6)
     End Sub
 
+    ' Punching of a 0.4 x 0.4 m column 0.1 m from one y edge (YP or YN) of a slab cut as the 300x500
+    ' section, under 500 kN and moments Mx, My (Nm) about both axes.
+    Private Shared Function EdgePunchingRatio(sEdge As String, dMx As Double, dMy As Double) As Double
+        Dim oBeam As clsBeamConcrete = NewBeam(5)
+        oBeam.TopBars.Add(True) : oBeam.BottomBars.Add(True)
+        Dim oSlab As New concrete.Slab With {.Section = oBeam.Section, .SectionX = oBeam.Section, .SectionY = oBeam.Section, .Material = oBeam.Material,
+            .RebarMaterial = oBeam.RebarMaterial, .DucktilityClass = "B", .ConcreteCover = 30, .DesignCode = New DesignCode, .Thickness = 0.5,
+            .ColumnX = 0.4, .ColumnY = 0.4, .ColumnForceZ = -500000.0, .ColumnMomentX = dMx, .ColumnMomentY = dMy,
+            .EdgeDistanceXP = 5, .EdgeDistanceXN = 5, .EdgeDistanceYP = If(sEdge = "YP", 0.1, 5), .EdgeDistanceYN = If(sEdge = "YN", 0.1, 5)}
+        oSlab.Calculatefcd() : oSlab.Calculatefctd() : oSlab.CalculateEcm() : oSlab.GenerateStrips()
+        oSlab.RebarsX = oBeam.GetRebarsByPoint(0) : oSlab.RebarsY = oSlab.RebarsX
+        oSlab.CalculatePunching()
+        Return oSlab.URPunching
+    End Function
+
+    <Fact>
+    Public Sub MirroredEdgeColumnsGetTheSamePunchingRatio()
+        ' The y+ edge with Mx > 0 mirrors the y- edge with Mx < 0 (both take the calculated beta,
+        ' as the corners do), and the y+ edge with Mx < 0 mirrors the y- edge with Mx > 0 (both 1.4).
+        Assert.Equal(EdgePunchingRatio("YN", -50000.0, 30000.0), EdgePunchingRatio("YP", 50000.0, 30000.0), 9)
+        Assert.Equal(EdgePunchingRatio("YN", 50000.0, 30000.0), EdgePunchingRatio("YP", -50000.0, 30000.0), 9)
+    End Sub
+
 End Class
