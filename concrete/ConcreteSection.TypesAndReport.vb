@@ -46,9 +46,9 @@ Partial Public Class ConcreteSection
         'CHECKS ACCORDING TO  sec 7.2 (5)
 
         '')    CHECK: Limitation of Stress under Quasi-Permanent and Frequent Load Combinations
-        Dim k3 As Double
-        ' The recommended 0.8 holds for the general, Finnish and Swedish annexes. Any other annex
-        ' not listed leaves k3 at 0, so the limit below is 0.
+        Dim k3 As Double = 0.8
+        ' The recommended 0.8 holds for the general, Finnish and Swedish annexes, and for any other
+        ' annex not listed.
         If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Recommended Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Finland Or DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Sweden Then k3 = 0.8
         If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.France Then k3 = 0.6
         If DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Netherlands Then k3 = 1

@@ -257,4 +257,14 @@ Public Class ConcreteTests
         Assert.Equal(EdgePunchingRatio("YN", 50000.0, 30000.0), EdgePunchingRatio("YP", -50000.0, 30000.0), 9)
     End Sub
 
+    <Fact>
+    Public Sub SteelStressLimitOfAnotherAnnexTakesTheRecommendedK3()
+        ' Norway: sigma_s,max = 0.8 * 500 MPa = 400 MPa (7.2 (5)), so 300 MPa is 75 %.
+        Dim oSection As concrete.ConcreteSection = NewSection(NewBeam(5))
+        oSection.DesignCode.NationalAnnex = DesignCode.NationalAnnexes.Norway
+        oSection.SigmaSY = -300000000.0
+        oSection.CalculateSteelStressCharacteristic(1)
+        Assert.Equal(0.75, oSection.URReinforcementStressYCharacteristic, 6)
+    End Sub
+
 End Class
