@@ -82,9 +82,9 @@ Partial Public Class ConcreteSection
             End If
 
             If tcof * 0.5 < WF Then
-                t_ef_i = WF * 2
+                t_ef_i = Math.Max(t_ef_i, WF * 2)
             Else
-                t_ef_i = tcof
+                t_ef_i = Math.Max(t_ef_i, tcof)
             End If
 
             Perimeter = (Section.h - t_ef_i) * 2 + (Section.tw - t_ef_i) * 2

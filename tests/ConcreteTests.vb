@@ -267,4 +267,17 @@ Public Class ConcreteTests
         Assert.Equal(0.75, oSection.URReinforcementStressYCharacteristic, 6)
     End Sub
 
+    <Fact>
+    Public Sub TorsionWallTakesTheLargerCoverDistance()
+        ' Bottom bars raised to 100 mm from the bottom face, 50 mm from the side: t_ef = 2 * 100 mm
+        ' (6.3.2 (1)), not 2 * 50 mm, so A_k = 0.3 m * 0.1 m. T = 10 kNm without stirrups
+        ' against T_Rd,c = 2 fctd t_ef A_k.
+        Dim oBeam As clsBeamConcrete = NewBeam(5)
+        For i As Integer = 0 To 2 : oBeam.MainRebarZ(i) = -0.15 : Next
+        Dim oSection As concrete.ConcreteSection = NewSection(oBeam)
+        oSection.MomentX = 10000.0
+        oSection.CalculateTorsion()
+        Assert.Equal(10000.0 / (2 * oSection.fctd * 1000000.0 * 0.2 * 0.3 * 0.1), oSection.URTorsion, 3)
+    End Sub
+
 End Class
