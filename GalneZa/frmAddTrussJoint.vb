@@ -119,6 +119,9 @@ Public Class frmAddTrussJoint
         ' A zero, negative or unparsed weld size becomes 1.
         If Welda <= 0 Then Welda = 1
         'pick up combobox selections
+        ' A picked member that is not steel can't be a joint member: the pick is refused like the
+        ' other invalid layouts below.
+        Try
         If ComboBoxchord.SelectedIndex = 0 Then ok = False Else Chord = UIControl.DataModel.MemberList(ComboBoxchord.SelectedIndex - 1)
         ' Accepted layouts are Vertical 3 plus Vertical 4 with no diagonals, Diagonal 1 with
         ' optional Diagonal 2 and Vertical 3, or Vertical 3 alone. Diagonal 2 is ignored unless
@@ -147,6 +150,9 @@ Public Class frmAddTrussJoint
         Else
             ok = False
         End If
+        Catch ex As InvalidCastException
+            ok = False
+        End Try
         'modified and others cant be the same object
         If Chord IsNot Nothing And Diagonal1 IsNot Nothing Then If Object.ReferenceEquals(Chord, Diagonal1) Then ok = False
         If Chord IsNot Nothing And Diagonal2 IsNot Nothing Then If Object.ReferenceEquals(Chord, Diagonal2) Then ok = False

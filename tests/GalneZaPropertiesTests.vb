@@ -99,6 +99,22 @@ Public Class GalneZaPropertiesTests
     End Sub
 
     <Fact>
+    Public Sub TrussJointWithATimberChordIsRefusedAndTheProgramGoesOn()
+        Dim oUI = BeamOnTwoSupports()
+        Dim oAddMember = Dialog(oUI, "ofrmAddMember")
+        CType(Member(oAddMember, "ComboBox_MemberType"), ComboBox).SelectedIndex = frmAddMember.MemberTypes.Timber
+        Click(oAddMember, "Button_Draw")
+        Snap(oUI, New clsPoint3D(4, 0, 0), New clsPoint3D(4, 0, 3))
+        ' The timber post as chord, the steel beam as vertical.
+        Dim oAddJoint = Dialog(oUI, "ofrmAddTrussJoint")
+        CType(Member(oAddJoint, "ComboBoxchord"), ComboBox).SelectedIndex = 2
+        CType(Member(oAddJoint, "ComboBoxDiagonal1"), ComboBox).SelectedIndex = 0
+        CType(Member(oAddJoint, "ComboBoxVertical3"), ComboBox).SelectedIndex = 1
+        Click(oAddJoint, "ButtonAddJoint")
+        Assert.Empty(oUI.DataModel.JointList)
+    End Sub
+
+    <Fact>
     Public Sub DxfOffsetWithADecimalCommaMovesTheImportedMemberByThatMuch()
         Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".dxf")
         IO.File.WriteAllLines(sFile, {"0", "SECTION", "2", "ENTITIES",
