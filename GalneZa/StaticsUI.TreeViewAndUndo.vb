@@ -344,6 +344,8 @@ Partial Public Class StaticsUI
     Private Sub AddTrussJointToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddTrussJointToolStripMenuItem.Click
         If Not ofrmAddTrussJoint.Visible Then
             ofrmAddTrussJoint.Show()
+            ' Load fills the member lists only on the first show; a later show refills them here.
+            ofrmAddTrussJoint.UpdateMemberSelectionList()
         End If
     End Sub
 

@@ -99,6 +99,23 @@ Public Class GalneZaPropertiesTests
     End Sub
 
     <Fact>
+    Public Sub TrussJointDialogShownAgainListsOnlyTheMembersLeft()
+        Dim oUI = BeamOnTwoSupports()
+        Dim oAddMember = Dialog(oUI, "ofrmAddMember")
+        Click(oAddMember, "Button_Draw")
+        Snap(oUI, New clsPoint3D(4, 0, 0), New clsPoint3D(4, 0, 3))
+        Click(oUI, "AddTrussJointToolStripMenuItem")
+        Dim oAddJoint As Form = Member(oUI, "ofrmAddTrussJoint")
+        CType(Member(oAddJoint, "ComboBoxchord"), ComboBox).SelectedIndex = 2
+        oAddJoint.Hide()
+        ' The post is deleted while the dialog is hidden, then the dialog is shown again.
+        oUI.SelectObject(oUI.DataModel.MemberList(1).TreeNode, False)
+        oUI.DeleteSelectedObjects()
+        Click(oUI, "AddTrussJointToolStripMenuItem")
+        Assert.Equal(2, CType(Member(oAddJoint, "ComboBoxchord"), ComboBox).Items.Count)
+    End Sub
+
+    <Fact>
     Public Sub TrussJointWithATimberChordIsRefusedAndTheProgramGoesOn()
         Dim oUI = BeamOnTwoSupports()
         Dim oAddMember = Dialog(oUI, "ofrmAddMember")
