@@ -21,6 +21,17 @@ Public Class GalneZaPropertiesTests
         Return oUI
     End Function
 
+    ' BeamOnTwoSupports with a 3 m post of eType drawn up from the beam's right end: member 2 in the
+    ' truss joint dialog's lists, the beam member 1.
+    Private Shared Function BeamAndPost(Optional ByVal eType As frmAddMember.MemberTypes = frmAddMember.MemberTypes.Steel) As StaticsUI
+        Dim oUI = BeamOnTwoSupports()
+        Dim oAddMember = Dialog(oUI, "ofrmAddMember")
+        CType(Member(oAddMember, "ComboBox_MemberType"), ComboBox).SelectedIndex = eType
+        Click(oAddMember, "Button_Draw")
+        Snap(oUI, New clsPoint3D(4, 0, 0), New clsPoint3D(4, 0, 3))
+        Return oUI
+    End Function
+
     ' Selects all of aObjects as ctrl-clicks in the tree do and returns the Properties panel shown.
     Private Shared Function SelectAll(ByVal oUI As StaticsUI, ByVal aObjects As IEnumerable(Of clsUIObject)) As Control
         For Each oObject In aObjects
@@ -81,10 +92,7 @@ Public Class GalneZaPropertiesTests
 
     <Fact>
     Public Sub DrawingAMemberKeepsTheChordPickedInTheTrussJointDialog()
-        Dim oUI = BeamOnTwoSupports()
-        Dim oAddMember = Dialog(oUI, "ofrmAddMember")
-        Click(oAddMember, "Button_Draw")
-        Snap(oUI, New clsPoint3D(4, 0, 0), New clsPoint3D(4, 0, 3))
+        Dim oUI = BeamAndPost()
         ' Joint at the post foot: the post as chord, the beam as vertical.
         Dim oAddJoint = Dialog(oUI, "ofrmAddTrussJoint")
         CType(Member(oAddJoint, "ComboBoxchord"), ComboBox).SelectedIndex = 2
@@ -92,7 +100,7 @@ Public Class GalneZaPropertiesTests
         CType(Member(oAddJoint, "ComboBoxDiagonal2"), ComboBox).SelectedIndex = 0
         CType(Member(oAddJoint, "ComboBoxVertical3"), ComboBox).SelectedIndex = 1
         ' A member drawn while the dialog is open refreshes its lists.
-        Click(oAddMember, "Button_Draw")
+        Click(Dialog(oUI, "ofrmAddMember"), "Button_Draw")
         Snap(oUI, New clsPoint3D(4, 0, 3), New clsPoint3D(8, 0, 3))
         Click(oAddJoint, "ButtonAddJoint")
         Assert.Same(oUI.DataModel.MemberList(1), oUI.DataModel.JointList.OfType(Of clsUITrussJoint)().Single().Chord)
@@ -100,10 +108,7 @@ Public Class GalneZaPropertiesTests
 
     <Fact>
     Public Sub TrussJointDialogShownAgainListsOnlyTheMembersLeft()
-        Dim oUI = BeamOnTwoSupports()
-        Dim oAddMember = Dialog(oUI, "ofrmAddMember")
-        Click(oAddMember, "Button_Draw")
-        Snap(oUI, New clsPoint3D(4, 0, 0), New clsPoint3D(4, 0, 3))
+        Dim oUI = BeamAndPost()
         Click(oUI, "AddTrussJointToolStripMenuItem")
         Dim oAddJoint As Form = Member(oUI, "ofrmAddTrussJoint")
         CType(Member(oAddJoint, "ComboBoxchord"), ComboBox).SelectedIndex = 2
@@ -117,11 +122,7 @@ Public Class GalneZaPropertiesTests
 
     <Fact>
     Public Sub TrussJointWithATimberChordIsRefusedAndTheProgramGoesOn()
-        Dim oUI = BeamOnTwoSupports()
-        Dim oAddMember = Dialog(oUI, "ofrmAddMember")
-        CType(Member(oAddMember, "ComboBox_MemberType"), ComboBox).SelectedIndex = frmAddMember.MemberTypes.Timber
-        Click(oAddMember, "Button_Draw")
-        Snap(oUI, New clsPoint3D(4, 0, 0), New clsPoint3D(4, 0, 3))
+        Dim oUI = BeamAndPost(frmAddMember.MemberTypes.Timber)
         ' The timber post as chord, the steel beam as vertical.
         Dim oAddJoint = Dialog(oUI, "ofrmAddTrussJoint")
         CType(Member(oAddJoint, "ComboBoxchord"), ComboBox).SelectedIndex = 2
