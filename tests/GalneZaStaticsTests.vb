@@ -208,13 +208,19 @@ Public Class GalneZaStaticsTests
         Assert.Equal(10.0, oUI.DataModel.MemberList(3).StartNode.x, 6)
     End Sub
 
-    <Fact>
-    Public Sub TrimSplitsTheBeamAndEachPieceHasItsSelfWeight()
-        Dim oUI = BuildFrame()
+    ' Opens the copy/move dialog on its trim tab with the frame's beam (member 2) selected.
+    Private Shared Function TrimTabOfTheBeam(ByVal oUI As StaticsUI) As frmCopyMove
         oUI.SelectObject(oUI.DataModel.MemberList(1).TreeNode, False)
         Click(oUI, "CopyMoveToolStripMenuItem")
         Dim oCopyMove As frmCopyMove = Member(oUI, "ofrmCopyMove")
         CType(Member(oCopyMove, "TabControl_Methods"), TabControl).SelectedTab = Member(oCopyMove, "TabPage_Trim")
+        Return oCopyMove
+    End Function
+
+    <Fact>
+    Public Sub TrimSplitsTheBeamAndEachPieceHasItsSelfWeight()
+        Dim oUI = BuildFrame()
+        Dim oCopyMove As frmCopyMove = TrimTabOfTheBeam(oUI)
         ' Split members at the form's default distance, 1 m from the beam's start.
         Click(oCopyMove, "Button_TrimMethod1")
         Assert.Equal(3, oUI.DataModel.MemberList.Count)
@@ -224,10 +230,7 @@ Public Class GalneZaStaticsTests
     <Fact>
     Public Sub TrimByDivisionCutsEachBeamIntoThatManyPieces()
         Dim oUI = BuildFrame()
-        oUI.SelectObject(oUI.DataModel.MemberList(1).TreeNode, False)
-        Click(oUI, "CopyMoveToolStripMenuItem")
-        Dim oCopyMove As frmCopyMove = Member(oUI, "ofrmCopyMove")
-        CType(Member(oCopyMove, "TabControl_Methods"), TabControl).SelectedTab = Member(oCopyMove, "TabPage_Trim")
+        Dim oCopyMove As frmCopyMove = TrimTabOfTheBeam(oUI)
         CType(Member(oCopyMove, "TrimMethod1RBDivision"), RadioButton).Checked = True
         ' One division leaves the 4 m beam whole.
         CType(Member(oCopyMove, "TrimMethod1TextBoxDiv"), TextBox).Text = "1"
