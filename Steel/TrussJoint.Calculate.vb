@@ -22,6 +22,7 @@ Partial Public Class TrussJoint
 
         'Per load combination calculate the joint forces and chord capacities
         Dim ii As Integer
+        Dim table78Failed As Boolean = False
         ' The loop bound comes from Chord.Results, but the same index selects
         ' oDesignCode.LoadCombinations. Both lists must be in the same order, and LoadCombinations
         ' must be at least as long as Chord.Results.
@@ -41,7 +42,7 @@ Partial Public Class TrussJoint
                 ' it. The index ends on the last failing combination, or on the first service one
                 ' if none failed. With no service combination it stays -1 for the report below.
                 If table78Combination = -1 Then table78Combination = ii
-                If Table78Valid <> True Then table78Combination = ii
+                If Table78Valid <> True Then table78Combination = ii : table78Failed = True
 
                 'Calculate joint Capacities
                 If Not Diagonal1 Is Nothing Then
@@ -69,6 +70,9 @@ Partial Public Class TrussJoint
             End If
 
         Next
+        ' The flag the summary shows is that of the combination named there: False once any
+        ' service combination failed, not the result of the last one checked.
+        Table78Valid = Not table78Failed
 
         ' Per-member maxima are folded into the joint-wide ratio for each failure mode. Only
         ' members that exist take part, so values left in the slot of an absent member never raise

@@ -157,6 +157,39 @@ Public Class SteelTests
         Assert.Contains("alt='NOTOK'", sReport.Substring(k, sReport.IndexOf("</tr>", k) - k))
     End Sub
 
+    ' The K joint of RhsKJointGetsFailureModeRatiosAndReport with brace 1 an RHS 100x50x3 of fy 460 MPa, one
+    ' combination of each given type after another, brace 1 pushed by the first and pulled by the next; its
+    ' validity row (Table 7.8) from the printed report's summary.
+    Private Shared Function KJointValidityRow(ParamArray aTypes() As clsLoadCombination.CombinationTypes) As String
+        Dim oCode As New DesignCode
+        Dim oChord As clsBeamSteel = NewBeam("Ruukki Rectangular Hollow Sections", "RHS 150x100x5", 0, 0, 4, 0)
+        Dim oDiagonal1 As clsBeamSteel = NewBeam("Ruukki Rectangular Hollow Sections", "RHS 100x50x3", 2, 0, 1.5, 0.5)
+        Dim oDiagonal2 As clsBeamSteel = NewBeam("Ruukki Rectangular Hollow Sections", "RHS 100x50x4", 2, 0, 2.5, 0.5)
+        oDiagonal1.Material.Re = 460
+        For i As Integer = 0 To aTypes.Length - 1
+            oCode.LoadCombinations.Add(New clsLoadCombination With {.Name = "LC " & (i + 1), .CombinationType = aTypes(i)})
+            oChord.Results.Add(NewResult(4, -200000.0, 0))
+            oDiagonal1.Results.Add(NewResult(0.7071, If(i = 0, -100000.0, 100000.0), 0))
+            oDiagonal2.Results.Add(NewResult(0.7071, If(i = 0, 100000.0, -100000.0), 0))
+        Next
+        Dim oJoint As New Steel.TrussJoint With {.oDesignCode = oCode, .Chord = oChord, .Diagonal1 = oDiagonal1, .Diagonal2 = oDiagonal2,
+            .JointNode = oDiagonal1.StartNode, .g = 20, .a = 5, .Name = "J1", .ReportFolder = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString)}
+        oJoint.LDB = New LanguageDataBase(LanguageDataBase.Report.Steel)
+        oJoint.Calculate(True)
+        Dim sReport As String = IO.File.ReadAllText(oJoint.ReportPath)
+        Dim k As Integer = sReport.IndexOf(oJoint.LDB.GiveLine(346) & " 1 ")
+        Return sReport.Substring(k, sReport.IndexOf("</tr>", k) - k)
+    End Function
+
+    <Fact>
+    Public Sub ValidityRowFlagsTheFailingCombinationItNames()
+        ' Pushed, brace 1 has c / t = (100 - 2 * 3 - 2 * 3) / 3 = 29.3 > 38 eps = 27.2 and fails Table 7.8;
+        ' pulled, it has no c / t limit and the joint passes.
+        Dim sRow As String = KJointValidityRow(clsLoadCombination.CombinationTypes.ULS, clsLoadCombination.CombinationTypes.ULS)
+        Assert.Contains(": LC 1</td>", sRow)
+        Assert.Contains("NotOK.png", sRow)
+    End Sub
+
     <Fact>
     Public Sub SlenderColdFormedRhsGetsTheVonMisesStressRatio()
         ' RHS 110x50x3 (cold formed, class 3) under N = -150 kN, My = 4 kNm, Mz = 2 kNm: at the web corner
