@@ -40,7 +40,7 @@ Partial Public Class TrussJoint
                 ' table78Combination must be -1 on entry. The first service combination is then
                 ' recorded, and any later one whose check leaves Table78Valid not True overwrites
                 ' it. The index ends on the last failing combination, or on the first service one
-                ' if none failed. With no service combination it stays -1 for the report below.
+                ' if none failed. With no service combination it stays -1 until after the loop.
                 If table78Combination = -1 Then table78Combination = ii
                 If Table78Valid <> True Then table78Combination = ii : table78Failed = True
 
@@ -73,6 +73,9 @@ Partial Public Class TrussJoint
         ' The flag the summary shows is that of the combination named there: False once any
         ' service combination failed, not the result of the last one checked.
         Table78Valid = Not table78Failed
+        ' With no service combination none was named; the report then names the first
+        ' combination, as the member and weld rows of a new joint do.
+        If table78Combination = -1 Then table78Combination = 0
 
         ' Per-member maxima are folded into the joint-wide ratio for each failure mode. Only
         ' members that exist take part, so values left in the slot of an absent member never raise

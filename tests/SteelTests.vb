@@ -188,6 +188,8 @@ Public Class SteelTests
         Dim sRow As String = KJointValidityRow(clsLoadCombination.CombinationTypes.ULS, clsLoadCombination.CombinationTypes.ULS)
         Assert.Contains(": LC 1</td>", sRow)
         Assert.Contains("NotOK.png", sRow)
+        ' With no ULS combination the report is written and the row names the first combination.
+        Assert.Contains(": LC 1</td>", KJointValidityRow(clsLoadCombination.CombinationTypes.SLSCharacteristic))
     End Sub
 
     <Fact>
