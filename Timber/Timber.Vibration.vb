@@ -134,9 +134,10 @@ Partial Public Class TimberMember
                         NewLoadInfo.SelfWeight = ContLoad.SelfWeight
                         NewLoadInfo.Psi2 = PsiFI
                         ' Math.Sin and Math.Cos take radians, so RotationAngle must be in radians.
-                        ' This projects the mean local Y and Z loads onto world vertical. At zero
-                        ' rotation it is the Z load alone.
-                        NewLoadInfo.LoadWorldZComponent = Math.Sin(Rotation) * QkY + Math.Cos(Rotation) * QkZ
+                        ' A member-system load has its mean local Y and Z loads projected onto world
+                        ' vertical; a world-system load's Z is vertical already. At zero rotation both
+                        ' give the Z load alone.
+                        NewLoadInfo.LoadWorldZComponent = If(ContLoad.CoordinateSystem = JalmeTra.clsLoad.LoadCoordinateSystems.Local, Math.Sin(Rotation) * QkY + Math.Cos(Rotation) * QkZ, QkZ)
                         LoadInfo.Add(NewLoadInfo)
 
                         ' Loads whose Psi2 is exactly 1 go in full to the variable sum. All others
@@ -159,9 +160,9 @@ Partial Public Class TimberMember
                         NewLoadInfo.SelfWeight = False
 
                         NewLoadInfo.Psi2 = PsiFI
-                        ' Components(1) and Components(2) are taken as the local Y and Z force and
-                        ' projected the same way as line loads.
-                        NewLoadInfo.LoadWorldZComponent = Math.Sin(Rotation) * Force.Components(1) + Math.Cos(Rotation) * Force.Components(2)
+                        ' A member-system force has Components(1) and Components(2) as its local Y
+                        ' and Z, projected the same way as line loads; a world-system one keeps its Z.
+                        NewLoadInfo.LoadWorldZComponent = If(Force.CoordinateSystem = JalmeTra.clsLoad.LoadCoordinateSystems.Local, Math.Sin(Rotation) * Force.Components(1) + Math.Cos(Rotation) * Force.Components(2), Force.Components(2))
                         LoadInfo.Add(NewLoadInfo)
 
                         If PsiFI = 1 Then

@@ -93,6 +93,21 @@ Public Class TimberTests
     End Sub
 
     <Fact>
+    Public Sub WorldSystemLoadsOnARotatedFloorBeamKeepTheirVerticalLoad()
+        ' A world-system load's Z is vertical whatever the beam's rotation, so the floor mass and
+        ' 9 / f_1 stay as unrotated: first for the line load, then for the same 2400 N as a force.
+        Dim oMember As Timber.TimberMember = Design(600.0, True)
+        oMember.Beam.RotationAngle = Math.PI / 3
+        oMember.CalculateVibration(False)
+        Assert.Equal(0.8703, oMember.URVibrationFrequency, 3)
+        Dim oLoad As clsContinuousTrapezoidalLoad = oMember.oModel.Elements.OfType(Of clsContinuousTrapezoidalLoad).Single
+        oLoad.ZLoadStart = 0 : oLoad.ZLoadEnd = 0
+        oMember.oModel.AddElement(New clsForceOnMember(New clsVector3D(0, 0, -2400.0), New clsVector3D(0, 0, 0)) With {.TargetMember = oMember.Beam, .LoadCaseNr = 1, .Position = 2.0})
+        oMember.CalculateVibration(False)
+        Assert.Equal(0.8703, oMember.URVibrationFrequency, 3)
+    End Sub
+
+    <Fact>
     Public Sub DesignWithReportCreatesAMissingReportFolder()
         Design(2000.0, False, False)
     End Sub
