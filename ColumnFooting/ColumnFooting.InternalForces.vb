@@ -544,7 +544,9 @@ Partial Public Class ColumnFooting
 
 
             ''''''----------to find results resultant, results
-            Dgr = Math.Abs(Qperm1 - Qperm2) * 0.5 * Lcc * ii
+            ' The sloping part spans the contact length: Lcc - pstart when the peak is at Lcc,
+            ' pstart when it is at x = 0 (both Lcc under full contact).
+            Dgr = Math.Abs(Qperm1 - Qperm2) * 0.5 * If(Qperm1 >= Qperm2, Lcc - pstart, pstart) * ii
 
             If Qperm1 = 0.0 Or Qperm2 = 0.0 Then
                 Fgr = 0.0

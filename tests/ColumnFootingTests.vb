@@ -55,6 +55,19 @@ Public Class ColumnFootingTests
         Assert.Equal(Math.Sqrt(2) * 40000.0, Math.Sqrt(dMx ^ 2 + dMy ^ 2), 3)
     End Sub
 
+    ' 300 kN plus the 33.35 kN self weight with My = +-150 kNm along L = 2.0 m: e = 0.45 m > L / 6, so the
+    ' pressure is a triangle over 3 (L / 2 - e) = 1.65 m from the pressed edge, 0.35 m short of the other.
+    Private Const FootingWeight As Double = 2500 * 9.81 * (2.0 * 1.6 * 0.4 + 0.4 * 0.4 * 0.5)
+
+    <Fact>
+    Public Sub TrianglePressureResultantIsTheVerticalLoad()
+        For Each dMy As Double In {150000.0, -150000.0}
+            Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.Characteristic, {0, 0, 300000.0, 0, dMy, 0})
+            oCalc.CalculateInternalForces()
+            Assert.Equal(300000.0 + FootingWeight, oCalc.ForceResultantsX(0), 3)
+        Next
+    End Sub
+
     <Fact>
     Public Sub SecondRunKeepsOnePressureResultPerCombination()
         Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.Characteristic, {0, 0, 500000.0, 0, 40000.0, 0})
