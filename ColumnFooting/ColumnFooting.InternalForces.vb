@@ -351,8 +351,8 @@ Partial Public Class ColumnFooting
                     If Qperm1 >= Qperm2 Then
                         Force = (Fforce - pstart)
                         If Force >= 0.0 Then
-                            InternalForce = (p2 - Qperm2) * ii * Force ^ 3.0 / (6.0 * Aplus - pstart)
-                            Mo1 = (p2 - Qperm2) * ii * Force ^ 2.0 / (2.0 * Aplus - pstart)
+                            InternalForce = (p2 - Qperm2) * ii * Force ^ 3.0 / (6.0 * (Aplus - pstart))
+                            Mo1 = (p2 - Qperm2) * ii * Force ^ 2.0 / (2.0 * (Aplus - pstart))
                             zv = Qperm2 + (Qperm1 - Qperm2) * Force / (Lcc - pstart)
                         Else
                             InternalForce = 0.0
@@ -442,8 +442,8 @@ Partial Public Class ColumnFooting
                     If p1a >= p2a Then
                         Force = (X1 - x1b)
                         If Force >= 0.0 Then
-                            InternalForce = (p1b - p2a) * ii * Force ^ 3.0 / (6.0 * Av - x1b)
-                            Mo1 = (p1b - p2a) * ii * Force ^ 2.0 / (2.0 * Av - x1b)
+                            InternalForce = (p1b - p2a) * ii * Force ^ 3.0 / (6.0 * (Av - x1b))
+                            Mo1 = (p1b - p2a) * ii * Force ^ 2.0 / (2.0 * (Av - x1b))
                             zv = p2a + (p1a - p2a) * Force / (Lcc - x1b)
                         Else
                             InternalForce = 0.0

@@ -69,6 +69,25 @@ Public Class ColumnFootingTests
     End Sub
 
     <Fact>
+    Public Sub TrianglePressureStartingInACantileverGivesItsSlabMomentAndShear()
+        ' At d from the light edge (L - c < d <= 0.8 m, the pier face; contact c = 3 (L / 2 - e)): the soil triangle
+        ' gives B q (d - L + c)^3 / (6 c) and B q (d - L + c)^2 / (2 c), q = 2 N / (c B), less the slab weight.
+        Dim dSlab As Double = -2500 * 9.81 * 0.4 * 1.6
+        Dim c As Double = 3 * (1.0 - 150000.0 / (300000.0 + FootingWeight))
+        Dim dQ As Double = 2 * (300000.0 + FootingWeight) / (c * 1.6)
+        For Each dMy As Double In {-150000.0, 150000.0}
+            Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.Characteristic, {0, 0, 300000.0, 0, dMy, 0})
+            oCalc.CalculateInternalForces()
+            For j As Integer = 6 To 11
+                Dim d As Double = 2.0 / 29 * j
+                Dim n As Integer = If(dMy < 0, j, 29 - j)
+                Assert.Equal(1.6 * dQ * (d - 2.0 + c) ^ 3 / (6 * c) + dSlab * d ^ 2 / 2, oCalc.ResultsSlabX(0).MomentPoints(n).Vector.j, 3)
+                Assert.Equal(1.6 * dQ * (d - 2.0 + c) ^ 2 / (2 * c) + dSlab * d, oCalc.ResultsSlabX(0).ForcePoints(n).Vector.k, 3)
+            Next
+        Next
+    End Sub
+
+    <Fact>
     Public Sub SecondRunKeepsOnePressureResultPerCombination()
         Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.Characteristic, {0, 0, 500000.0, 0, 40000.0, 0})
         oCalc.CalculateInternalForces()
