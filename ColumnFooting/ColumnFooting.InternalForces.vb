@@ -422,7 +422,7 @@ Partial Public Class ColumnFooting
                         If Qperm1 > Qperm2 Then
                             If Fforce < pstart Then zv = 0.0 Else zv = (Fforce - pstart) / (Lcc - pstart) * (Qperm1 - Qperm2)
                         Else
-                            If Fforce > pstart Then zv = 0.0 Else zv = p2 * (Fforce - Aplus) / (pstart - Aplus)
+                            If Fforce > pstart Then zv = 0.0 Else zv = p2 * (pstart - Fforce) / (pstart - Aplus)
                         End If
                     Else
                         zv = (p1 - p2) * ((Fforce - Aplus) / d2) + p2      'mellem p1 og p2 over dpåle

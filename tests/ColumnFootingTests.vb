@@ -88,6 +88,18 @@ Public Class ColumnFootingTests
     End Sub
 
     <Fact>
+    Public Sub TrianglePressureEndingUnderThePierFallsToZeroThere()
+        ' My = 220 kNm: contact c = 3 (1.0 - My / N) = 1.02 m from the x = 0 edge, past the pier face at 0.8 m.
+        Dim dN As Double = 300000.0 + FootingWeight
+        Dim c As Double = 3 * (1.0 - 220000.0 / dN)
+        Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.Characteristic, {0, 0, 300000.0, 0, 220000.0, 0})
+        oCalc.CalculateInternalForces()
+        For Each oPoint In oCalc.ResultsXPres(0).ForcePoints
+            Assert.Equal(Math.Max(0, 2 * dN / (c * 1.6) * (c - oPoint.Position) / c), oPoint.Vector.k, 3)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub SecondRunKeepsOnePressureResultPerCombination()
         Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.Characteristic, {0, 0, 500000.0, 0, 40000.0, 0})
         oCalc.CalculateInternalForces()
