@@ -346,8 +346,9 @@ Partial Public Class ColumnFooting
                 ' give a step of 0.3 m.
                 Fforce = Lcc / (NumberOfPointsSlab - 1) * jjj
                 ' Near cantilever, from the x = 0 edge to the pier face, loaded by soil
-                ' pressure and GroundLoad.
-                If Fforce <= Aplus Then
+                ' pressure and GroundLoad. A pier flush with that edge (Aplus = 0) leaves none,
+                ' as the far side's strict test does for Av = 0.
+                If Fforce <= Aplus And Aplus > 0.0 Then
                     If Qperm1 >= Qperm2 Then
                         Force = (Fforce - pstart)
                         If Force >= 0.0 Then

@@ -162,6 +162,19 @@ Public Class ColumnFootingTests
     End Sub
 
     <Fact>
+    Public Sub PierFlushWithEitherEdgeGivesTheSameSlabBendingRatio()
+        ' The 0.4 m pier 0.8 m off the centre of the 2.0 m length reaches the edge: no cantilever on that side.
+        Dim aRatios As New List(Of Double)
+        For Each dX As Double In {0.8, -0.8}
+            Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.ULS, {0, 0, 1200000.0, 0, 0, 0})
+            oCalc.Footing.X = dX
+            oCalc.Design(False)
+            aRatios.Add(oCalc.MaxURXSlabValue)
+        Next
+        Assert.Equal(aRatios(0), aRatios(1), 6)
+    End Sub
+
+    <Fact>
     Public Sub PureCompressionOfAnOblongPierGivesItsAxialRatio()
         ' 300 kN on a 0.3 x 0.6 m pier: NRd = 0.18 m2 * 16.7 MPa + 4 * 113 mm2 * 435 MPa = 3203 kN.
         Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.ULS, {0, 0, 300000.0, 0, 0, 0}, "", 0.3, 0.6)
