@@ -619,6 +619,9 @@ Partial Public Class ColumnFooting
         If Me.UR < Me.MaxURYPierValue Then
             Me.UR = Me.MaxURYPierValue
         End If
+        If Me.UR < Me.MaxURXYPierValue Then
+            Me.UR = Me.MaxURXYPierValue
+        End If
         If Me.UR < Me.MaxURshearXPierValue Then
             Me.UR = Me.MaxURshearXPierValue
         End If

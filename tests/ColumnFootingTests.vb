@@ -134,6 +134,14 @@ Public Class ColumnFootingTests
     End Sub
 
     <Fact>
+    Public Sub CombinedPierRatioGovernsTheDesignWithoutAReport()
+        ' Mx = My = 30 kNm on the 0.4 x 0.4 m pier: the biaxial check (about 0.72) outweighs each axis alone and the slab.
+        Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.ULS, {0, 0, 300000.0, 30000.0, 30000.0, 0})
+        oCalc.Design(False)
+        Assert.Equal(oCalc.MaxURXYPierValue, oCalc.UR)
+    End Sub
+
+    <Fact>
     Public Sub LaterNetUpliftCombinationKeepsTheEarlierOverturningRatio()
         ' The second combination lifts 32 kN: more than 0.9 of the 33.4 kN self weight, yet no uplift failure.
         Dim oCalc As ColumnFooting.ColumnFooting = NewFooting(clsLoadCombination.CombinationTypes.ULSshort, {0, 0, 300000.0, 0, 150000.0, 0})
