@@ -512,6 +512,8 @@ Public Class PropertiesColumnFooting
     ''' Returns True when the dimensions are invalid, so callers write only when it returns False.
     ''' It reads every text box, not the footing, so one edited value is checked against the others
     ''' as typed. The result is the same for every selected footing: all are updated or none.
+    ''' Failed rules show their collected messages in a message box, as the add dialog does, when
+    ''' one footing is selected; with several, the boxes are blank and every check fails unasked.
     ''' </summary>
     Private Function CheckFootingDimensions() As Boolean
         Dim bResult As Boolean = False
@@ -578,6 +580,7 @@ Public Class PropertiesColumnFooting
         End If
         '...................................................................................................
 
+        If bResult And Not MultipleSelected Then MessageBox.Show(sMessage)
         Return bResult
 
     End Function

@@ -91,6 +91,19 @@ Public Class GalneZaPropertiesTests
     End Sub
 
     <Fact>
+    Public Sub FootingNarrowedInThePanelBelowItsPierIsRefusedWithAMessage()
+        Dim oUI = BeamOnTwoSupports()
+        Click(Dialog(oUI, "ofrmAddColumnFooting"), "btnOK")
+        Snap(oUI, oUI.oModel.GetElement(oUI.DataModel.SupportList(0).Name, "clsSupport"))
+        Dim oFooting = oUI.DataModel.ColumnFootingList(0)
+        Dim dWidth As Double = oFooting.Width
+        Dim oBox As TextBox = Member(SelectAll(oUI, {oFooting}), "TextBox_Width")
+        oBox.Text = "0.1"
+        Assert.Equal(1, MessageBoxesDuring(Sub() LeaveBox(oBox)))
+        Assert.Equal(dWidth, oFooting.Width)
+    End Sub
+
+    <Fact>
     Public Sub DrawingAMemberKeepsTheChordPickedInTheTrussJointDialog()
         Dim oUI = BeamAndPost()
         ' Joint at the post foot: the post as chord, the beam as vertical.
