@@ -239,7 +239,7 @@ Partial Public Class StaticsUI
 
                     Dim MaxFxLocal_Env As Double = 0
                     For Each oResult In oBeamConcrete.Results
-                        MaxFxLocal_Env = oResult.ForcePoints(pointcounter).Vector.i
+                        If Math.Abs(MaxFxLocal_Env) < Math.Abs(oResult.ForcePoints(pointcounter).Vector.i) Then MaxFxLocal_Env = oResult.ForcePoints(pointcounter).Vector.i
                         If Math.Abs(MaxFx) < Math.Abs(oResult.ForcePoints(pointcounter).Vector.i) Then
                             MaxFx = oResult.ForcePoints(pointcounter).Vector.i
                         End If
@@ -247,7 +247,7 @@ Partial Public Class StaticsUI
 
                     Dim MaxFzLocal_Env As Double = 0
                     For Each oResult In oBeamConcrete.Results
-                        MaxFzLocal_Env = oResult.ForcePoints(pointcounter).Vector.k
+                        If Math.Abs(MaxFzLocal_Env) < Math.Abs(oResult.ForcePoints(pointcounter).Vector.k) Then MaxFzLocal_Env = oResult.ForcePoints(pointcounter).Vector.k
                         If Math.Abs(MaxFz) < Math.Abs(oResult.ForcePoints(pointcounter).Vector.k) Then
                             MaxFz = oResult.ForcePoints(pointcounter).Vector.k
                         End If
@@ -255,7 +255,7 @@ Partial Public Class StaticsUI
 
                     Dim MaxFyLocal_Env As Double = 0
                     For Each oResult In oBeamConcrete.Results
-                        MaxFyLocal_Env = oResult.ForcePoints(pointcounter).Vector.j
+                        If Math.Abs(MaxFyLocal_Env) < Math.Abs(oResult.ForcePoints(pointcounter).Vector.j) Then MaxFyLocal_Env = oResult.ForcePoints(pointcounter).Vector.j
                         If Math.Abs(MaxFy) < Math.Abs(oResult.ForcePoints(pointcounter).Vector.j) Then
                             MaxFy = oResult.ForcePoints(pointcounter).Vector.j
                         End If
@@ -263,7 +263,7 @@ Partial Public Class StaticsUI
 
                     Dim MaxMyLocal_Env As Double = 0
                     For Each oResult In oBeamConcrete.Results
-                        MaxMyLocal_Env = oResult.MomentPoints(pointcounter).Vector.j
+                        If Math.Abs(MaxMyLocal_Env) < Math.Abs(oResult.MomentPoints(pointcounter).Vector.j) Then MaxMyLocal_Env = oResult.MomentPoints(pointcounter).Vector.j
                         If Math.Abs(MaxMy) < Math.Abs(oResult.MomentPoints(pointcounter).Vector.j) Then
                             MaxMy = oResult.MomentPoints(pointcounter).Vector.j
                         End If
@@ -271,7 +271,7 @@ Partial Public Class StaticsUI
 
                     Dim MaxMzLocal_Env As Double = 0
                     For Each oResult In oBeamConcrete.Results
-                        MaxMzLocal_Env = oResult.MomentPoints(pointcounter).Vector.k
+                        If Math.Abs(MaxMzLocal_Env) < Math.Abs(oResult.MomentPoints(pointcounter).Vector.k) Then MaxMzLocal_Env = oResult.MomentPoints(pointcounter).Vector.k
                         If Math.Abs(MaxMz) < Math.Abs(oResult.MomentPoints(pointcounter).Vector.k) Then
                             MaxMz = oResult.MomentPoints(pointcounter).Vector.k
                         End If

@@ -308,20 +308,49 @@ Public Class GalneZaStaticsTests
         Assert.Equal(0.0, oLoad.EndNode.x, 6)
     End Sub
 
-    <Fact>
-    Public Sub ConcreteColumnGetsOneShearFactorPerResultPoint()
-        ' A 3 m concrete column, fixed at its base, under its self weight.
+    ' A 3 m concrete member from the origin to oEnd, fixed at the origin, under its self weight and
+    ' 5 kN/m across it, after the analysis.
+    Private Shared Function LoadedConcreteCantilever(ByVal oEnd As clsPoint3D) As StaticsUI
         Dim oUI = NewStatics()
         Dim oAddMember = Dialog(oUI, "ofrmAddMember")
         CType(Member(oAddMember, "ComboBox_MemberType"), ComboBox).SelectedIndex = frmAddMember.MemberTypes.Concrete
         Click(oAddMember, "Button_Draw")
-        Snap(oUI, New clsPoint3D(0, 0, 0), New clsPoint3D(0, 0, 3))
+        Snap(oUI, New clsPoint3D(0, 0, 0), oEnd)
         Dim oAddSupport = Dialog(oUI, "ofrmAddSupport")
         Click(oAddSupport, "Button_Draw")
         Snap(oUI, New clsPoint3D(0, 0, 0))
+        Dim oAddLoad = Dialog(oUI, "ofrmAddContinuousTrapezoidalLoad")
+        CType(Member(oAddLoad, "TextBox_FzStart"), TextBox).Text = "-5"
+        Click(oAddLoad, "Button_OK")
+        Snap(oUI, MemberLine(oUI, oUI.DataModel.MemberList(0)))
         Click(oUI, "ToolStripButton_RunAnalysis")
-        Dim oColumn = oUI.oModel.Elements.OfType(Of clsBeamConcrete)().Single()
+        Return oUI
+    End Function
+
+    <Fact>
+    Public Sub ConcreteColumnGetsOneShearFactorPerResultPoint()
+        Dim oColumn = LoadedConcreteCantilever(New clsPoint3D(0, 0, 3)).oModel.Elements.OfType(Of clsBeamConcrete)().Single()
         Assert.Equal(oColumn.Results(0).MomentPoints.Count, oColumn.ShearReinforcementFactor.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ConcreteBeamShearFactorsComeFromTheLargestForcesOfAllResults()
+        Dim oUI = LoadedConcreteCantilever(New clsPoint3D(3, 0, 0))
+        Dim oBeam = oUI.oModel.Elements.OfType(Of clsBeamConcrete)().Single()
+        ' Links at 100 mm may widen where the shear is low. A last result with no forces (a
+        ' combination leaving the beam unloaded) changes no point's largest forces, so no factor.
+        oBeam.ShearRebarDivision = 100
+        oUI.CalculateBeamRebarDistributions()
+        Dim aFactors = oBeam.ShearReinforcementFactor.ToList()
+        Assert.Contains(aFactors, Function(f) f > 1)
+        Dim oUnloaded As New clsBeamResults
+        For Each oPoint In oBeam.Results(0).MomentPoints
+            oUnloaded.MomentPoints.Add(New clsResultVector(oPoint.Position, New clsVector3D(0, 0, 0)))
+            oUnloaded.ForcePoints.Add(New clsResultVector(oPoint.Position, New clsVector3D(0, 0, 0)))
+        Next
+        oBeam.Results.Add(oUnloaded)
+        oUI.CalculateBeamRebarDistributions()
+        Assert.Equal(aFactors, oBeam.ShearReinforcementFactor)
     End Sub
 
     <Fact>
