@@ -378,10 +378,12 @@ Partial Public Class StaticsUI
         L1 = oVector1.Length
         L2 = oVector2.Length
 
-        ' Equal vectors or a zero-length vector give no plane. The cross product below is the
-        ' plane normal.
+        ' Equal vectors, a zero-length vector or collinear points (unit vectors whose cross
+        ' product is zero up to rounding) give no plane. The cross product below is the plane
+        ' normal.
         If oVector1.i = oVector2.i And oVector1.j = oVector2.j And oVector1.k = oVector2.k Then Exit Sub
         If L1 = 0 Or L2 = 0 Then Exit Sub
+        If clsMatrixTools.CrossProducts(oVector1, oVector2, False).Length < 0.000000001 Then Exit Sub
 
 
         Dim vROT_Z As ZenneVan.clsVector3D

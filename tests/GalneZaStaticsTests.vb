@@ -208,6 +208,25 @@ Public Class GalneZaStaticsTests
         Assert.Equal(10.0, oUI.DataModel.MemberList(3).StartNode.x, 6)
     End Sub
 
+    <Fact>
+    Public Sub MirrorOnThreeCollinearPointsLeavesTheSelectionInPlace()
+        Dim oUI = BuildFrame()
+        Dim oBeam As clsUIMember = oUI.DataModel.MemberList(1)
+        oUI.SelectObject(oBeam.TreeNode, False)
+        Click(oUI, "CopyMoveToolStripMenuItem")
+        Dim oCopyMove As frmCopyMove = Member(oUI, "ofrmCopyMove")
+        CType(Member(oCopyMove, "TabControl_Methods"), TabControl).SelectedTab = Member(oCopyMove, "TabPage_Symmetry")
+        ' Points on one line span no plane: along the beam with the middle one last, and on a
+        ' slanted line through the column top whose unit vectors cross to a rounding-size normal.
+        Click(oCopyMove, "Button_SymmetryMethod2")
+        Snap(oUI, New clsPoint3D(0, 0, 3), New clsPoint3D(4, 0, 3), New clsPoint3D(2, 0, 3))
+        Click(oCopyMove, "Button_SymmetryMethod2")
+        Snap(oUI, New clsPoint3D(0, 0, 3), New clsPoint3D(0.2, 0.1, 3.3), New clsPoint3D(0.4, 0.2, 3.6))
+        Assert.Equal(3.0, oUI.DataModel.MemberList(0).Lenght, 6)
+        Assert.Equal(4.0, oBeam.EndNode.x, 6)
+        Assert.Equal(0.0, oBeam.EndNode.y, 6)
+    End Sub
+
     ' Opens the copy/move dialog on its trim tab with the frame's beam (member 2) selected.
     Private Shared Function TrimTabOfTheBeam(ByVal oUI As StaticsUI) As frmCopyMove
         oUI.SelectObject(oUI.DataModel.MemberList(1).TreeNode, False)
