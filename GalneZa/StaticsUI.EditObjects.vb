@@ -45,9 +45,9 @@ Partial Public Class StaticsUI
                 If oTreeNode.UIObject.Name = szMemberNode Then
                     Select Case szNode.ToLower
                         Case "startnode"
-                            oTreeNode.UIObject.StartNode = StartNode.Name
+                            oTreeNode.UIObject.StartNode = StartNode
                         Case "endnode"
-                            oTreeNode.UIObject.EndNode = StartNode.Name
+                            oTreeNode.UIObject.EndNode = StartNode
                     End Select
                     Exit For
                 End If

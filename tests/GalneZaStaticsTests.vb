@@ -227,6 +227,18 @@ Public Class GalneZaStaticsTests
         Assert.Equal(0.0, oBeam.EndNode.y, 6)
     End Sub
 
+    <Fact>
+    Public Sub MemberEndSnappedToANodeTakesThatNode()
+        Dim oUI = BuildFrame()
+        Dim oBeam As clsUIMember = oUI.DataModel.MemberList(1)
+        ' The beam's start moved onto the column base: it becomes a 5 m brace.
+        oUI.szSnapModifyItem = oBeam.Name & ";startnode"
+        oUI.oGDIView.FinishedSnapRequests.Add(New PririTix.clsSnapRequest With {.SelectedPoint = New clsPoint3D(0, 0, 0)})
+        oUI.SetNewMemberNode()
+        Assert.Same(oUI.DataModel.MemberList(0).StartNode, oBeam.StartNode)
+        Assert.Equal(5.0, oBeam.Lenght, 6)
+    End Sub
+
     ' Opens the copy/move dialog on its trim tab with the frame's beam (member 2) selected.
     Private Shared Function TrimTabOfTheBeam(ByVal oUI As StaticsUI) As frmCopyMove
         oUI.SelectObject(oUI.DataModel.MemberList(1).TreeNode, False)
