@@ -311,6 +311,9 @@ Partial Public Class ConcreteSection
                 If URTorsionY > URTorsion Then
                     URTorsion = URTorsionY
                 End If
+                If VRdmaxT_2 > URTorsion Then
+                    URTorsion = VRdmaxT_2
+                End If
 
             End If
 

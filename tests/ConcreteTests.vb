@@ -280,4 +280,17 @@ Public Class ConcreteTests
         Assert.Equal(10000.0 / (2 * oSection.fctd * 1000000.0 * 0.2 * 0.3 * 0.1), oSection.URTorsion, 3)
     End Sub
 
+    <Fact>
+    Public Sub TorsionRatioIncludesTheSecondWall()
+        ' 8 mm stirrups at 150 mm, t_ef = 0.1 m, so z1 = 0.4 m, z2 = 0.2 m and A_k = 0.08 m2.
+        ' T = 10 kNm and V_y = 100 kN far from the support: the 0.3 m wide walls carry
+        ' 50 kN + T z2 / (2 A_k) = 62.5 kN against V_Rd,s,2 = A_sw / s z2 fywd = 29.1 kN (6.1).
+        Dim oSection As concrete.ConcreteSection = NewSection(NewBeam(5))
+        oSection.Rebars.ShearRebarDiameter = 0.008 : oSection.Rebars.ShearRebarSpacing = 0.15
+        oSection.BearingChecks.Add(New concrete.ConcreteMember.BearingCheck With {.CheckName = "E1", .XCoordinate = 5, .BearingLenght = 0.3})
+        oSection.MomentX = 10000.0 : oSection.ShearY = 100000.0
+        oSection.CalculateTorsion()
+        Assert.Equal(62500.0 / (Math.PI * 0.004 ^ 2 / 0.15 * 0.2 * 500 / 1.15 * 1000000.0), oSection.URTorsion, 3)
+    End Sub
+
 End Class
