@@ -447,7 +447,7 @@ Public Class ReportDiagram
                 End With
                 With Pic.AddLine(New clsPoint2D(Width - Legend_width + 1.5 * Scale, LegendXStart - 3 * legend_separation1), New clsPoint2D(Width - Legend_width + 3.5 * Scale, LegendXStart - 3 * legend_separation1))
                     .Color = Color.Black
-                    .LineWidth = LineWidth * 1.6
+                    .LineWidth = LineWidth * 1.4
                     .ScaleWidth = False
                     Dim myLtype As New clsLineType
                     myLtype.LineTypeScale = 0.5 * Scale

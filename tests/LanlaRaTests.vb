@@ -157,6 +157,27 @@ Public Class LanlaRaTests
         Assert.True(aDark.Skip(420).Take(61).Max() > 0, "series not drawn across the middle of the plot")
     End Sub
 
+    ' Four series at Scale 30 (axis width 3) drawn once with the default line types and widths and
+    ' once with those same types and widths given: the legend samples follow the series either way,
+    ' so the two pictures are the same.
+    <Fact>
+    Public Sub ReportDiagramDefaultLegendSamplesMatchTheirSeries()
+        Dim aFiles(1) As String
+        For k As Integer = 0 To 1
+            Dim oDiagram As New ReportDiagram With {.Scale = 30, .Legends = {"a", "b", "c", "d"}, .FilePath = TempPng("legend.png")}
+            oDiagram.XValues = {New List(Of Double)({0.0, 1.0})}
+            oDiagram.YValues = {New List(Of Double)({0.0, 1.0}), New List(Of Double)({1.0, 2.0}), New List(Of Double)({2.0, 3.0}), New List(Of Double)({3.0, 4.0})}
+            If k = 1 Then
+                oDiagram.LineTypes = New List(Of clsLineType.LineTypes)({clsLineType.LineTypes.Solid, clsLineType.LineTypes.Solid, clsLineType.LineTypes.Hidden, clsLineType.LineTypes.Hidden})
+                oDiagram.LineWidths = New List(Of Double)({4.8, 3.0, 3.0, 4.2})
+            End If
+            oDiagram.Draw()
+            aFiles(k) = oDiagram.FilePath
+        Next
+        Dim aDefault As Integer() = DarkColumns(aFiles(0), 0, 399)
+        Assert.Equal(DarkColumns(aFiles(1), 0, 399), aDefault)
+    End Sub
+
     ' Every linear dimension (member and footing drawings) ends in a diagonal tick across each end.
     <Fact>
     Public Sub LinearDimensionDrawsItsEndTicks()
