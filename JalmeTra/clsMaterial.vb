@@ -527,8 +527,8 @@ Public Class clsMaterial
             GetParameterValue = _colParameters.Item(szParameterName).Value
         End If
     End Function
-    Public Function GetDescriptionValue(ByVal szParameterName As String) As Double
-        GetDescriptionValue = 0
+    Public Function GetDescriptionValue(ByVal szParameterName As String) As String
+        GetDescriptionValue = ""
 
         If _colParameters.Contains(szParameterName) Then
             GetDescriptionValue = _colParameters.Item(szParameterName).Description

@@ -189,6 +189,12 @@ Public Class JalmeTraTests
         Assert.Equal({0, 2, 2, 2, 2, 0, 1, 2}, oCode.LoadCombinations.Select(Function(c) c.LeadingCaseNr).ToArray())
         Assert.Equal("Finland", oCode.NationalAnnex.ToString)
     End Sub
+
+    <Fact>
+    Public Sub MaterialParameterDescriptionIsItsText()
+        ' Materials.txt describes S355's Re as "Yield strength".
+        Assert.Equal("Yield strength", New clsMaterial(clsMaterial.MaterialTypes.Steel, "S355").GetDescriptionValue("re"))
+    End Sub
 End Class
 
 ' Section and material dialogs.
