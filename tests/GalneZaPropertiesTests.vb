@@ -107,11 +107,7 @@ Public Class GalneZaPropertiesTests
     Public Sub DrawingAMemberKeepsTheChordPickedInTheTrussJointDialog()
         Dim oUI = BeamAndPost()
         ' Joint at the post foot: the post as chord, the beam as vertical.
-        Dim oAddJoint = Dialog(oUI, "ofrmAddTrussJoint")
-        CType(Member(oAddJoint, "ComboBoxchord"), ComboBox).SelectedIndex = 2
-        CType(Member(oAddJoint, "ComboBoxDiagonal1"), ComboBox).SelectedIndex = 0
-        CType(Member(oAddJoint, "ComboBoxDiagonal2"), ComboBox).SelectedIndex = 0
-        CType(Member(oAddJoint, "ComboBoxVertical3"), ComboBox).SelectedIndex = 1
+        Dim oAddJoint = TrussJointDialog(oUI)
         ' A member drawn while the dialog is open refreshes its lists.
         Click(Dialog(oUI, "ofrmAddMember"), "Button_Draw")
         Snap(oUI, New clsPoint3D(4, 0, 3), New clsPoint3D(8, 0, 3))
@@ -137,10 +133,7 @@ Public Class GalneZaPropertiesTests
     Public Sub TrussJointWithATimberChordIsRefusedAndTheProgramGoesOn()
         Dim oUI = BeamAndPost(frmAddMember.MemberTypes.Timber)
         ' The timber post as chord, the steel beam as vertical.
-        Dim oAddJoint = Dialog(oUI, "ofrmAddTrussJoint")
-        CType(Member(oAddJoint, "ComboBoxchord"), ComboBox).SelectedIndex = 2
-        CType(Member(oAddJoint, "ComboBoxDiagonal1"), ComboBox).SelectedIndex = 0
-        CType(Member(oAddJoint, "ComboBoxVertical3"), ComboBox).SelectedIndex = 1
+        Dim oAddJoint = TrussJointDialog(oUI)
         Click(oAddJoint, "ButtonAddJoint")
         Assert.Empty(oUI.DataModel.JointList)
     End Sub

@@ -158,11 +158,7 @@ Public Class GalneZaStaticsTests
     Public Sub DeletingAMemberRemovesItsLoadAndTrussJoint()
         Dim oUI = BuildFrame()
         ' Joint at the column top: the beam as chord, the column as vertical.
-        Dim oAddJoint = Dialog(oUI, "ofrmAddTrussJoint")
-        CType(Member(oAddJoint, "ComboBoxchord"), ComboBox).SelectedIndex = 2
-        CType(Member(oAddJoint, "ComboBoxDiagonal1"), ComboBox).SelectedIndex = 0
-        CType(Member(oAddJoint, "ComboBoxDiagonal2"), ComboBox).SelectedIndex = 0
-        CType(Member(oAddJoint, "ComboBoxVertical3"), ComboBox).SelectedIndex = 1
+        Dim oAddJoint = TrussJointDialog(oUI)
         Click(oAddJoint, "ButtonAddJoint")
         Assert.Single(oUI.DataModel.JointList)
 

@@ -61,6 +61,17 @@ Friend Module StaticsHarness
         Return oForm
     End Function
 
+    ' Opens the truss joint dialog with list entry 2 (the second member) picked as chord, entry 0
+    ' (none) as both diagonals and entry 1 (the first member) as vertical.
+    Public Function TrussJointDialog(ByVal oUI As StaticsUI) As Form
+        Dim oAddJoint = Dialog(oUI, "ofrmAddTrussJoint")
+        CType(Member(oAddJoint, "ComboBoxchord"), ComboBox).SelectedIndex = 2
+        CType(Member(oAddJoint, "ComboBoxDiagonal1"), ComboBox).SelectedIndex = 0
+        CType(Member(oAddJoint, "ComboBoxDiagonal2"), ComboBox).SelectedIndex = 0
+        CType(Member(oAddJoint, "ComboBoxVertical3"), ComboBox).SelectedIndex = 1
+        Return oAddJoint
+    End Function
+
     ' For a modal window: runs oAction on the first open form of type T once it is up. The caller disposes the timer.
     Public Function WhenShown(Of T As Form)(ByVal oAction As Action(Of T)) As Timer
         Dim oTimer As New Timer With {.Interval = 100}
